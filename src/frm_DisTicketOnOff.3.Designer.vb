@@ -1,0 +1,55 @@
+Partial Class frm_DisTicketOnOff
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtBase As System.Windows.Forms.TextBox
+    Friend WithEvents txtNomImpuesto As System.Windows.Forms.TextBox
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents btnSubTotal As ImpresionVentas.btnOnOff
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents lblNumDecimales As System.Windows.Forms.Label
+    Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox7 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents lblNumCaracteres As System.Windows.Forms.Label
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents txtLinea_8 As System.Windows.Forms.TextBox
+    Friend WithEvents txtLinea_7 As System.Windows.Forms.TextBox
+    Friend WithEvents txtLinea_6 As System.Windows.Forms.TextBox
+    Friend WithEvents txtLinea_5 As System.Windows.Forms.TextBox
+    Friend WithEvents txtLinea_4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtLinea_3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtLinea_2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtLinea_1 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_txtComentarioFinal As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_txtGracias As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_txtImpuestosIncluidos As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_txtFormaPago As System.Windows.Forms.TextBox
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents Panel10 As System.Windows.Forms.Panel
+    Friend WithEvents lbl_txtCuota As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_txtBase As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_txtNomImpuesto As System.Windows.Forms.TextBox
+    Friend WithEvents Panel11 As System.Windows.Forms.Panel
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents lbl_txtCambio As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_txtEntrega As System.Windows.Forms.TextBox
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents lbl_txtTotalFinal As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_txtTotal As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_txtPUnit As System.Windows.Forms.TextBox
+End Class

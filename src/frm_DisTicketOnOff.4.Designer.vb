@@ -1,0 +1,56 @@
+Partial Class frm_DisTicketOnOff
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lbl_txtDescripcion As TextBox
+    Friend WithEvents lbl_txtUds As TextBox
+    Friend WithEvents Label58 As Label
+    Friend WithEvents Label59 As Label
+    Friend WithEvents Label60 As Label
+    Friend WithEvents Panel8 As Panel
+    Friend WithEvents Label6 As Label
+    Friend WithEvents lbl_txtDireccion As TextBox
+    Friend WithEvents Label7 As Label
+    Friend WithEvents lbl_txtTelefono As TextBox
+    Friend WithEvents Label38 As Label
+    Friend WithEvents lbl_txtDNI As TextBox
+    Friend WithEvents Label44 As Label
+    Friend WithEvents lbl_txtCliente As TextBox
+    Friend WithEvents Label45 As Label
+    Friend WithEvents lbl_txtEmpleado As TextBox
+    Friend WithEvents Label46 As Label
+    Friend WithEvents Label47 As Label
+    Friend WithEvents lbl_txtNomTicket As TextBox
+    Friend WithEvents frImagen As Panel
+    Friend WithEvents picLogo As PictureBox
+    Friend WithEvents cmdImprimirPrueba As Button
+    Friend WithEvents ListaCabecera As ListBox
+    Friend WithEvents VScrollBar1 As VScrollBar
+    Friend WithEvents HScrollBar1 As HScrollBar
+    Friend WithEvents cmdPruebaConImagen As Button
+    Friend WithEvents PictureBox8 As PictureBox
+    Friend WithEvents Label42 As Label
+    Friend WithEvents Panel12 As Panel
+    Friend WithEvents btnOnOffPUnitario As btnOnOff
+    Friend WithEvents Label48 As Label
+    Friend WithEvents lblSubtotal As TextBox
+    Friend WithEvents lblValSubTotal As Label
+    Friend WithEvents lblTotalLetras As Label
+    Friend WithEvents txtCodBarras As TextBox
+    Friend WithEvents Label49 As Label
+    Friend WithEvents btnOnOffCodBarrasDesc As btnOnOff
+    Friend WithEvents Label50 As Label
+    Friend WithEvents cmdPie As Button
+    Friend WithEvents cmdDetalles As Button
+    Friend WithEvents cmdDatosCliente As Button
+    Friend WithEvents cmdCabecera As Button
+    Friend WithEvents frPie As Panel
+    Friend WithEvents lblCaracteres As Label
+    Friend WithEvents lblNumLineas As Label
+    Friend WithEvents PictureBox2 As PictureBox
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents Label36 As Label
+    Friend WithEvents txtComentarioFinal As TextBox
+    Friend WithEvents txtGracias As TextBox
+    Friend WithEvents txtImpuestosIncluidos As TextBox
+    Friend WithEvents txtFormaPago As TextBox
+End Class

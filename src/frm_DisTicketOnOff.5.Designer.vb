@@ -1,0 +1,49 @@
+Partial Class frm_DisTicketOnOff
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents frCabecera As System.Windows.Forms.Panel
+    Friend WithEvents btnOnOffEmail As ImpresionVentas.btnOnOff
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents btnOnOffTelefono As ImpresionVentas.btnOnOff
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents btnOnOffWeb As ImpresionVentas.btnOnOff
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents btnOnOffCIF As ImpresionVentas.btnOnOff
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents txtEditar As System.Windows.Forms.TextBox
+    Friend WithEvents btnOnOffProvincia As ImpresionVentas.btnOnOff
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents btnOnOffPoblacion As ImpresionVentas.btnOnOff
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents btnOnOffDireccion As ImpresionVentas.btnOnOff
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents btnOnOffNombre As ImpresionVentas.btnOnOff
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents btnOnOffImagen As ImpresionVentas.btnOnOff
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents BtnOnOffVariasLineasDesc As ImpresionVentas.btnOnOff
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents btnOnOffCodBarras As ImpresionVentas.btnOnOff
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents lbl_txtPoblacion As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents txtPoblacion As System.Windows.Forms.TextBox
+    Friend WithEvents PanelTipoLetra As System.Windows.Forms.Panel
+    Friend WithEvents SelectorTamCuerpo As System.Windows.Forms.TrackBar
+    Friend WithEvents SelectorTamTitulo As System.Windows.Forms.TrackBar
+    Friend WithEvents ListTipoFuente As System.Windows.Forms.ListBox
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents btnTipoTamLetra As System.Windows.Forms.Button
+    Friend WithEvents btnGuardarTipoLetra As System.Windows.Forms.Button
+    Friend WithEvents lblTamLetraCuerpo As System.Windows.Forms.Label
+    Friend WithEvents lblTamLetraTitulo As System.Windows.Forms.Label
+    Friend WithEvents lblTipoLetra As System.Windows.Forms.Label
+    Friend WithEvents btnSalirFuente As System.Windows.Forms.Button
+    Friend WithEvents lblPosImagen As System.Windows.Forms.Label
+End Class
