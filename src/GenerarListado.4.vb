@@ -9,7 +9,7 @@ Partial Public Class GenerarListado
     Dim _nifOrganizacion As String
     Dim _logo As String
 
-    Dim _memo1 As String
+    Dim _memo1 As String = ""
 
     Public Sub CrearListadoContratoConfidencial()
         Dim lista As List(Of DatosListados)
@@ -38,6 +38,10 @@ Partial Public Class GenerarListado
         ' Only the first matching row is used. With no row, listaResultado becomes an empty list,
         ' not Nothing.
         If dt.Read Then
+            _razSocialOrganizacion = IIf(IsDBNull(dt("Nombre_comercial")), "", dt("Nombre_comercial"))
+            _dirOrganizacion = IIf(IsDBNull(dt("direccion")), "", dt("direccion"))
+            _nifOrganizacion = IIf(IsDBNull(dt("Nif")), "", dt("Nif"))
+            _logo = IIf(IsDBNull(dt("logo")), "", dt("logo"))
             Dim registro As New DatosListados()
 
             registro.Texto1 = IIf(IsDBNull(dt("Nombre_comercial")), "", dt("Nombre_comercial"))

@@ -77,6 +77,7 @@ Partial Public Class GenerarListado
 
     Public Sub New(_bd As ConexionBD.ConexionBD)
         bdConexion = _bd
+        bd = _bd : cn = _bd : conexion = _bd
         ' Either text anywhere in the lower-cased connection string turns on the recogida mode.
         ' That mode skips the data-protection and Ticketbai checks below, so the notice stays off
         ' and TicketbaiActivado stays False.

@@ -12,7 +12,7 @@ Public Class MostrarDescuento
                               fechaDescuento As Date, valorDescuento As Integer)
         MyBase.New()
         listado = New GenerarListado(bd)
-        listado.codDescuento = codDescuento
+        listado.textoDescuento = codDescuento
         listado.fechaDescuento = fechaDescuento
         listado.valorDescuento = valorDescuento
         hilo = New Threading.Thread(New Threading.ThreadStart(AddressOf listado.CrearListadoDescuento))
