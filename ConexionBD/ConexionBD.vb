@@ -18,10 +18,11 @@ Public Class ConexionBD
         Return bd
     End Function
 
-    Public Function ConsultaBD_DataTable(sql As String) As DataTable
+    ''' <summary>valores fill the parameters @p0, @p1… of sql.</summary>
+    Public Function ConsultaBD_DataTable(sql As String, ParamArray valores() As Object) As DataTable
         Dim tabla As New DataTable
         Try
-            Using cmd As DbCommand = Comando(sql)
+            Using cmd As DbCommand = Comando(sql, valores)
                 Using lector As DbDataReader = cmd.ExecuteReader()
                     tabla.Load(lector)
                 End Using
@@ -32,12 +33,12 @@ Public Class ConexionBD
         Return tabla
     End Function
 
-    Public Function ConsultaBD_DataTableReader(sql As String) As DataTableReader
-        Return ConsultaBD_DataTable(sql).CreateDataReader()
+    Public Function ConsultaBD_DataTableReader(sql As String, ParamArray valores() As Object) As DataTableReader
+        Return ConsultaBD_DataTable(sql, valores).CreateDataReader()
     End Function
 
-    Public Sub GrabacionBD(sql As String)
-        Ejecutar(sql)
+    Public Sub GrabacionBD(sql As String, ParamArray valores() As Object)
+        Ejecutar(sql, valores)
     End Sub
 
     ''' <summary>
@@ -69,9 +70,9 @@ Public Class ConexionBD
         Return " WHERE " & condicion
     End Function
 
-    Private Function Ejecutar(sql As String) As Integer
+    Private Function Ejecutar(sql As String, ParamArray valores() As Object) As Integer
         Try
-            Using cmd As DbCommand = Comando(sql)
+            Using cmd As DbCommand = Comando(sql, valores)
                 Return cmd.ExecuteNonQuery()
             End Using
         Catch ex As Exception
@@ -80,9 +81,17 @@ Public Class ConexionBD
         End Try
     End Function
 
-    Private Function Comando(sql As String) As DbCommand
+    ''' <summary>A closed connection is opened again for the statement.</summary>
+    Private Function Comando(sql As String, valores() As Object) As DbCommand
+        If conexion.State <> ConnectionState.Open Then conexion.Open()
         Dim cmd As DbCommand = conexion.CreateCommand()
         cmd.CommandText = sql
+        For i As Integer = 0 To valores.Length - 1
+            Dim parametro As DbParameter = cmd.CreateParameter()
+            parametro.ParameterName = "@p" & i
+            parametro.Value = valores(i)
+            cmd.Parameters.Add(parametro)
+        Next
         Return cmd
     End Function
 

@@ -7,7 +7,10 @@ Module Programa
         "descuento <codigo> <fecha aaaa-mm-dd> <valor>",
         "contrato <codcliente> [tamaño]",
         "sobre <codcliente>",
-        "ticketpantalla <texto> [codigoBarras [color]]"}
+        "ticketpantalla <texto> [codigoBarras [color]]",
+        "informe <tipoVenta> <numero> [tamaño] [archivo.pdf] [muestraPagos]",
+        "albaran <numeroAbono> [tamaño] [archivo.pdf] [devolucion]",
+        "abono <numeroAbono> [tamaño] [archivo.pdf] [devolucion]"}
 
     Sub Main(args As String())
         If args.Length = 0 Then
@@ -16,7 +19,7 @@ Module Programa
         End If
         Dim bd As ConexionBD.ConexionBD = ConexionBD.ConexionBD.AbrirConexion()
         Dim a As New List(Of String)(args)
-        Do While a.Count < 5
+        Do While a.Count < 6
             a.Add("")
         Loop
         Select Case args(0).ToLower()
@@ -32,11 +35,25 @@ Module Programa
                 Else
                     Call New frmTicketPantalla(a(1), a(2)).Show()
                 End If
+            Case "informe"
+                Dim m As New MostrarReport(bd, a(1), CLng(a(2)), a(4), a(3), a(5) <> "")
+            Case "albaran"
+                If a(5) <> "" Then
+                    Dim m As New MostrarReportAlbaran(True, bd, CLng(a(1)), Point.Empty, New Size(200, 50), a(3), a(2))
+                Else
+                    Dim m As New MostrarReportAlbaran(bd, CLng(a(1)), Point.Empty, New Size(200, 50), a(3), a(2))
+                End If
+            Case "abono"
+                If a(5) <> "" Then
+                    Dim m As New MostrarReportAbono(True, bd, CLng(a(1)), Point.Empty, New Size(200, 50), a(3), a(2))
+                Else
+                    Dim m As New MostrarReportAbono(bd, CLng(a(1)), Point.Empty, New Size(200, 50), a(3), a(2))
+                End If
             Case Else
                 Console.Error.WriteLine("Trabajo desconocido: " & args(0))
                 Return
         End Select
-        Do While Application.OpenForms.Count > 0
+        Do While Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Visible)
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop

@@ -78,3 +78,159 @@ CREATE TABLE IF NOT EXISTS BILLETEROHOTEL (
   PAIS VARCHAR(60),
   PROVINCIA VARCHAR(60)
 );
+
+-- Sales documents (CrearListadoPresupuesto, CrearListadoAlbaran): quotes read Ventas and
+-- LineasVentas, invoices HistoricoPedidos and LineasHistoricoPedidos.
+CREATE TABLE IF NOT EXISTS Ventas (
+  Venta INT, NumeroVenta INT, NumFactura INT, Cliente INT, Tienda INT, ClienteFacturacion INT,
+  TiendaFacturacion INT, idEmpresa INT, Fecha DATETIME, fechaFactura DATETIME, TotalBase DOUBLE,
+  TotalObservaciones DOUBLE NOT NULL DEFAULT 0, PorcentajeDto DOUBLE, PorcentajeRappel DOUBLE,
+  NumeroVencimientos INT NOT NULL DEFAULT 0, CodigoObra INT, CodigoCCCliente VARCHAR(40),
+  NumeroDoc VARCHAR(40), FechaVto DATETIME, TicketbaiQR VARCHAR(255), DescripcionPago VARCHAR(100),
+  FormaPago INT, FacturaReducida BOOLEAN NOT NULL DEFAULT 0, ContadoPagado INT NOT NULL DEFAULT 0,
+  tbai_qr VARCHAR(255), tbai_texto_impresion VARCHAR(255), TxtPagare VARCHAR(20), numcliente VARCHAR(40),
+  codigo VARCHAR(40), BaseImponible DOUBLE, IVA DOUBLE, PorcentajeDescuento DOUBLE NOT NULL DEFAULT 0,
+  PorcentajeIRPF DOUBLE NOT NULL DEFAULT 0, Importe DOUBLE, RecargoEquivalencia DOUBLE NOT NULL DEFAULT 0,
+  totalSinIVA DOUBLE
+);
+
+CREATE TABLE IF NOT EXISTS HistoricoPedidos (
+  Venta INT, Cliente INT, Tienda INT, ClienteFacturacion INT, TiendaFacturacion INT, Fecha DATETIME,
+  TotalBase DOUBLE, TotalObservaciones DOUBLE NOT NULL DEFAULT 0, PorcentajeDto DOUBLE,
+  PorcentajeRappel DOUBLE, NumeroVencimientos INT NOT NULL DEFAULT 0, CodigoObra INT,
+  CodigoCCCliente VARCHAR(40), NumeroDoc VARCHAR(40), FechaVto DATETIME, TicketbaiQR VARCHAR(255),
+  DescripcionPago VARCHAR(100), FormaPago INT, FacturaReducida BOOLEAN NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS LineasVentas (
+  Id INT, Venta INT, Cliente INT, Tienda INT, IdFactura INT, TipoLinea VARCHAR(20), CodigoArticulo VARCHAR(40),
+  Cantidad DOUBLE, PrecioUnitario DOUBLE, Dto DOUBLE, TotalLinea DOUBLE, TotalIva DOUBLE, TotalBase DOUBLE,
+  CodigoBarrasCliente VARCHAR(40), TextoBusquedaCliente VARCHAR(100), NumeroAgente VARCHAR(40),
+  NumeroGeneral VARCHAR(40), TipoIva DOUBLE, NombreEnlace VARCHAR(40), CuentaGasto DOUBLE,
+  ImporteIva DOUBLE, IdFacturaVenta INT, CodigoProducto VARCHAR(40), CodigoFactura DOUBLE
+);
+
+CREATE TABLE IF NOT EXISTS LineasHistoricoPedidos LIKE LineasVentas;
+
+CREATE TABLE IF NOT EXISTS FormasPago (
+  IdCodigo INT, TipoPago VARCHAR(40), Codigo VARCHAR(20), Nombre VARCHAR(60), CodigoDPago VARCHAR(20),
+  NombreDPago VARCHAR(60), DiasPago1 INT, DiasPago2 INT, DiasPago3 INT, IbanCliente VARCHAR(40),
+  CodigoBanco VARCHAR(20), BancoCliente VARCHAR(60), NumeroDocOriginal VARCHAR(40),
+  NombreSupervisor VARCHAR(60), NombreEmpleado VARCHAR(60), Observaciones VARCHAR(255), Activa BOOLEAN
+);
+
+CREATE TABLE IF NOT EXISTS Pagares (
+  NumFactura INT, VentaActual VARCHAR(5), Cliente INT, ClientePagare INT, Tienda INT, TiendaPagare INT,
+  Fecha DATETIME, Importe DOUBLE, NumeroPagare VARCHAR(40)
+);
+
+CREATE TABLE IF NOT EXISTS tbConfiguraciones (
+  coUsarDatosEnvio BOOLEAN, ImprimirTituloEmbajadas BOOLEAN NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS DatosNotasPV (
+  clave VARCHAR(40), datostexto TEXT, numserie VARCHAR(40), tipodoc INT, idcliente INT, idtienda INT
+);
+
+-- Tickets (CrearListadoTicket): DOC and LDOC are the line tables of tickets and quotes.
+CREATE TABLE IF NOT EXISTS DOC (
+  numeroDocumento INT, idCliente INT, idTienda INT, idProducto INT, codigoArticulo VARCHAR(40),
+  descripcionArticulo VARCHAR(100), importeTotalBase DOUBLE, importeTotalSIN_REDONDEO DOUBLE,
+  IRPF DOUBLE NOT NULL DEFAULT 0, importeLinea DOUBLE, importeLineaSIN_REDONDEO DOUBLE, idNcmp INT,
+  ncmp VARCHAR(40), idPedido INT, pedido VARCHAR(40), numeroPedido VARCHAR(40),
+  idFacturasPedidosEmpresas INT, observacionesFacturasPedidosEmpresas VARCHAR(255)
+);
+
+CREATE TABLE IF NOT EXISTS LDOC LIKE DOC;
+
+CREATE TABLE IF NOT EXISTS Productos (
+  Id INT, codigoArticulo VARCHAR(40), iva DOUBLE NOT NULL DEFAULT 0, re DOUBLE NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS CabeceraCaja (
+  numeroDocumento INT, idCliente INT, idTienda INT, tipoVenta INT, fechaVenta DATETIME,
+  serieFactura VARCHAR(10), IRPF DOUBLE, importeTotal DOUBLE, Factura INT, Registro INT,
+  observacionesAplazamiento VARCHAR(255), serieFacturaRectificada VARCHAR(10),
+  numeroFacturaRectificada INT, fechaFacturaRectificada DATETIME, nombreCliente VARCHAR(100)
+);
+
+CREATE TABLE IF NOT EXISTS LineasTicket (
+  numeroDocumento INT, idCliente INT, idTienda INT, idProducto INT, codigoArticulo VARCHAR(40),
+  descripcionArticulo VARCHAR(100), importeLinea DOUBLE, importeTotalBase DOUBLE,
+  importeTOTALSIN_REDONDEO DOUBLE, tipoVenta INT, fechaVenta DATETIME, serieFactura VARCHAR(10),
+  IRPF DOUBLE, importeTotal DOUBLE, Factura INT, Registro INT, Observaciones VARCHAR(255),
+  nombreCliente VARCHAR(100)
+);
+
+CREATE TABLE IF NOT EXISTS ClientesDireccionesAlternativas (
+  idCliente INT, idTienda INT, nombreCliente VARCHAR(100), direccionCliente VARCHAR(150),
+  telefonoCliente VARCHAR(20), telefonoFacturacion VARCHAR(20), emailCliente VARCHAR(100),
+  cifCliente VARCHAR(20), tipoCliente VARCHAR(40), paisCliente VARCHAR(60),
+  provinciaCliente VARCHAR(60), ciudadCliente VARCHAR(60), codigoPais VARCHAR(5)
+);
+
+CREATE TABLE IF NOT EXISTS LineasDevolucion (
+  Id INT, numeroVenta INT, idVenta INT, esFactura VARCHAR(5), idCliente INT, idClienteVenta INT,
+  idTiendaTabla INT, idTiendaVenta INT, importeDevolucion DOUBLE, observaciones VARCHAR(255)
+);
+
+-- Boletas (CrearListadoBoleta).
+CREATE TABLE IF NOT EXISTS Boletas (
+  Numero_E VARCHAR(40), Numero_FL INT, id_Articulo INT, id_Cliente INT, id_Tienda INT,
+  id_Cliente_Factura INT, id_Tienda_Factura INT, Unidades DOUBLE, Importe DOUBLE, IvaP DOUBLE,
+  Recargo DOUBLE, Numero_Factura INT, Codigo_Cliente_Albaran VARCHAR(40), Modo_Pago VARCHAR(40),
+  Forma_Pago VARCHAR(40), Importe_A_Cuenta_A DOUBLE, Cambio DOUBLE, Nombre_Envio VARCHAR(100),
+  poblacion_Envio VARCHAR(60), Provincia_Envio VARCHAR(60), cpostal_envio VARCHAR(10),
+  pais_envio VARCHAR(60), Observaciones_L INT, Observaciones_Temporada DOUBLE,
+  Observaciones_en_locales DOUBLE, Observaciones DOUBLE, FechaOperacion DATETIME,
+  FechaEntrega DATETIME, FechaRecepcion DATETIME, Concepto VARCHAR(100), Exento VARCHAR(5)
+);
+
+CREATE TABLE IF NOT EXISTS Articulos (id INT, Moneda VARCHAR(5));
+
+CREATE TABLE IF NOT EXISTS FacturasClientes (
+  Numero_FF INT, Numero_Factura INT, Fecha_Factura DATETIME, id_Cliente INT, id_Tienda INT
+);
+
+CREATE TABLE IF NOT EXISTS Pagos (
+  Id_Documento INT, ModoPago VARCHAR(40), ModoPago2 VARCHAR(40), ModoPago3 VARCHAR(40),
+  ModoPagoImporte VARCHAR(20), FormaPago VARCHAR(40), FormaPago2 VARCHAR(40), FormaPago3 VARCHAR(40),
+  FormaPagoImporte VARCHAR(20), CambioEntrega VARCHAR(20)
+);
+
+CREATE TABLE IF NOT EXISTS Facturas_Ventas (Numero_Factura INT, TextoTBAI TEXT, datosTBAI TEXT);
+
+-- Workshop documents (CrearListadoRecogida, CrearListadoPresupuestoTalleres,
+-- CrearListadoAlbaranTalleres).
+CREATE TABLE IF NOT EXISTS tbDevolver (registro INT, ClausulaRecepcion TEXT);
+
+CREATE TABLE IF NOT EXISTS v_Taller (Nombre VARCHAR(100));
+
+CREATE TABLE IF NOT EXISTS TbAseguradoras (CodigoAseguradora INT, Aseguradora VARCHAR(100));
+
+CREATE TABLE IF NOT EXISTS SeriesTicketBai (NumeroVenta INT, Memo TEXT, QR VARCHAR(255));
+
+CREATE TABLE IF NOT EXISTS vehiculos (
+  codigo INT, nombre VARCHAR(100), marca VARCHAR(60), modelo VARCHAR(60), matricula VARCHAR(20),
+  capacidadDeposito VARCHAR(20), anoFabricacion VARCHAR(10), fechaDeVehiculo VARCHAR(20),
+  tipoCombustible VARCHAR(20)
+);
+
+CREATE TABLE IF NOT EXISTS ListadosImpresion (
+  NumeroVenta INT, NumeroFactura INT, FraEnlazada INT, Garantia INT, idcliente INT, tienda INT,
+  `pvp mano obra` VARCHAR(40), Texto15 VARCHAR(100), importe DOUBLE, `IVA % Manoobra` DOUBLE,
+  `% IVA Piezas` DOUBLE, `% IVA Pintura` DOUBLE, PVP_Mano DOUBLE, IVAManoObra DOUBLE NOT NULL DEFAULT 0,
+  Tipocliente VARCHAR(40), tipoiva VARCHAR(40), RegimenIVA VARCHAR(40), RE INT,
+  porcentajeProcesado DOUBLE, porcentajerevision DOUBLE, idCliente_cias INT, operario DOUBLE NOT NULL DEFAULT 0,
+  Fecha DATETIME, texto8 VARCHAR(100), idsubcliente INT NOT NULL DEFAULT 0, NumeroSiniestro VARCHAR(40),
+  Localidad VARCHAR(60), Provincia VARCHAR(60), IBANEnvio VARCHAR(40), SucursalEnvio VARCHAR(60),
+  PoblacionEnvio VARCHAR(60), TelefonoEnvio VARCHAR(20), DescripcionPorcentaje VARCHAR(60),
+  texto13 VARCHAR(100), texto16 VARCHAR(100), texto17 VARCHAR(100), texto18 VARCHAR(100),
+  texto5 VARCHAR(100), textolibre4 VARCHAR(100), VehiculoTaller VARCHAR(60), idVehiculo INT,
+  matricula VARCHAR(20), IdVehiculoVenta INT, VehiculoDescripcion VARCHAR(100),
+  matriculaVehiculo VARCHAR(20), `Fecha Matriculacion` DATETIME, FechaEntrega DATETIME
+);
+
+CREATE TABLE IF NOT EXISTS Tabla (`NúmeroVenta` INT, idcliente INT, tienda INT);
+
+CREATE TABLE IF NOT EXISTS ventasrefacciones (idventa INT, idcliente INT, tienda INT, tipoventa INT);

@@ -367,7 +367,7 @@ Partial Public Class GenerarListado
 
             listaSubDatos.Add(fila1)
         End While
-        CerrarLecturas()
+        cerrarConexion()
         ' DatoGlobal and fechahoy come from the header loop, so the breakdown rows keep their
         ' initial values when that loop did not run.
         For Each p As DatosListados In listaSubDatos

@@ -20,7 +20,6 @@ Partial Public Class GenerarListado
     Friend Function ObtenerIVAAbono(conexion As ConexionBD.ConexionBD, idAbono As Long, ByRef recargo As Double) As Double
         Dim BaseImponible As Double = 0
         Dim IVA As Double = 0
-        Dim Recargo As Double = 0
         Dim consulta As String = "" & idAbono
         Dim drAbono As DataTableReader = conexion.ConsultaBD_DataTableReader(consulta)
         If drAbono.Read Then

@@ -359,7 +359,7 @@ Partial Public Class GenerarListado
 
         End While
 
-        CargarListaObservaciones()
+        ObtenerObservacionesVenta()
 
         nulo = False
         ' Needs at least one sale line. With an empty listaFacturaActual, index 0 throws before

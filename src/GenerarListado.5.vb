@@ -297,7 +297,7 @@ Partial Public Class GenerarListado
             fila.Numerico30 = aDecimales
             lista3.Add(fila)
         End While
-        CerrarConsulta()
+        cerrarConexion()
         pagado = False
 
         If Not esPresupuesto Then

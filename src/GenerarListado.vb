@@ -36,7 +36,7 @@ Partial Public Class GenerarListado
     Public esDevolucionProductos As Boolean = False
     Public listaResultado As List(Of DatosListados)
     Public listaSubInforme As List(Of DatosListados)
-    Public listaObservaciones As List(Of DatosListados)
+    Public listaObservaciones As New List(Of DatosListados)
     Public TieneIRPF As Boolean = False
     Public NumeroAbonoImprimir As Long = -1
     Public NumeroVentaImprimir As Long = -1
@@ -77,7 +77,8 @@ Partial Public Class GenerarListado
 
     Public Sub New(_bd As ConexionBD.ConexionBD)
         bdConexion = _bd
-        bd = _bd : cn = _bd : conexion = _bd
+        bd = _bd : cn = _bd : conexion = _bd : con = _bd : c8c325b12392febcfa2a4701dd2b933cf = _bd
+        DatosConexion = _bd : miconexion = _bd : coneccionParts = _bd : clienteFactura = _bd : documentoCliente = _bd : gestorBD = _bd
         ' Either text anywhere in the lower-cased connection string turns on the recogida mode.
         ' That mode skips the data-protection and Ticketbai checks below, so the notice stays off
         ' and TicketbaiActivado stays False.

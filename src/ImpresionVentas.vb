@@ -61,7 +61,7 @@ Public Class MostrarReport
                 t = New Threading.Thread(AddressOf oListado.CrearListadoTicket)
             Case "recogida"
                 oListado.esPresupuesto = True
-                oListado.numRecogida = -1
+                oListado.CodigoFiltro = -1
                 t = New Threading.Thread(AddressOf oListado.CrearListadoRecogida)
         End Select
 

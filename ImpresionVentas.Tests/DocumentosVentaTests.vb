@@ -1,0 +1,94 @@
+Imports System.Configuration
+Imports System.IO
+
+Public Class DocumentosVentaTests
+
+    Sub New()
+        Sql("DELETE FROM ticketbai_config", "INSERT INTO ticketbai_config VALUES (0)", "DELETE FROM ModoTicketbai",
+            "DELETE FROM presupuesto_config", "DELETE FROM Ventas", "DELETE FROM LineasVentas",
+            "DELETE FROM HistoricoPedidos", "DELETE FROM LineasHistoricoPedidos", "DELETE FROM DOC", "DELETE FROM LDOC",
+            "DELETE FROM Productos", "DELETE FROM ListadosImpresion",
+            "INSERT INTO presupuesto_config VALUES (NULL, NULL, 'Válido un mes')",
+            "INSERT INTO Ventas (Venta, Fecha, TotalBase, TotalObservaciones, PorcentajeDto, NumeroVencimientos, NumeroDoc) " &
+            "VALUES (100, '2026-12-01', 150, 181.5, 5, 0, 'D-7')",
+            "INSERT INTO LineasVentas (Venta, TipoLinea, CodigoArticulo, Cantidad, PrecioUnitario, Dto, TotalLinea, TotalIva, TotalBase, " &
+            "TipoIva, ImporteIva, idFactura, CuentaGasto) VALUES (100, 'P', 'ART-1', 2, 50, 0, 100, 121, 100, 21, 21, 1, 0), " &
+            "(100, 'P', 'ART-2', 1, 50, 2.5, 50, 60.5, 50, 21, 10.5, 1, 0)",
+            "INSERT INTO HistoricoPedidos (Venta, Fecha, TotalBase, TotalObservaciones, NumeroVencimientos) VALUES (200, '2026-12-02', 80, 96.8, 0)",
+            "INSERT INTO LineasHistoricoPedidos (Venta, TipoLinea, CodigoArticulo, Cantidad, PrecioUnitario, Dto, TotalLinea, TotalIva, " &
+            "TotalBase, TipoIva, ImporteIva, idFactura, CuentaGasto) VALUES (200, 'P', 'ART-9', 1, 80, 0, 80, 96.8, 80, 21, 16.8, 2, 0)",
+            "INSERT INTO Ventas (NumFactura, tbai_qr, tbai_texto_impresion) VALUES (200, 'TBAI-200', 'https://tbai.example/200')",
+            "INSERT INTO DOC (numeroDocumento, idProducto, codigoArticulo, descripcionArticulo, importeTotalBase, importeTotalSIN_REDONDEO, " &
+            "importeLinea, importeLineaSIN_REDONDEO) VALUES (300, 1, 'BICI-1', 'Bicicleta', 100, 121, 121, 121), (300, 2, 'CASCO', 'Casco', 20, 24.2, 24.2, 24.2)",
+            "INSERT INTO LDOC SELECT * FROM DOC",
+            "INSERT INTO Productos VALUES (1, 'BICI-1', 21, 0), (2, 'CASCO', 21, 0)")
+    End Sub
+
+    <Theory>
+    <InlineData("presupuesto", 100, "A4", "InformeA4SubBaseIRPF.rdlc", 2)>
+    <InlineData("recibo", 200, "", "InformeSubBase.rdlc", 1)>
+    <InlineData("ticket", 300, "ticket", "InformeA4Horizontal.rdlc", 2)>
+    <InlineData("TicketTV", 300, "", "Informe.rdlc", 2)>
+    <InlineData("abono", 5, "", "Informe.rdlc", 0)>
+    <InlineData("abonoTV", 5, "A4", "InformeA4.rdlc", 0)>
+    <InlineData("recogida", 100, "A4", "InformeReciboPresupuestoA4.rdlc", 0)>
+    Sub Informe_EligeElInformeYMuestraLasLineas(tipoVenta As String, numero As Long, tamaño As String, informe As String, filas As Integer)
+        Dim m As New MostrarReport(Bd(), tipoVenta, numero, "", tamaño)
+        Dim f = TomarGrafico()
+        Assert.Equal(informe, f.ReportViewer1.LocalReport.ReportEmbeddedResource)
+        Assert.Equal(filas, f.tabla.Where(Function(d) d.Texto19 IsNot Nothing).Count())
+    End Sub
+
+    <Fact>
+    Sub Presupuesto_TotalesDescuentoYObservaciones()
+        Dim l As New GenerarListado(Bd()) With {.NumeroVentaImprimir = 100}
+        l.CrearListadoPresupuesto()
+        Assert.Equal({"ART-1", "ART-2"}, l.listaResultado.Select(Function(d) d.Texto19))
+        Dim fila = l.listaResultado(1)
+        Assert.Equal(184, fila.Numerico7)
+        Assert.Equal(2.5, fila.Numerico8)
+        Assert.Equal(181.5, fila.Numerico9)
+        Assert.Equal(5, fila.Numerico20)
+        Assert.Equal("Descuento", fila.Texto21)
+        Assert.Equal("Contado", fila.Texto8)
+        Assert.Equal("Válido un mes", fila.Memo1)
+        Assert.Equal(2, l.listaSubInforme.Count)
+        Assert.True(l.TieneIRPF)
+    End Sub
+
+    <Fact>
+    Sub Recibo_ConTicketBaiAnyadeSufijoYCodigoQR()
+        Sql("UPDATE ticketbai_config SET activado = 1", "INSERT INTO ModoTicketbai VALUES (2)")
+        Dim m As New MostrarReport(Bd(), "recibo", 200)
+        Dim f = TomarGrafico()
+        Assert.Equal("InformeTicketBaiSubBaseTicketBai.rdlc", f.ReportViewer1.LocalReport.ReportEmbeddedResource)
+        Dim fila = Assert.Single(f.tabla)
+        Assert.Equal("TBAI-200", fila.Texto32)
+        ' Texto33 is set only once the QR image has been saved.
+        Assert.Equal(Application.StartupPath & "\ArchivosAdjuntos\QR.png", fila.Texto33)
+    End Sub
+
+    <Fact>
+    Sub Taller_PresupuestoYAlbaranUsanLosConstructoresDeTaller()
+        Sql("INSERT INTO ListadosImpresion (NumeroVenta, NumeroFactura, `pvp mano obra`, Texto15, importe, `IVA % Manoobra`, " &
+            "`% IVA Piezas`, `% IVA Pintura`, PVP_Mano, IVAManoObra, Fecha) VALUES (500, 500, '45', 'Cambio de aceite', 60, 21, 21, 21, 50, 10.5, '2026-12-03')")
+        Dim taller As New ConexionBD.ConexionBD
+        taller.conexion = New MySqlConnector.MySqlConnection(ConfigurationManager.ConnectionStrings("ConexionBD").ConnectionString & ";Application Name=TALLER")
+        Dim m As New MostrarReport(taller, "presupuesto", 100, "", "A4")
+        Assert.Equal("InformeA4.rdlc", TomarGrafico().ReportViewer1.LocalReport.ReportEmbeddedResource)
+        m = New MostrarReport(taller, "ventas", 500)
+        Dim fila = Assert.Single(TomarGrafico().tabla)
+        Assert.Equal("Cambio de aceite", fila.Texto19)
+        Assert.Equal(60.5, fila.Numerico6)
+        taller.conexion.Close()
+    End Sub
+
+    <Fact>
+    Sub Abono_AmbasFormasConYSinPdf()
+        Dim pdf = Path.Combine(Path.GetTempPath(), "abono5.pdf")
+        Dim a As New MostrarReportAbono(Bd(), 5, Point.Empty, New Size(200, 50), pdf, "rPrint")
+        Assert.Contains("Rdlc/RptFactura_1_3.rdlc", File.ReadAllText(pdf))
+        a = New MostrarReportAbono(True, Bd(), 5, Point.Empty, New Size(200, 50))
+        Assert.Equal("Rdlc/RptFactura.rdlc", TomarGrafico().ReportViewer1.LocalReport.ReportEmbeddedResource)
+    End Sub
+End Class
