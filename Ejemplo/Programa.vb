@@ -10,7 +10,11 @@ Module Programa
         "ticketpantalla <texto> [codigoBarras [color]]",
         "informe <tipoVenta> <numero> [tamaño] [archivo.pdf] [muestraPagos]",
         "albaran <numeroAbono> [tamaño] [archivo.pdf] [devolucion]",
-        "abono <numeroAbono> [tamaño] [archivo.pdf] [devolucion]"}
+        "abono <numeroAbono> [tamaño] [archivo.pdf] [devolucion]",
+        "distribucion <PR|PD> <numero> [tamaño] [archivo.pdf] [codPadre] [indiceOT]",
+        "notaentrega <NE|AV|AB|A5H||AE> <numero> [tamaño] [archivo.pdf]",
+        "talleres PR <numero> [tamaño] [archivo.pdf] [seccion]",
+        "vale <numero> <numvale> <descuento> <fechaHasta> <minProximaCompra> [tamaño] [archivo.pdf]"}
 
     Sub Main(args As String())
         If args.Length = 0 Then
@@ -19,7 +23,7 @@ Module Programa
         End If
         Dim bd As ConexionBD.ConexionBD = ConexionBD.ConexionBD.AbrirConexion()
         Dim a As New List(Of String)(args)
-        Do While a.Count < 6
+        Do While a.Count < 8
             a.Add("")
         Loop
         Select Case args(0).ToLower()
@@ -49,6 +53,14 @@ Module Programa
                 Else
                     Dim m As New MostrarReportAbono(bd, CLng(a(1)), Point.Empty, New Size(200, 50), a(3), a(2))
                 End If
+            Case "distribucion"
+                Dim m As New MostrarReportDistribucion(bd, a(1), CLng(a(2)), a(4), a(3), CInt(Val(IIf(a(5) = "", -1, a(5)))), CLng(Val(IIf(a(6) = "", -1, a(6)))))
+            Case "notaentrega"
+                Dim m As New MostrarReportNotaEntrega(bd, a(1), CLng(a(2)), a(4), a(3))
+            Case "talleres"
+                Dim m As New MostrarReportTalleres(bd, a(1), CLng(a(2)), a(4), a(3), CInt(Val(IIf(a(5) = "", -1, a(5)))))
+            Case "vale"
+                Dim m As New MostrarReportValeDescuento(bd, "", CLng(a(1)), CLng(a(2)), Val(a(3)), a(4), Val(a(5)), a(7), a(6))
             Case Else
                 Console.Error.WriteLine("Trabajo desconocido: " & args(0))
                 Return

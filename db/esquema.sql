@@ -234,3 +234,60 @@ CREATE TABLE IF NOT EXISTS ListadosImpresion (
 CREATE TABLE IF NOT EXISTS Tabla (`NúmeroVenta` INT, idcliente INT, tienda INT);
 
 CREATE TABLE IF NOT EXISTS ventasrefacciones (idventa INT, idcliente INT, tienda INT, tipoventa INT);
+
+-- Distribution (CrearListadoOrdenTrabajoDistribucion, CrearListadoPrevisionDistribucion).
+CREATE TABLE IF NOT EXISTS VentasClientesPreDistri (NumeroVenta INT);
+CREATE TABLE IF NOT EXISTS VentasClientesOTDistri (NumeroVenta INT);
+CREATE TABLE IF NOT EXISTS presupuestos (
+  codigo INT, formaPago VARCHAR(60), fecha DATETIME, fechaEmision DATETIME, referencia VARCHAR(60),
+  observaciones VARCHAR(255), facturaElectronica BOOLEAN NOT NULL DEFAULT 0
+);
+CREATE TABLE IF NOT EXISTS facturas_emitidas (codigoVenta INT);
+
+-- Delivery notes (CrearListadoNotaEntrega): budgets read the history tables.
+CREATE TABLE IF NOT EXISTS NotasEntrega (
+  idVenta INT, porcentajeIRPF DOUBLE, baseDctoGlobal DOUBLE, baseIGIC DOUBLE, porcentajeIGIC DOUBLE,
+  porcentajeRecargoFinanciero DOUBLE, precioBaseRecargoFinanciero DOUBLE,
+  importePortes DOUBLE NOT NULL DEFAULT 0, idFactura INT, nombreCliente VARCHAR(100),
+  cabeceraNotaEntrega VARCHAR(100), fecha DATETIME, observVentas VARCHAR(255),
+  dctoPP_importe DOUBLE NOT NULL DEFAULT 0, dctoPP_base DOUBLE NOT NULL DEFAULT 0, dctoPP_porcentaje DOUBLE,
+  vencimientoRepresentantes VARCHAR(60), idPlazoPago INT, idContacto INT, dir_envio VARCHAR(150),
+  idClienteDireccionEnvio INT, desgloseIVA BOOLEAN NOT NULL DEFAULT 0
+);
+CREATE TABLE IF NOT EXISTS NotasEntregaHistorico LIKE NotasEntrega;
+
+CREATE TABLE IF NOT EXISTS LineasNotasEntrega (
+  idVenta INT, idCliente INT, tiendaCliente INT, linea VARCHAR(20), idMaterial VARCHAR(40),
+  descripcion VARCHAR(100), observacionesLinea VARCHAR(255), unidades DOUBLE, medidaVenta DOUBLE,
+  precio DOUBLE, precio_sin_iva DOUBLE, precio_kilo_sin_iva DOUBLE, descuentoLinea DOUBLE,
+  importeDescuentoLinea DOUBLE, precioFinal DOUBLE, importeIVALinea DOUBLE, precioSinIVATrasDto DOUBLE,
+  importeDtoPieza DOUBLE, importeDtoPeso DOUBLE, precioTrasDtoPieza DOUBLE, precioTrasDtoPeso DOUBLE,
+  idEscandallo INT, idAlbaranEntrada INT, importePortes DOUBLE NOT NULL DEFAULT 0, medidas_ancho DOUBLE,
+  medidas_ancho_cm DOUBLE, medidas_largo DOUBLE, temporada VARCHAR(20), numCajas INT, alto VARCHAR(20),
+  variedad VARCHAR(40), porcentajeIGIC DOUBLE NOT NULL DEFAULT 0, idFormaVenta INT NOT NULL DEFAULT 0
+);
+CREATE TABLE IF NOT EXISTS LineasNotasEntregaHistorico LIKE LineasNotasEntrega;
+
+CREATE TABLE IF NOT EXISTS DatosEnvioVenta (
+  idVenta INT, formaPago VARCHAR(60), iban VARCHAR(40), swift VARCHAR(20), web VARCHAR(100),
+  banco VARCHAR(60), telefono VARCHAR(20), email VARCHAR(100), fax VARCHAR(20), modoPago VARCHAR(40)
+);
+
+-- Workshop work orders (CrearListadoOrdenTrabajo); 1 is Configuracion.NumEmpresa.
+CREATE TABLE IF NOT EXISTS Ventas1 (
+  NumVenta INT, CodCliente INT, Tienda INT, CodGestion VARCHAR(40), NomArt VARCHAR(100),
+  NumSerieLc VARCHAR(40), Vehiculo VARCHAR(60), Fecha DATETIME, Hora VARCHAR(10), TipoVenta INT,
+  precio DOUBLE, Total DOUBLE, BaseImpo DOUBLE, TotalImpuesto1 DOUBLE, TotalImpuesto2 DOUBLE,
+  Irpf DOUBLE NOT NULL DEFAULT 0, Tipoiva DOUBLE, TipoIva2 DOUBLE, TipoIrpf DOUBLE, DocAsociado VARCHAR(40),
+  Seccion INT, UnidadEntrada VARCHAR(20), Empleado INT
+);
+CREATE TABLE IF NOT EXISTS LineasPres1 (
+  NumVenta INT, NumLinea INT, Cantidad DOUBLE, precio DOUBLE, Total DOUBLE, Estado BOOLEAN
+);
+CREATE TABLE IF NOT EXISTS LineasLC1 LIKE LineasPres1;
+CREATE TABLE IF NOT EXISTS Empleados (cod_Empleados INT, nombre VARCHAR(60), apellido1 VARCHAR(60), activo INT);
+CREATE TABLE IF NOT EXISTS Seccion (id_Seccion INT, Descripcion_seccion VARCHAR(60));
+
+-- Footer remarks of the listings (CrearListaObservaciones).
+CREATE TABLE IF NOT EXISTS configuracionticket (con_campo VARCHAR(60), con_texto TEXT);
+CREATE TABLE IF NOT EXISTS Empresa (EMP_OBSERVACIONES VARCHAR(255) NOT NULL DEFAULT '');

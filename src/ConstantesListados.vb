@@ -57,3 +57,56 @@ Friend Module pers360
         Return ""
     End Function
 End Module
+
+''' <summary>
+''' Hidden-string decoder of the delivery-note builder. The encoded table is not part of this
+''' project: every code gives an empty string.
+''' </summary>
+Friend Class Principal
+    Friend Class MenuPrincipal2
+        Friend Shared Function TraducirTexto(codigo As Integer) As String
+            Return ""
+        End Function
+    End Class
+End Class
+
+''' <summary>Tables of the delivery notes: history for budgets, live tables for sales.</summary>
+Friend Class Ficheros
+    Friend Class FicherosTablas
+        Public Const TablaVentas As String = "NotasEntrega"
+        Public Const TablaVentasLineas As String = "LineasNotasEntrega"
+        Public Const TablaVentasHistorico As String = "NotasEntregaHistorico"
+        Public Const TablaVentasLineasHistorico As String = "LineasNotasEntregaHistorico"
+    End Class
+End Class
+
+Friend Class ConstantesSistema
+    Public Const NACIONAL_SUFIJO As String = "ES"
+    Public Const CODIGO_SERVICIO_SISTEMA As String = "SERV"
+    Public Const IMPUESTO_IRPF As String = "IRPF"
+    Public Const Vacio As String = ""
+    Public Const CAMPO_IBAN As String = "iban"
+End Class
+
+Friend Class RecursosTextosImpresion
+    Public Const CLIENTE As String = "CLIENTE"
+    Public Const Temporada As String = "Temporada: "
+    Public Const Calibre As String = "Calibre: "
+    Public Const CabeceraAnticipoCliente As String = "ANTICIPO DE CLIENTE"
+    Public Const CabeceraFactura As String = "FACTURA"
+End Class
+
+Friend Class RealUsuYcontra
+    ''' <summary>Image file of the signed-in user's signature, under \imagenes.</summary>
+    Public Shared ValRealUsuYContra As String = ""
+End Class
+
+Friend Class ObjDtoCadena1
+    ''' <summary>A positive value restricts the work order to that management code.</summary>
+    Public Shared uniTiempo As Integer
+End Class
+
+Friend Class BDUtilidades
+    ''' <summary>Conditions printed on the work order.</summary>
+    Public Shared comentarioVenta As String = ""
+End Class

@@ -370,7 +370,7 @@ Partial Public Class GenerarListado
             reg.Numerico30 = BaseDtoNum
             listaResultadoRV.Add(reg)
         End While
-        PierListados()
+        CrearListaObservaciones()
         If Not esPresupuesto Then
             ' dlst(0) needs the first query to have returned at least one line. With none, this
             ' index throws before any order-line notes are built.

@@ -111,4 +111,62 @@ Partial Public Class GenerarListado
     Private Sub crearListadosTableroIdeograma()
         ObtenerObservacionesVenta()
     End Sub
+    ''' <summary>Overload of the labels in the voucher builder: a hidden-string decoder, empty here.</summary>
+    Private Function traducirTexto(documento As Integer, codigo As Integer) As String
+        Return ""
+    End Function
+
+    ''' <summary>Whether the document has a row in that table.</summary>
+    Private Function ExisteVenta(tabla As String, numero As Long) As Boolean
+        Return Indicador("SELECT COUNT(*) FROM " & tabla & " WHERE NumeroVenta = @p0", numero)
+    End Function
+
+    ''' <summary>The payment method of the document.</summary>
+    Private Function obtenerFormaPago(tabla As String, numero As Long) As String
+        Dim datos As DataTable = bdConexion.ConsultaBD_DataTable("SELECT FormaPago FROM " & tabla & " WHERE Numero = @p0", numero)
+        If datos.Rows.Count = 0 OrElse IsDBNull(datos.Rows(0)(0)) Then Return ""
+        Return datos.Rows(0)(0)
+    End Function
+
+    ''' <summary>Whether the document carries an IRPF withholding.</summary>
+    Private Function comprobarOperacionIRPF(tabla As String, numero As Long) As Boolean
+        Return Indicador("SELECT IRPF FROM " & tabla & " WHERE Numero = @p0", numero)
+    End Function
+
+    ''' <summary>Whether the document's prices include VAT.</summary>
+    Private Function ComprobarIvaIncluido(tabla As String, numero As Long) As Boolean
+        Return Indicador("SELECT IvaIncluido FROM " & tabla & " WHERE Numero = @p0", numero)
+    End Function
+
+    ''' <summary>Whether the customer of the delivery note gets the VAT broken down.</summary>
+    Private Function obtenerClienteDesgloseIVA(tabla As String, numVenta As Long) As Boolean
+        Return Indicador("SELECT desgloseIVA FROM " & tabla & " WHERE idVenta = @p0", numVenta)
+    End Function
+
+    ''' <summary>Whether the document number, as written, starts with a zero.</summary>
+    Private Function comprobarEmpezadoPorNumCero(prefijo As String, numero As Long) As Boolean
+        Return (prefijo & numero).Trim().StartsWith("0")
+    End Function
+
+    ''' <summary>The document's fingerprint: the SHA-256 of its number, in hexadecimal.</summary>
+    Private Function generarHuella(numero As Object) As String
+        Using sha As System.Security.Cryptography.SHA256 = System.Security.Cryptography.SHA256.Create()
+            Dim hash As Byte() = sha.ComputeHash(System.Text.Encoding.UTF8.GetBytes(CStr(numero)))
+            Return BitConverter.ToString(hash).Replace("-", "")
+        End Using
+    End Function
+
+    ''' <summary>Adds each product of the voucher's sale to the remarks: units and article.</summary>
+    Private Sub agregarProductosLote()
+        Dim datos As DataTable = bdConexion.ConsultaBD_DataTable("SELECT Cantidad, CodigoArticulo FROM " &
+            ClaseGeneral.tablas.LineasVentas & " WHERE Venta = @p0", NumeroVentaImprimir)
+        For Each fila As DataRow In datos.Rows
+            listaObservaciones.Add(New DatosListados With {.Texto1 = fila("Cantidad") & " x " & fila("CodigoArticulo")})
+        Next
+    End Sub
+
+    ''' <summary>Creates the translations table that the labels are written to, when it is missing.</summary>
+    Private Sub VerificarCambiosEsquemaTablas()
+        bdConexion.GrabacionBD("CREATE TABLE IF NOT EXISTS tbTraducciones (IdTraduccion INT PRIMARY KEY, Original VARCHAR(255), Traduccion VARCHAR(255))")
+    End Sub
 End Class

@@ -4,7 +4,7 @@
 ''' two decimals.
 ''' </summary>
 Partial Public Class GenerarListado
-    Dim DatosConexion, miconexion, coneccionParts, clienteFactura, documentoCliente, gestorBD As ConexionBD.ConexionBD
+    Dim DatosConexion, miconexion, coneccionParts, clienteFactura, documentoCliente, gestorBD, CDClienteVenta, gDocumento, datosCliente As ConexionBD.ConexionBD
 
     Const NOMBRETABLA_LINEASTICKET As String = "LineasTicket"
     Const NOMBRETABLA_CABECERACAJA As String = "CabeceraCaja"
@@ -186,4 +186,99 @@ Partial Public Class GenerarListado
     Dim VentaFacturaReducida As Boolean
     Dim VentasEnEfectivo As Double
     Dim webEmpresa As String = ""
+    Friend codpadreSeccion As Integer = -1
+    Friend numIndiceOT As Long = -1
+    Friend codseccion As Integer = -1
+    Friend numvale As Long
+    Friend descuento As Double
+    Friend fechahasta As String = ""
+    Friend minproximacompra As Double
+
+    ''' <summary>The voucher's valid-until date, given by the launcher.</summary>
+    ReadOnly Property mensajeAbonarAntes As String
+        Get
+            Return fechahasta
+        End Get
+    End Property
+
+    ''' <summary>The sale the voucher was issued with.</summary>
+    ReadOnly Property iNumAlbaran As Long
+        Get
+            Return NumeroVentaImprimir
+        End Get
+    End Property
+
+    Const CONST_LITERAL_CABECERA_DATOSENVIO As String = "SELECT formaPago, iban, swift, web, banco, telefono, email, fax, modoPago FROM DatosEnvioVenta WHERE idVenta = "
+    Const CONST_LITERAL_FIN_DATOSENVIO As String = " ORDER BY idVenta"
+    Dim decDIVISA As Integer = 2
+    Dim decimalesImportes As Integer = 2
+    Dim anyo As Object
+    Dim BreakAgrupacion As Boolean
+    Dim fechaMaxAbonar As Integer
+    Dim textoCabeceraNotaEntrega As String = ""
+    Dim tipoComprobanteImprimir As String = ""
+    Dim ActivarCuentaFiscal As Boolean
+    Dim ActivarYearListados As Boolean
+    Dim idClienteDesgloseIVA As Boolean
+    Dim IvaIncluido As Boolean
+    Dim mostrarAnioEnNumero As Boolean
+    Dim mostrarAnyoFecha As Boolean
+    Dim operacionConIRPF As Boolean
+    Dim usarDatosFormaPagoEnvio As Boolean
+    Dim altoLogo As Double
+    Dim anchoLogo As Double
+    Dim BaseDtoNum As Double
+    Dim NumeroCopiasImprimirAlternativaGlobal As Double
+    Dim NumeroCopiasImprimirGlobal As Double
+    Dim totalIVA As Double
+    Dim totalRecargo As Double
+    Dim Apellido1Aux As String = ""
+    Dim Apellido2Aux As String = ""
+    Dim codigoClienteNombreFiscal As String = ""
+    Dim codigoPostalCliente As String = ""
+    Dim coloresInforme As String = ""
+    Dim direccion2Cliente As String = ""
+    Dim Direccion_Empresa As String = ""
+    Dim direccionCliente As String = ""
+    Dim DNIAux As String = ""
+    Dim empresaCIF As String = ""
+    Dim empresaCodigoPostal As String = ""
+    Dim empresaDireccion As String = ""
+    Dim empresaNombre As String = ""
+    Dim empresaPoblacion As String = ""
+    Dim fechaVencimientoImprimir As String = ""
+    Dim FileSegNew As String = ""
+    Dim idiomaAEmpresa As String = ""
+    Dim imagen As String = ""
+    Dim logoInformeUsar As String = ""
+    Dim LogoPersonalizado As String = ""
+    Dim NIF_CIF_VAT_Empresa As String = ""
+    Dim nifCliente As String = ""
+    Dim NombreAux As String = ""
+    Dim NomImgFirma As String = ""
+    Dim NomImgFoto As String = ""
+    Dim NSSSAux As String = ""
+    Dim NumFAMILIAux As String = ""
+    Dim observacionesPie As String = ""
+    Dim paisCliente As String = ""
+    Dim Poblacion_Empresa As String = ""
+    Dim poblacionCliente As String = ""
+    Dim PrefactAux As String = ""
+    Dim Provincia_Empresa As String = ""
+    Dim provinciaCliente As String = ""
+    Dim serieVenta As String = ""
+    Dim TelefonoVentas_Empresa As String = ""
+    Dim textoAdicional As String = ""
+    Dim TextoAdicional1 As String = ""
+    Dim TextoAdicional2 As String = ""
+    Dim TextoAdicional3 As String = ""
+    Dim TextoCondiciones As String = ""
+    Dim TextoLegal As String = ""
+    Dim TextoMarcaAgua As String = ""
+    Dim TextoNIF_CIF_VAT As String = ""
+    Dim textoPie As String = ""
+    Dim TextoPieListado As String = ""
+    Dim textoRegistro As String = ""
+    Dim TituloInforme As String = ""
+    Dim TSSAux As String = ""
 End Class

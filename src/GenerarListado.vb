@@ -63,7 +63,7 @@ Partial Public Class GenerarListado
     Dim RutaCartaPorteWhatsapp As String
     Dim RutaDocFacturaPdfWhatsapp As String
     Dim RutaDocDevolPdfWhatsapp As String
-    Dim TelefonoCliente As String
+    Dim TelefonoCliente As String = ""
     Dim KmsPortes As String
     Dim ImporteKmsPortes As String
     Public TicketbaiActivado As Boolean = False
@@ -79,6 +79,7 @@ Partial Public Class GenerarListado
         bdConexion = _bd
         bd = _bd : cn = _bd : conexion = _bd : con = _bd : c8c325b12392febcfa2a4701dd2b933cf = _bd
         DatosConexion = _bd : miconexion = _bd : coneccionParts = _bd : clienteFactura = _bd : documentoCliente = _bd : gestorBD = _bd
+        CDClienteVenta = _bd : gDocumento = _bd : datosCliente = _bd
         ' Either text anywhere in the lower-cased connection string turns on the recogida mode.
         ' That mode skips the data-protection and Ticketbai checks below, so the notice stays off
         ' and TicketbaiActivado stays False.
