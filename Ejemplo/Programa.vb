@@ -14,7 +14,10 @@ Module Programa
         "distribucion <PR|PD> <numero> [tamaño] [archivo.pdf] [codPadre] [indiceOT]",
         "notaentrega <NE|AV|AB|A5H||AE> <numero> [tamaño] [archivo.pdf]",
         "talleres PR <numero> [tamaño] [archivo.pdf] [seccion]",
-        "vale <numero> <numvale> <descuento> <fechaHasta> <minProximaCompra> [tamaño] [archivo.pdf]"}
+        "vale <numero> <numvale> <descuento> <fechaHasta> <minProximaCompra> [tamaño] [archivo.pdf]",
+        "cajon <impresora> <secuencia> <puerto>",
+        "cajonserie <puerto> <comando>",
+        "configurapapel <impresora>"}
 
     Sub Main(args As String())
         If args.Length = 0 Then
@@ -61,6 +64,12 @@ Module Programa
                 Dim m As New MostrarReportTalleres(bd, a(1), CLng(a(2)), a(4), a(3), CInt(Val(IIf(a(5) = "", -1, a(5)))))
             Case "vale"
                 Dim m As New MostrarReportValeDescuento(bd, "", CLng(a(1)), CLng(a(2)), Val(a(3)), a(4), Val(a(5)), a(7), a(6))
+            Case "cajon"
+                Call New CajonMonedas().Abrir(a(1), a(2), a(3))
+            Case "cajonserie"
+                Call New CajonMonedas().AbrirSinImpresora(a(1), a(2))
+            Case "configurapapel"
+                Call New frmConfiguraPapel With {.impresora = a(1)}.Show()
             Case Else
                 Console.Error.WriteLine("Trabajo desconocido: " & args(0))
                 Return

@@ -291,3 +291,6 @@ CREATE TABLE IF NOT EXISTS Seccion (id_Seccion INT, Descripcion_seccion VARCHAR(
 -- Footer remarks of the listings (CrearListaObservaciones).
 CREATE TABLE IF NOT EXISTS configuracionticket (con_campo VARCHAR(60), con_texto TEXT);
 CREATE TABLE IF NOT EXISTS Empresa (EMP_OBSERVACIONES VARCHAR(255) NOT NULL DEFAULT '');
+
+-- Ticket design (Imprimir, frm_DiseñoTicket): one row per ticket line.
+CREATE TABLE IF NOT EXISTS tbDiseñoTicket (NumLinea INT, CamposTickets VARCHAR(255));
