@@ -42,12 +42,14 @@ Public Class ConexionBD
     End Sub
 
     ''' <summary>
-    ''' campos holds either the whole statement, or "(columns) values (...)" with valores empty, or
-    ''' the column list with the values in valores.
+    ''' campos holds either the whole statement, or "(columns) values (...)" or ", column = value"
+    ''' assignments with valores empty, or the column list with the values in valores.
     ''' </summary>
     Public Sub Insert_BD_Local(tabla As String, campos As String, valores As String)
         If campos.TrimStart().StartsWith("insert", StringComparison.OrdinalIgnoreCase) Then
             Ejecutar(campos)
+        ElseIf campos.TrimStart().StartsWith(",") Then
+            Ejecutar("INSERT INTO " & tabla & " SET " & campos.TrimStart().Substring(1))
         ElseIf valores = "" Then
             Ejecutar("INSERT INTO " & tabla & " " & campos)
         Else
@@ -55,9 +57,9 @@ Public Class ConexionBD
         End If
     End Sub
 
-    ''' <summary>Returns the number of rows updated.</summary>
+    ''' <summary>Returns the number of rows updated; a leading comma of the assignments is dropped.</summary>
     Public Function Update_BD_Local(tabla As String, asignaciones As String, condicion As String) As Integer
-        Return Ejecutar("UPDATE " & tabla & " SET " & asignaciones & Donde(condicion))
+        Return Ejecutar("UPDATE " & tabla & " SET " & asignaciones.TrimStart().TrimStart(","c) & Donde(condicion))
     End Function
 
     Public Sub Delete_BD_Local(tabla As String, condicion As String)

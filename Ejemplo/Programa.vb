@@ -17,7 +17,10 @@ Module Programa
         "vale <numero> <numvale> <descuento> <fechaHasta> <minProximaCompra> [tamaño] [archivo.pdf]",
         "cajon <impresora> <secuencia> <puerto>",
         "cajonserie <puerto> <comando>",
-        "configurapapel <impresora>"}
+        "configurapapel <impresora>",
+        "impresoras [disco proc]",
+        "altaimpresoras [disco proc]",
+        "avisoimpresora [disco proc]"}
 
     Sub Main(args As String())
         If args.Length = 0 Then
@@ -70,6 +73,12 @@ Module Programa
                 Call New CajonMonedas().AbrirSinImpresora(a(1), a(2))
             Case "configurapapel"
                 Call New frmConfiguraPapel With {.impresora = a(1)}.Show()
+            Case "impresoras"
+                frm_Impresoras.Instance(bd, a(1), a(2)).ShowDialog()
+            Case "altaimpresoras"
+                frmAltaImpresoras.Instance(bd, a(1), a(2)).ShowDialog()
+            Case "avisoimpresora"
+                frmAvisoImpresora.Instance(bd, New Utilidades.Utilidades1(bd.conexion, a(1), a(2), "", Application.StartupPath)).ShowDialog()
             Case Else
                 Console.Error.WriteLine("Trabajo desconocido: " & args(0))
                 Return

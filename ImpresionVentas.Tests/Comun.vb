@@ -25,3 +25,25 @@ Module Comun
         Return f
     End Function
 End Module
+
+Module Dialogos
+    ''' <summary>
+    ''' Once a form of type T opens (a modal dialog), runs accion on it; the timer ticks inside the
+    ''' dialog's own message loop.
+    ''' </summary>
+    Sub AlAbrir(Of T As Form)(accion As Action(Of T))
+        Dim reloj As New Timer With {.Interval = 200}
+        AddHandler reloj.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                   If f IsNot Nothing Then
+                                       reloj.Stop()
+                                       accion(f)
+                                   End If
+                               End Sub
+        reloj.Start()
+    End Sub
+
+    Sub Pulsar(f As Form, boton As String)
+        CType(f.Controls.Find(boton, True)(0), Button).PerformClick()
+    End Sub
+End Module

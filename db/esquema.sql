@@ -294,3 +294,19 @@ CREATE TABLE IF NOT EXISTS Empresa (EMP_OBSERVACIONES VARCHAR(255) NOT NULL DEFA
 
 -- Ticket design (Imprimir, frm_DiseñoTicket): one row per ticket line.
 CREATE TABLE IF NOT EXISTS tbDiseñoTicket (NumLinea INT, CamposTickets VARCHAR(255));
+
+-- Printer setup (frm_Impresoras, frmAltaImpresoras) and the screen theme (Redimensionar.Colorear).
+CREATE TABLE IF NOT EXISTS config_TPV_pcs (
+  disco VARCHAR(100), Terminal VARCHAR(40), idProceso VARCHAR(20), actualizado INT NOT NULL DEFAULT 0
+);
+CREATE TABLE IF NOT EXISTS Impresoras (
+  NombreImpresora VARCHAR(100), terminal VARCHAR(40), sTipoImpresora VARCHAR(20), iTipoImpresora INT,
+  iModeloImpresora INT, sTipoLetra VARCHAR(20), fechaUltAct DATETIME
+);
+CREATE OR REPLACE VIEW config_TPV_impresoras AS
+  SELECT NombreImpresora, iModeloImpresora, iTipoImpresora, sTipoLetra, sTipoImpresora, terminal FROM Impresoras;
+CREATE TABLE IF NOT EXISTS config_TPV_restaurantes (Bandera VARCHAR(100), cliente INT, tienda INT);
+CREATE TABLE IF NOT EXISTS ColoresPantalla (
+  disco VARCHAR(100), proc VARCHAR(100), Fondo INT, Barras INT, Foco INT, Letra INT, Nieto INT,
+  TextBox INT, Zoom2 INT
+);

@@ -110,3 +110,14 @@ Friend Class BDUtilidades
     ''' <summary>Conditions printed on the work order.</summary>
     Public Shared comentarioVenta As String = ""
 End Class
+
+''' <summary>
+''' The installation's defaults: the configuration and company that the forms opened without a
+''' host use, the key of its settings, and the local database file that marks a single-shop setup.
+''' </summary>
+Friend Class StringsConfig
+    Public Const CONFIG As String = "@SistemaGestion"
+    Public Const empresas As String = "@IDProcesoRep"
+    Public Const registry As String = "LlaveUtilSQL"
+    Public Const RUTAFICHERO As String = "\tpv_impresionv3.mdb"
+End Class

@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports System.Drawing.Text
 Public Class frmSelTipoImpresora
 
-    Dim cn, conn As OleDbConnection
+    Dim cn, conn As System.Data.Common.DbConnection
     Dim Redimensionador As Redimensionar.Redimensionar
     Dim coloreador As Redimensionar.Colorear
     Dim disco_s As String
