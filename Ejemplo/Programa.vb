@@ -20,7 +20,10 @@ Module Programa
         "configurapapel <impresora>",
         "impresoras [disco proc]",
         "altaimpresoras [disco proc]",
-        "avisoimpresora [disco proc]"}
+        "avisoimpresora [disco proc]",
+        "seldisticket [disco proc]",
+        "disticket [disco proc]",
+        "disenoticket [disco proc]"}
 
     Sub Main(args As String())
         If args.Length = 0 Then
@@ -32,6 +35,7 @@ Module Programa
         Do While a.Count < 8
             a.Add("")
         Loop
+        Dim ut As New Utilidades.Utilidades1(bd.conexion, a(1), a(2), "", Application.StartupPath)
         Select Case args(0).ToLower()
             Case "descuento"
                 Dim m As New MostrarDescuento(bd, a(1), Date.Parse(a(2), Globalization.CultureInfo.InvariantCulture), CInt(a(3)))
@@ -78,7 +82,13 @@ Module Programa
             Case "altaimpresoras"
                 frmAltaImpresoras.Instance(bd, a(1), a(2)).ShowDialog()
             Case "avisoimpresora"
-                frmAvisoImpresora.Instance(bd, New Utilidades.Utilidades1(bd.conexion, a(1), a(2), "", Application.StartupPath)).ShowDialog()
+                frmAvisoImpresora.Instance(bd, ut).ShowDialog()
+            Case "seldisticket"
+                frmSelDisTicket.Instance(bd, ut).Show()
+            Case "disticket"
+                frm_DisTicketOnOff.Instance(bd, ut).Show()
+            Case "disenoticket"
+                frm_DiseñoTicket.Instance(bd, ut).Show()
             Case Else
                 Console.Error.WriteLine("Trabajo desconocido: " & args(0))
                 Return

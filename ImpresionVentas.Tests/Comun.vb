@@ -43,6 +43,27 @@ Module Dialogos
         reloj.Start()
     End Sub
 
+    ''' <summary>Accepts the next message box that opens.</summary>
+    Sub AceptarMensaje()
+        Dim reloj As New Timer With {.Interval = 200}
+        AddHandler reloj.Tick, Sub()
+                                   Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name.Contains("MessageBox"))
+                                   If f IsNot Nothing Then
+                                       reloj.Stop()
+                                       f.Close()
+                                   End If
+                               End Sub
+        reloj.Start()
+    End Sub
+
+    Function Control(Of T As Windows.Forms.Control)(f As Form, nombre As String) As T
+        Return CType(f.Controls.Find(nombre, True)(0), T)
+    End Function
+
+    Sub Invocar(f As Object, metodo As String, ParamArray argumentos As Object())
+        f.GetType().GetMethod(metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, argumentos)
+    End Sub
+
     Sub Pulsar(f As Form, boton As String)
         CType(f.Controls.Find(boton, True)(0), Button).PerformClick()
     End Sub

@@ -17,7 +17,7 @@ Public Class ImpresionTests
     End Function
 
     ''' <summary>The text that a PostScript job puts on paper.</summary>
-    Private Shared Function TextoImpreso(trabajo As Action) As String
+    Friend Shared Function TextoImpreso(trabajo As Action) As String
         Impreso(trabajo, 100)
         Dim gs As New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=txtwrite -sOutputFile=- """ & Cola & """")
         gs.UseShellExecute = False

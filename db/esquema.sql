@@ -289,8 +289,15 @@ CREATE TABLE IF NOT EXISTS Empleados (cod_Empleados INT, nombre VARCHAR(60), ape
 CREATE TABLE IF NOT EXISTS Seccion (id_Seccion INT, Descripcion_seccion VARCHAR(60));
 
 -- Footer remarks of the listings (CrearListaObservaciones).
-CREATE TABLE IF NOT EXISTS configuracionticket (con_campo VARCHAR(60), con_texto TEXT);
-CREATE TABLE IF NOT EXISTS Empresa (EMP_OBSERVACIONES VARCHAR(255) NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS configuracionticket (
+  con_campo VARCHAR(60), con_texto TEXT, id VARCHAR(40), campoAux1 VARCHAR(100)
+);
+-- The company: its remarks, and the header fields of the ticket designer (named as its boxes).
+CREATE TABLE IF NOT EXISTS Empresa (
+  EMP_OBSERVACIONES VARCHAR(255) NOT NULL DEFAULT '', ct_datos_0 VARCHAR(100), ct_datos_1 VARCHAR(40),
+  ct_datos_3 VARCHAR(150), ct_datos_4 VARCHAR(60), ct_datos_5 VARCHAR(60), ct_datos_6 VARCHAR(40),
+  ct_datos_7 VARCHAR(100)
+);
 
 -- Ticket design (Imprimir, frm_DiseñoTicket): one row per ticket line.
 CREATE TABLE IF NOT EXISTS tbDiseñoTicket (NumLinea INT, CamposTickets VARCHAR(255));
@@ -301,7 +308,7 @@ CREATE TABLE IF NOT EXISTS config_TPV_pcs (
 );
 CREATE TABLE IF NOT EXISTS Impresoras (
   NombreImpresora VARCHAR(100), terminal VARCHAR(40), sTipoImpresora VARCHAR(20), iTipoImpresora INT,
-  iModeloImpresora INT, sTipoLetra VARCHAR(20), fechaUltAct DATETIME
+  iModeloImpresora INT, sTipoLetra VARCHAR(20), fechaUltAct DATETIME, NumCaracteres INT
 );
 CREATE OR REPLACE VIEW config_TPV_impresoras AS
   SELECT NombreImpresora, iModeloImpresora, iTipoImpresora, sTipoLetra, sTipoImpresora, terminal FROM Impresoras;
@@ -310,3 +317,57 @@ CREATE TABLE IF NOT EXISTS ColoresPantalla (
   disco VARCHAR(100), proc VARCHAR(100), Fondo INT, Barras INT, Foco INT, Letra INT, Nieto INT,
   TextBox INT, Zoom2 INT
 );
+
+-- Ticket designers (frm_DiseñoTicket, frm_DisTicketOnOff, frmProteccionDatos).
+CREATE TABLE IF NOT EXISTS Impresora (
+  Impresora VARCHAR(100), NumLineasMaxTicket INT, Caracteres INT, Tamano VARCHAR(20),
+  Logotipo VARCHAR(100), LogotipoTicket VARCHAR(100), CodBarras VARCHAR(1) NOT NULL DEFAULT 'N'
+);
+CREATE TABLE IF NOT EXISTS LineasImpresora (id INT, Linea VARCHAR(255));
+CREATE TABLE IF NOT EXISTS tbNumLineas (NumLineas INT);
+CREATE TABLE IF NOT EXISTS serverconfig (EmpresaCabecera VARCHAR(100));
+CREATE TABLE IF NOT EXISTS Empresas (
+  NombreEmpresa VARCHAR(100), DireccionEmpresa VARCHAR(150), PoblacionEmpresa VARCHAR(60),
+  ProvinciaEmpresa VARCHAR(60), CifEmpresa VARCHAR(20), WebEmpresa VARCHAR(100), TelefonoEmpresa VARCHAR(20),
+  EmailEmpresa VARCHAR(100), Desglose BOOLEAN, MostrarSubTotal BOOLEAN, CodigoBarras_Descripcion BOOLEAN,
+  VariasLineasDesc BOOLEAN, Comentario_Empleado VARCHAR(100), Comentario_Empleado_Textos VARCHAR(100),
+  Comentario_Cliente VARCHAR(100), Comentario_DNI VARCHAR(100), Comentario_Direccion VARCHAR(100),
+  Comentario_Poblacion VARCHAR(100), MostrarPUnit BOOLEAN, Imprimir_Cantidad_Literal BOOLEAN,
+  Forma_Pago VARCHAR(100), Impuestos_Incluidos VARCHAR(100), Despedida VARCHAR(100),
+  Comentario_Fin_Factura VARCHAR(255), Uds VARCHAR(20), Concepto VARCHAR(40), P_Unit VARCHAR(20),
+  Importe VARCHAR(20), Importe_Final_Col VARCHAR(20), Entregado VARCHAR(20), Cambio VARCHAR(20),
+  Nombre_Impuesto VARCHAR(20), Base_Imponible VARCHAR(20), Cuota VARCHAR(20),
+  NumeroLineas INT NOT NULL DEFAULT 0, DatosEmpresa_Online BOOLEAN
+);
+CREATE TABLE IF NOT EXISTS ComentariosExtra (Comentario VARCHAR(255));
+CREATE TABLE IF NOT EXISTS Protecciones (Nombre_BandaMagnetica VARCHAR(60), Activo BOOLEAN);
+CREATE TABLE IF NOT EXISTS datosCalculosVarios (campo VARCHAR(60), importe DOUBLE);
+CREATE TABLE IF NOT EXISTS tablaempresa (CodigoQR VARCHAR(255));
+CREATE TABLE IF NOT EXISTS VALES (FECHA DATETIME);
+CREATE TABLE IF NOT EXISTS ConfigDisTicket (CODIGO INT AUTO_INCREMENT PRIMARY KEY, Nota1 VARCHAR(255) DEFAULT '');
+CREATE TABLE IF NOT EXISTS ConfiguracionPV (Clave VARCHAR(40), Valor VARCHAR(255));
+CREATE TABLE IF NOT EXISTS ConfiguracionLocal (NumDecimales INT);
+CREATE TABLE IF NOT EXISTS LogoPV (Imagen VARCHAR(255));
+CREATE TABLE IF NOT EXISTS LogoPVParametros (Imagen INT, Alto INT, Posicion INT);
+-- Each "Guardar Diseño" adds a row; UltimoDisenoPV gives the header lines of the latest one.
+CREATE TABLE IF NOT EXISTS ParametrosPV (
+  Linea1 VARCHAR(255), Linea2 VARCHAR(255), Linea3 VARCHAR(255), Linea4 VARCHAR(255),
+  Linea5 VARCHAR(255), Linea6 VARCHAR(255), Linea7 VARCHAR(255), Linea8 VARCHAR(255),
+  NombreTicket VARCHAR(100), NombreEmpleado VARCHAR(100), NombreCliente VARCHAR(100), DNI VARCHAR(100),
+  Telefono VARCHAR(100), DireccionEnvio VARCHAR(100), VerPrecioUnitario BOOLEAN, VerTotalEnLetras BOOLEAN,
+  FormaPago VARCHAR(100), ImpuestosIncluidos VARCHAR(100), Gracias VARCHAR(100), ComentarioFinal VARCHAR(255),
+  Uds VARCHAR(20), Descripcion VARCHAR(40), PUnit VARCHAR(20), Total VARCHAR(20), TotalFinal VARCHAR(20),
+  Entrega VARCHAR(20), Cambio VARCHAR(20), NombreImpuesto VARCHAR(20), Base VARCHAR(20), Cuota VARCHAR(20),
+  NumeroLineas VARCHAR(10), Negrita BOOLEAN, VerDesglose BOOLEAN, VerSubTotal BOOLEAN,
+  VerCodigoBarrasDescripcion BOOLEAN, VerVariasLineasDescripcion BOOLEAN, Poblacion VARCHAR(100),
+  Id INT AUTO_INCREMENT PRIMARY KEY
+);
+CREATE OR REPLACE VIEW UltimoDisenoPV AS
+  SELECT 0 AS NumLinea, Linea1 AS CamposTickets FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV)
+  UNION ALL SELECT 1, Linea2 FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV)
+  UNION ALL SELECT 2, Linea3 FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV)
+  UNION ALL SELECT 3, Linea4 FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV)
+  UNION ALL SELECT 4, Linea5 FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV)
+  UNION ALL SELECT 5, Linea6 FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV)
+  UNION ALL SELECT 6, Linea7 FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV)
+  UNION ALL SELECT 7, Linea8 FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV);

@@ -10,7 +10,7 @@ Partial Public Class frm_DisTicketOnOff
     'Variables propias
     Private bd As ConexionBD.ConexionBD
     Private ut As Utilidades.Utilidades1
-    Private conxBaseDatos As OleDbConnection
+    Private conxBaseDatos As System.Data.Common.DbConnection
     Private disco As String
     Private proceso As String
     Private disco_proc As String
@@ -90,6 +90,8 @@ Partial Public Class frm_DisTicketOnOff
     End Function
 
     Sub lanzarPrincipal()
+        InitializeComponent()
+        objConexionBD = bd : CONTA = bd : cn = bd : Util = ut
 
         '------------------------------------------------------------------------
         '--Obtiene la tabla de valores de is_ralsarex 

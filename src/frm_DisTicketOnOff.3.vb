@@ -27,12 +27,13 @@ Partial Public Class frm_DisTicketOnOff
         ' do not append header lines.
         bIniciando = True
         objImprimir = New Imprimir(objConexionBD, intIDTienda)
+        Ticket = objImprimir : c_imp = objImprimir
         ' The layout database sits in the same folder as the connected database, e.g.
         ' C:\Datos\tpv.mdb gives C:\Datos\Tabla_ConfigDisTicket.mdb.
         strPathDataBase = objConexionBD.conexion.DataSource.Replace(Path.GetFileName(objConexionBD.conexion.DataSource), "") & "Tabla_ConfigDisTicket.mdb"
         Consulta_TablaConfigDisTicket_DisEnLinea_Nota1()
         CargarComponentes()
-        CargarListaCabecera()
+        Cargar_tickets()
         bIniciando = False
     End Sub
 
@@ -295,7 +296,7 @@ Partial Public Class frm_DisTicketOnOff
 
     'Crea la tabla de diseño del ticket con la columna Nota1 si no existe
     Private Sub Consulta_TablaConfigDisTicket_DisEnLinea_Nota1()
-        Dim objCon As OleDb.OleDbConnection = objConexionBD.conexion
+        Dim objCon As System.Data.Common.DbConnection = objConexionBD.conexion
         Dim dtbl As DataTable = Nothing
         Dim ds As New DataSet
 
@@ -303,8 +304,7 @@ Partial Public Class frm_DisTicketOnOff
 
         On Error Resume Next
         ' The "TABLE" restriction lists only user tables, leaving out system tables and views.
-        dtbl = objCon.GetOleDbSchemaTable(OleDb.OleDbSchemaGuid.Tables, _
-                                        New Object() {Nothing, Nothing, Nothing, "TABLE"})
+        dtbl = objCon.GetSchema("Tables")
 
         bResult = False
         Dim i As Integer = 0

@@ -59,7 +59,7 @@ Partial Public Class frm_DisTicketOnOff
             ' nothing changes.
             If btnOnOffPUnitario.Valor = True Then
                 btnOnOffPUnitario.Valor = False
-                btn_OnOffPUnitario()
+                btnOnOffPUnitario_CambiaValor()
             End If
         End If
 

@@ -253,8 +253,8 @@ Partial Public Class frm_DisTicketOnOff
 
     Private Sub guardarConfiguracion()
         Dim tb As Data.DataTable
-        Dim da As OleDbDataAdapter
-        Dim cb As OleDbCommandBuilder
+        Dim da As System.Data.Common.DbDataAdapter
+        Dim cb As System.Data.Common.DbCommandBuilder
         Dim dr As Data.DataRow
         Dim j As Integer
 
@@ -262,8 +262,8 @@ Partial Public Class frm_DisTicketOnOff
 
         'Levantamos la tabla parametros del modulo "mLocalPV"
         tb = New Data.DataTable
-        da = New OleDbDataAdapter(SELECT_TODOS_PARAMETROS_PV, CONTA.conexion)
-        cb = New OleDbCommandBuilder(da)
+        da = System.Data.Common.DbProviderFactories.GetFactory(CONTA.conexion).CreateDataAdapter() : da.SelectCommand = CONTA.conexion.CreateCommand() : da.SelectCommand.CommandText = SELECT_TODOS_PARAMETROS_PV
+        cb = System.Data.Common.DbProviderFactories.GetFactory(CONTA.conexion).CreateCommandBuilder() : cb.DataAdapter = da
 
         da.InsertCommand = cb.GetInsertCommand(True)
         da.Fill(tb)

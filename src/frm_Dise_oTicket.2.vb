@@ -85,6 +85,8 @@ Partial Public Class frm_DiseñoTicket
 
         mColorear = New Redimensionar.Colorear(mBD.conexion, mUtilidades.disco_num, mUtilidades.proc)
         mColorear.ColorearFormulario(Me)
+        BD = mBD : conBD = mBD : conexion = mBD : objUtilidades = mUtilidades : objColorear = mColorear : tColor = mColorear
+        nombreImpresora = ImpresoraDeTickets()
 
         mColorLetra = mColorear.Obtenercolorletra
         ' Read after ColorearFormulario so the stored border colour is the themed one, not the

@@ -6,7 +6,6 @@ Partial Public Class frm_DiseñoTicket
     Dim tipo As String
     Dim numLineasMaxTicket As Integer
     Dim nombreImpresora, anchuraTicket As String
-    Shared Instance As frm_DiseñoTicket
     Dim BD As ConexionBD.ConexionBD
     Dim imprimir As Imprimir
     Dim linea1 As String
@@ -16,7 +15,7 @@ Partial Public Class frm_DiseñoTicket
     Private Sub cmd_Salir_Click(sender As Object, e As EventArgs) Handles cmd_Salir.Click, Button3.Click
         ' Clearing the shared instance before closing means the next request for this screen
         ' builds a new form instead of reusing a disposed one.
-        Instance = Nothing
+        mInstancia = Nothing
         Close()
     End Sub
 
@@ -26,6 +25,7 @@ Partial Public Class frm_DiseñoTicket
         ' This is built after PantallaInicial so it receives the numLineasMaxTicket value read
         ' from Impresora.
         imprimir = New Imprimir(BD, numLineasMaxTicket)
+        objImprimir = imprimir
     End Sub
 
 #Region "CARGAR DATOS"
@@ -111,14 +111,14 @@ Partial Public Class frm_DiseñoTicket
 
     Sub CargarDatosImpresora()
         Dim datosTiket As DataTableReader
-        datosTiket = BD.ConsultaBD_DataTableReader("SELECT Caracteres, Tamano, Logotipo, LogotipoTicket, CodBarras FROM Impresora WHERE Impresora = " & Replace(nombreImpresora, "'", "''") & ";")
+        datosTiket = BD.ConsultaBD_DataTableReader("SELECT Caracteres, Tamano, Logotipo, LogotipoTicket, CodBarras FROM Impresora WHERE Impresora = '" & Replace(nombreImpresora, "'", "''") & "';")
         If datosTiket.Read Then
             txtCaracteres.Text = IIf(IsDBNull(datosTiket.Item("Caracteres")), "Caracteres", datosTiket.Item("Caracteres"))
             anchuraTicket = IIf(IsDBNull(datosTiket.Item("Tamano")), "", datosTiket.Item("Tamano"))
             ' The character width of the ticket decides how many lines are offered.
-            LlenarLineasDisponibles(CInt(txtCaracteres.Text))
-            linea1 = IIf(IsDBNull(datosTiket.Item("Logotipo")), "", datosTiket.Item("Logotipo"))
-            linea2 = IIf(IsDBNull(datosTiket.Item("LogotipoTicket")), "", datosTiket.Item("LogotipoTicket"))
+            EstablecerLongitudMaxima(CInt(txtCaracteres.Text))
+            parametroImpresion1 = IIf(IsDBNull(datosTiket.Item("Logotipo")), "", datosTiket.Item("Logotipo"))
+            parametroImpresion2 = IIf(IsDBNull(datosTiket.Item("LogotipoTicket")), "", datosTiket.Item("LogotipoTicket"))
             ' A ticket size containing "caj" in any letter case hides the barcode option.
             If LCase(anchuraTicket).Contains("caj") Then
                 chkCodBarras.Visible = False

@@ -196,7 +196,7 @@ Partial Public Class frm_DiseñoTicket
         ' frDatosCabecera's colour is used as the unhighlighted colour for the three section
         ' panels.
         Dim backcolorOriginal As Color = frDatosCabecera.BackColor
-        CajaTextoDiseño = sender
+        CajaTextoDiseño = sender : txtSeleccionado = sender
         ' The parent's name decides which section is highlighted. Any other parent leaves the
         ' panels as they were.
         Select Case CajaTextoDiseño.Parent.Name

@@ -1,0 +1,10 @@
+Partial Public Class frmSelDisTicket
+
+    ''' <summary>
+    ''' Hidden-string decoder of this form. The encoded table is not part of this project: every
+    ''' code gives an empty string.
+    ''' </summary>
+    Private Function enc(codigo As Integer) As String
+        Return ""
+    End Function
+End Class
