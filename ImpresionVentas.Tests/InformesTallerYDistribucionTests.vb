@@ -39,7 +39,7 @@ Public Class InformesTallerYDistribucionTests
 
     <Fact>
     Sub Talleres_OrdenDeTrabajoConPieDeListados()
-        Sql("INSERT INTO Empresa VALUES ('Garantía de 3 meses')")
+        Sql("INSERT INTO Empresa (EMP_OBSERVACIONES) VALUES ('Garantía de 3 meses')")
         Dim m As New MostrarReportTalleres(Bd(), "PR", 800, "", "A4", 2)
         Dim f = TomarGrafico()
         Assert.Equal("ImpresionVentas.RepOrdenTrabajo_A4.rdlc", f.ReportViewer1.LocalReport.ReportEmbeddedResource)
