@@ -23,7 +23,10 @@ Module Programa
         "avisoimpresora [disco proc]",
         "seldisticket [disco proc]",
         "disticket [disco proc]",
-        "disenoticket [disco proc]"}
+        "disenoticket [disco proc]",
+        "confcajetin [disco proc]",
+        "ticketregalo <numVenta> [cerrada] [boleta]",
+        "pruebasabonos"}
 
     Sub Main(args As String())
         If args.Length = 0 Then
@@ -89,6 +92,13 @@ Module Programa
                 frm_DisTicketOnOff.Instance(bd, ut).Show()
             Case "disenoticket"
                 frm_DiseñoTicket.Instance(bd, ut).Show()
+            Case "confcajetin"
+                frm_ConfCajetin.Instance(bd, ut).Show()
+            Case "ticketregalo"
+                Dim f As New frmTicketRegalo(bd, New Utilidades.Utilidades1(bd.conexion, "", "", "", Application.StartupPath), New Size(800, 600), Point.Empty, CLng(a(1)), a(2) <> "", a(3) <> "")
+                f.ShowDialog()
+            Case "pruebasabonos"
+                Call New frmPruebasAbonos().Show()
             Case Else
                 Console.Error.WriteLine("Trabajo desconocido: " & args(0))
                 Return

@@ -5,7 +5,7 @@ Public Class ImpresionTests
     Private Shared ReadOnly Cola As String = Path.Combine(If(Environment.GetEnvironmentVariable("IMPRESORAS_DIR"), "/tmp/impresoras"), "TPV.prn")
 
     ''' <summary>Empties the queue's file, then returns what the next jobs append to it.</summary>
-    Private Shared Function Impreso(trabajo As Action, Optional bytes As Integer = 1) As Byte()
+    Friend Shared Function Impreso(trabajo As Action, Optional bytes As Integer = 1) As Byte()
         File.WriteAllBytes(Cola, New Byte() {})
         trabajo()
         Dim espera = Date.Now.AddSeconds(20)

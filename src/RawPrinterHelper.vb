@@ -11,8 +11,12 @@ Public Class RawPrinterHelper
         inicio.RedirectStandardInput = True
         Using lp As Process = Process.Start(inicio)
             Dim bytes As Byte() = System.Text.Encoding.GetEncoding(28591).GetBytes(text)
-            lp.StandardInput.BaseStream.Write(bytes, 0, bytes.Length)
-            lp.StandardInput.Close()
+            Try
+                lp.StandardInput.BaseStream.Write(bytes, 0, bytes.Length)
+                lp.StandardInput.Close()
+            Catch ex As System.IO.IOException
+                ' lp refused the printer and stopped reading: the job is not sent.
+            End Try
             lp.WaitForExit()
             Return lp.ExitCode = 0
         End Using

@@ -7,7 +7,7 @@ Imports Utilidades
 Public Class frmTicketRegalo
 
     Dim ut As Utilidades1
-    Dim con As OleDbConnection
+    Dim con As System.Data.Common.DbConnection
     Dim col As Colorear
     Dim re As Redimensionar.Redimensionar
     Dim cn As ConexionBD.ConexionBD
@@ -72,6 +72,7 @@ Public Class frmTicketRegalo
     Sub lanzarPrincipal()
 
         InitializeComponent()
+        con = cn.conexion
 
         ColorNormalTab = Drawing.Color.Black
         Dim col As Colorear = New Colorear(cn.conexion, ut.disco_num, ut.proc)

@@ -51,7 +51,7 @@ Partial Public Class frm_ConfCajetin
     End Sub
 
     Private Sub frm_ConfCajetin_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-		Me.MiUsuario = ObtenerTerminal()
+		Me.MiUsuario = ObtenerTerminal() : IdTerminal = Me.MiUsuario
 
         Me.BackColor = ColorPrincipal.ObtenerColor_Barras
         Call PantallaInicial()
@@ -70,7 +70,7 @@ Partial Public Class frm_ConfCajetin
 		End If
 	End Function
     Public Sub PantallaInicial()
-        ConfigColores_Controles()
+        Colorear()
         BcBarras()
         ConfigControles_Ayuda()
         BcAyudas()

@@ -45,7 +45,7 @@ Partial Public Class frm_ConfCajetin
     End Property
 
     Public Sub lanzarPrincipal()
-        Main()
+        InitializeComponent()
         ' Read before ColorearFormulario runs, so it keeps the panel colour left by Main; the
         ' company branches below overwrite it.
         ColorFondoInicio = Panel1.BackColor
@@ -70,6 +70,7 @@ Partial Public Class frm_ConfCajetin
         ' Scales from the current size to the primary screen's working area, which excludes the
         ' taskbar.
         re.CambiarTamaño(Me, Me.Width, Me.Height, Screen.PrimaryScreen.WorkingArea.Width, Screen.PrimaryScreen.WorkingArea.Height)
+        ColorPrincipal = clrz : ObjetoConexion = bd : oConexionBD = bd : c = bd : sTerminal = DiscoSistema : FondoActivo = ColorSeleccion : FondoPasivo = ColorFondo
 
     End Sub
 
