@@ -37,7 +37,7 @@ Public Class CajonYRegaloTests
     End Sub
 
     <Fact>
-    Sub ConfCajetin_SinFilaAvisaYSinImpresoraGuardaElPuerto()
+    Sub ConfCajetin_SinFilaAvisaYSinImpresoraEscribeYGuarda()
         Dim f As New frm_ConfCajetin(Bd(), ut)
         f.Show()
         Control(Of RadioButton)(f, "opt_USB").Checked = True
@@ -47,10 +47,9 @@ Public Class CajonYRegaloTests
 
         Sql("INSERT INTO Cajetin VALUES (1, 'USB', '', 'TPV')")
         Control(Of RadioButton)(f, "opt_CajonSinImp").Checked = True
-        Control(Of TextBox)(f, "txtPuerto").Text = Path.Combine(Path.GetTempPath(), "sin-puerto")
+        Control(Of TextBox)(f, "txtPuerto").Text = ImpresionTests.PuertoSerie
         Control(Of TextBox)(f, "txtComando").Text = "7"
-        AceptarMensaje()
-        Pulsar(f, "Button12")
+        Assert.Equal(New Byte() {7}, ImpresionTests.LeidoDelPuerto(Sub() Pulsar(f, "Button12")))
         Assert.Equal("7", Cajetin()("Comando"))
         f.Close()
     End Sub

@@ -55,6 +55,31 @@ Public Class ImpresionTests
         Assert.Equal(bytes, Impreso(Sub() Call New CajonMonedas().Abrir("TPV", secuencia, "USB"), 5))
     End Sub
 
+    ''' <summary>The serial stand-in's port, and the bytes that the job writes to it.</summary>
+    Friend Shared ReadOnly PuertoSerie As String = Path.Combine(If(Environment.GetEnvironmentVariable("SERIE_DIR"), "/tmp/serie"), "cajon")
+
+    Friend Shared Function LeidoDelPuerto(trabajo As Action) As Byte()
+        Dim lector As New ProcessStartInfo("timeout", "5 head -c 1 " & PuertoSerie & "-lado")
+        lector.UseShellExecute = False
+        lector.RedirectStandardOutput = True
+        Using p = Process.Start(lector)
+            Threading.Thread.Sleep(300)
+            trabajo()
+            Dim leido As New MemoryStream
+            p.StandardOutput.BaseStream.CopyTo(leido)
+            p.WaitForExit()
+            Return leido.ToArray()
+        End Using
+    End Function
+
+    <Fact>
+    Sub Cajon_SinImpresoraEscribeElByteEnElPuertoSerie()
+        Assert.Equal(New Byte() {7}, LeidoDelPuerto(Sub() Call New CajonMonedas().AbrirSinImpresora(PuertoSerie, "7")))
+        ' A command that is not a byte shows the code's own message and writes nothing.
+        AceptarMensaje()
+        Assert.Empty(LeidoDelPuerto(Sub() Call New CajonMonedas().AbrirSinImpresora(PuertoSerie, "abrir")))
+    End Sub
+
     <Fact>
     Sub ConfiguraPapel_ListaPapelesImprimePruebaYCorta()
         Using f As New frmConfiguraPapel With {.impresora = "TPV"}
