@@ -21,8 +21,7 @@ Public Class ImpresorasTests
         Assert.True(f.Controls.Find("cmdEliminar", True)(0).Visible)
         ' Choosing a printer of the list shows Aceptar.
         lista.SelectedItem = "TPV"
-        GetType(frm_Impresoras).GetMethod("lb_Impresoras_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(f, {lista, EventArgs.Empty})
+        Invocar(f, "lb_Impresoras_Click", lista, EventArgs.Empty)
         Assert.Equal("TPV", f.Controls.Find("txtImpresora", True)(0).Text)
         Pulsar(f, "cmdAceptar")
         Assert.Equal(0, CInt(Bd().ConsultaBD_DataTable("SELECT actualizado FROM config_TPV_pcs").Rows(0)(0)))
@@ -55,8 +54,7 @@ Public Class ImpresorasTests
         Console.SetError(errores)
         AlAbrir(Of frmSelTipoImpresora)(Sub(d) Pulsar(d, "btnImpresionGeerica"))
         rejilla.CurrentCell = rejilla.Rows(0).Cells(1)
-        GetType(frmAltaImpresoras).GetMethod("grid_impresora_zona_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(f, {rejilla, New DataGridViewCellEventArgs(1, 0)})
+        Invocar(f, "grid_impresora_zona_CellClick", rejilla, New DataGridViewCellEventArgs(1, 0))
         Console.SetError(anterior)
         ' The form's SQL is hidden, so the statement that stores the chosen kind is just its value.
         Assert.Contains("| 2" & Environment.NewLine, errores.ToString())

@@ -12,11 +12,17 @@ Partial Public Class GenerarListado
         Return ""
     End Function
 
+    ''' <summary>The first column of the first row, or Nothing with no row or a null value.</summary>
+    Private Function PrimerValor(sql As String, ParamArray valores() As Object) As Object
+        Dim tabla As DataTable = bdConexion.ConsultaBD_DataTable(sql, valores)
+        If tabla.Rows.Count = 0 OrElse IsDBNull(tabla.Rows(0)(0)) Then Return Nothing
+        Return tabla.Rows(0)(0)
+    End Function
+
     ''' <summary>True when the first column of the first row holds a true or non-zero value.</summary>
     Private Function Indicador(sql As String, ParamArray valores() As Object) As Boolean
-        Dim tabla As DataTable = bdConexion.ConsultaBD_DataTable(sql, valores)
-        If tabla.Rows.Count = 0 OrElse IsDBNull(tabla.Rows(0)(0)) Then Return False
-        Return CDbl(tabla.Rows(0)(0)) <> 0
+        Dim valor As Object = PrimerValor(sql, valores)
+        Return valor IsNot Nothing AndAlso CDbl(valor) <> 0
     End Function
 
     ''' <summary>Whether the sale was issued as a reduced (simplified) invoice.</summary>
@@ -51,9 +57,7 @@ Partial Public Class GenerarListado
 
     ''' <summary>The company that issued the document.</summary>
     Private Function FuncionEmpresa(tabla As String, numero As Long) As String
-        Dim datos As DataTable = bdConexion.ConsultaBD_DataTable("SELECT Empresa FROM " & tabla & " WHERE Numero = @p0", numero)
-        If datos.Rows.Count = 0 OrElse IsDBNull(datos.Rows(0)(0)) Then Return ""
-        Return datos.Rows(0)(0)
+        Return If(PrimerValor("SELECT Empresa FROM " & tabla & " WHERE Numero = @p0", numero), "")
     End Function
 
     ''' <summary>Whether the document's customer is a company.</summary>
@@ -123,9 +127,7 @@ Partial Public Class GenerarListado
 
     ''' <summary>The payment method of the document.</summary>
     Private Function obtenerFormaPago(tabla As String, numero As Long) As String
-        Dim datos As DataTable = bdConexion.ConsultaBD_DataTable("SELECT FormaPago FROM " & tabla & " WHERE Numero = @p0", numero)
-        If datos.Rows.Count = 0 OrElse IsDBNull(datos.Rows(0)(0)) Then Return ""
-        Return datos.Rows(0)(0)
+        Return If(PrimerValor("SELECT FormaPago FROM " & tabla & " WHERE Numero = @p0", numero), "")
     End Function
 
     ''' <summary>Whether the document carries an IRPF withholding.</summary>
