@@ -71,6 +71,8 @@ Partial Public Class frm_ConfCajetin
 	End Function
     Public Sub PantallaInicial()
         Colorear()
+        CargarGridOtrasOperaciones()
+        CargarGridCortePapel()
         BcBarras()
         ConfigControles_Ayuda()
         BcAyudas()

@@ -199,8 +199,8 @@ Partial Public Class frm_ConfCajetin
     End Sub
 
     Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
-        ' The button toggles between two modes. "Editar" clears the boxes and deletes the stored
-        ' cut command for this terminal. "Guardar" tests and saves what was typed.
+        ' The button toggles between two modes. "Editar" clears the boxes for a new cut command.
+        ' "Guardar" tests and saves what was typed in the terminal's row.
         If Button11.Text = "Editar" Then
             TextBox34.Text = ""
             TextBox35.Text = ""
@@ -209,7 +209,6 @@ Partial Public Class frm_ConfCajetin
             TextBox38.Text = ""
 
             Panel9.BackColor = FondoPasivo
-            ComandoReset()
             Button11.Text = "Guardar"
         Else
             AperturaPuerto("", TextBox34.Text, TextBox35.Text, TextBox36.Text, TextBox37.Text, TextBox38.Text)
@@ -331,9 +330,9 @@ Partial Public Class frm_ConfCajetin
                 End If
             End Try
             Dim mensaje As String = ""
-            ' The configuration is saved whether or not the write succeeded. The password becomes
+            ' The configuration is saved whether or not the write succeeded. The port saved becomes
             ' "USB," followed by the typed port name.
-            password = "USB," & Puerto
+            ZPuerto = "USB," & Puerto
             GuardarConfiguracion(comando)
         Else
             MsgBox("Acttive las opciones Desactivar Caja Registradora y Acrivar Puerto USB", vbInformation)

@@ -270,6 +270,7 @@ Partial Class frm_ConfCajetin
         Me.gridCortePapel.RowHeadersVisible = False
         DataGridViewCellStyle2.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.gridCortePapel.RowsDefaultCellStyle = DataGridViewCellStyle2
+        Me.gridCortePapel.RowTemplate.Height = 30
         '
         'DataGridViewTextBoxColumn1
         '
@@ -334,6 +335,7 @@ Partial Class frm_ConfCajetin
         Me.grid_Otras.RowHeadersVisible = False
         DataGridViewCellStyle4.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grid_Otras.RowsDefaultCellStyle = DataGridViewCellStyle4
+        Me.grid_Otras.RowTemplate.Height = 30
         '
         'Marca
         '
