@@ -83,11 +83,15 @@ Public Class ConexionBD
         End Try
     End Function
 
-    ''' <summary>A closed connection is opened again for the statement.</summary>
+    ''' <summary>
+    ''' A closed connection is opened again for the statement. The SQL Server/Access dialect goes through
+    ''' DialectoSQL (stubs/), and a statement that is a bare table name reads the whole table.
+    ''' </summary>
     Private Function Comando(sql As String, valores() As Object) As DbCommand
         If conexion.State <> ConnectionState.Open Then conexion.Open()
         Dim cmd As DbCommand = conexion.CreateCommand()
-        cmd.CommandText = sql
+        If Regex.IsMatch(sql, "^\s*\w+\s*$") Then sql = "SELECT * FROM " & sql
+        cmd.CommandText = AMariaDB(sql)
         For i As Integer = 0 To valores.Length - 1
             Dim parametro As DbParameter = cmd.CreateParameter()
             parametro.ParameterName = "@p" & i

@@ -7,7 +7,7 @@ Public Class DocumentosVentaTests
         Sql("DELETE FROM ticketbai_config", "INSERT INTO ticketbai_config VALUES (0)", "DELETE FROM ModoTicketbai",
             "DELETE FROM presupuesto_config", "DELETE FROM Ventas", "DELETE FROM LineasVentas",
             "DELETE FROM HistoricoPedidos", "DELETE FROM LineasHistoricoPedidos", "DELETE FROM DOC", "DELETE FROM LDOC",
-            "DELETE FROM Productos", "DELETE FROM ListadosImpresion",
+            "DELETE FROM Productos", "DELETE FROM ListadosImpresion", "DELETE FROM CabeceraCaja", "DELETE FROM ClientesDireccionesAlternativas",
             "INSERT INTO presupuesto_config VALUES (NULL, NULL, 'Válido un mes')",
             "INSERT INTO Ventas (Venta, Fecha, TotalBase, TotalObservaciones, PorcentajeDto, NumeroVencimientos, NumeroDoc) " &
             "VALUES (100, '2026-12-01', 150, 181.5, 5, 0, 'D-7')",
@@ -37,6 +37,28 @@ Public Class DocumentosVentaTests
         Dim f = TomarGrafico()
         Assert.Equal(informe, f.ReportViewer1.LocalReport.ReportEmbeddedResource)
         Assert.Equal(filas, f.tabla.Where(Function(d) d.Texto19 IsNot Nothing).Count())
+    End Sub
+
+    <Fact>
+    Sub ProteccionDatos_SigueLaFilaDeRGPD()
+        Sql("DELETE FROM RGPD_informacion_base", "INSERT INTO RGPD_informacion_base VALUES ('FT', 'Sus datos se tratan según el RGPD')")
+        Assert.True(New GenerarListado(Bd()).MuestraProteccionDatos)
+        Sql("UPDATE RGPD_informacion_base SET camposolo = 'PR'")
+        Assert.False(New GenerarListado(Bd()).MuestraProteccionDatos)
+        Sql("DELETE FROM RGPD_informacion_base")
+    End Sub
+
+    <Fact>
+    Sub Ticket_CabeceraConLaDireccionAlternativaDelCliente()
+        Sql("INSERT INTO CabeceraCaja (numeroDocumento, idCliente, tipoVenta, fechaVenta, IRPF, importeTotal, Factura, nombreCliente) " &
+            "VALUES (300, 5, 0, '2026-12-15', 0, 145.2, 1, 'Mostrador')",
+            "INSERT INTO ClientesDireccionesAlternativas (idCliente, direccionCliente, telefonoCliente) VALUES (5, 'Calle Mayor 3', '600111222')")
+        Dim m As New MostrarReport(Bd(), "ticket", 300, "", "ticket")
+        Dim fila = TomarGrafico().tabla.First(Function(d) d.Texto19 IsNot Nothing)
+        Assert.Equal("Calle Mayor 3", fila.Texto11)
+        Assert.Equal("600111222", fila.Texto8)
+        Assert.Equal(145.2, fila.Numerico11)
+        Assert.Equal("Num Factura N ", fila.Texto21)
     End Sub
 
     <Fact>

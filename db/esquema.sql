@@ -38,6 +38,15 @@ CREATE TABLE IF NOT EXISTS RGPD_informacion_base (
   tex_info_cabecera TEXT
 );
 
+CREATE TABLE IF NOT EXISTS tbConfiguracion (codConfiguracion INT, `int1` INT);
+
+CREATE TABLE IF NOT EXISTS tbValoresFra_F (NumFraV INT, EsBoleta BOOLEAN, Modificacion INT, fechahora DATETIME);
+
+CREATE TABLE IF NOT EXISTS tbCopiaSeguridad (
+  EmpresaCabecera VARCHAR(100), Titulo_Cabecera VARCHAR(100), Cabecera_Dir1 VARCHAR(100),
+  Cabecera_Dir2 VARCHAR(100), TelefonoFax VARCHAR(40), Cabecera_Web VARCHAR(100)
+);
+
 CREATE TABLE IF NOT EXISTS ticketbai_config (
   activado BOOLEAN NOT NULL DEFAULT 0
 );
@@ -343,7 +352,7 @@ CREATE TABLE IF NOT EXISTS ComentariosExtra (Comentario VARCHAR(255));
 CREATE TABLE IF NOT EXISTS Protecciones (Nombre_BandaMagnetica VARCHAR(60), Activo BOOLEAN);
 CREATE TABLE IF NOT EXISTS datosCalculosVarios (campo VARCHAR(60), importe DOUBLE);
 CREATE TABLE IF NOT EXISTS tablaempresa (CodigoQR VARCHAR(255));
-CREATE TABLE IF NOT EXISTS VALES (FECHA DATETIME);
+CREATE TABLE IF NOT EXISTS VALES (FECHA DATE);
 CREATE TABLE IF NOT EXISTS ConfigDisTicket (CODIGO INT AUTO_INCREMENT PRIMARY KEY, Nota1 VARCHAR(255) DEFAULT '');
 CREATE TABLE IF NOT EXISTS ConfiguracionPV (Clave VARCHAR(40), Valor VARCHAR(255));
 CREATE TABLE IF NOT EXISTS ConfiguracionLocal (NumDecimales INT);
