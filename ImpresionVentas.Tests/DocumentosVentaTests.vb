@@ -28,7 +28,7 @@ Public Class DocumentosVentaTests
     <InlineData("presupuesto", 100, "A4", "InformeA4SubBaseIRPF.rdlc", 2)>
     <InlineData("recibo", 200, "", "InformeSubBase.rdlc", 1)>
     <InlineData("ticket", 300, "ticket", "InformeA4Horizontal.rdlc", 2)>
-    <InlineData("TicketTV", 300, "", "Informe.rdlc", 2)>
+    <InlineData("TicketTV", 300, "", "InformeSubBase.rdlc", 2)>
     <InlineData("abono", 5, "", "Informe.rdlc", 0)>
     <InlineData("abonoTV", 5, "A4", "InformeA4.rdlc", 0)>
     <InlineData("recogida", 100, "A4", "InformeReciboPresupuestoA4.rdlc", 0)>

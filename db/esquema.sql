@@ -163,14 +163,6 @@ CREATE TABLE IF NOT EXISTS CabeceraCaja (
   numeroFacturaRectificada INT, fechaFacturaRectificada DATETIME, nombreCliente VARCHAR(100)
 );
 
-CREATE TABLE IF NOT EXISTS LineasTicket (
-  numeroDocumento INT, idCliente INT, idTienda INT, idProducto INT, codigoArticulo VARCHAR(40),
-  descripcionArticulo VARCHAR(100), importeLinea DOUBLE, importeTotalBase DOUBLE,
-  importeTOTALSIN_REDONDEO DOUBLE, tipoVenta INT, fechaVenta DATETIME, serieFactura VARCHAR(10),
-  IRPF DOUBLE, importeTotal DOUBLE, Factura INT, Registro INT, Observaciones VARCHAR(255),
-  nombreCliente VARCHAR(100)
-);
-
 CREATE TABLE IF NOT EXISTS ClientesDireccionesAlternativas (
   idCliente INT, idTienda INT, nombreCliente VARCHAR(100), direccionCliente VARCHAR(150),
   telefonoCliente VARCHAR(20), telefonoFacturacion VARCHAR(20), emailCliente VARCHAR(100),

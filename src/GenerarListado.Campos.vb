@@ -6,7 +6,7 @@
 Partial Public Class GenerarListado
     Dim DatosConexion, miconexion, coneccionParts, clienteFactura, documentoCliente, gestorBD, CDClienteVenta, gDocumento, datosCliente As ConexionBD.ConexionBD
 
-    Const NOMBRETABLA_LINEASTICKET As String = "LineasTicket"
+    Const NOMBRETABLA_LINEASTICKET As String = "DOC"
     Const NOMBRETABLA_CABECERACAJA As String = "CabeceraCaja"
     Const NOMBRETABLA_PRODUCTOS As String = "Productos"
     Const NOMBRETABLA_CLIENTESDIRECCIONES_ALTERNATIVAS As String = "ClientesDireccionesAlternativas"

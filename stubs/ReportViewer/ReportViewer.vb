@@ -121,9 +121,21 @@ Namespace Microsoft.Reporting.WinForms
             End Select
         End Function
 
-        ' Minimal PDF 1.4: A4 pages, Helvetica (WinAnsiEncoding) 9 pt, leading 11, one text line per line.
-        Private Shared Function CrearPdf(lineas As List(Of String)) As Byte()
+        ' Minimal PDF 1.4: A4 pages, Helvetica (WinAnsiEncoding) 9 pt, leading 11; a line longer than 110
+        ' characters wraps at its last space before them.
+        Private Shared Function CrearPdf(filas As List(Of String)) As Byte()
             Const PorPagina As Integer = 70
+            Dim lineas As New List(Of String)
+            For Each linea In filas
+                Dim s = If(linea, "").Replace(vbCr, " ").Replace(vbLf, " ").Replace(vbTab, " ")
+                Do While s.Length > 110
+                    Dim corte = s.LastIndexOf(" "c, 110)
+                    If corte <= 0 Then corte = 110
+                    lineas.Add(s.Substring(0, corte))
+                    s = s.Substring(corte).TrimStart()
+                Loop
+                lineas.Add(s)
+            Next
             Dim enc = Codificacion()
             Dim nPaginas = Math.Max(1, (lineas.Count + PorPagina - 1) \ PorPagina)
             Dim offsets As New List(Of Long)
@@ -171,9 +183,7 @@ Namespace Microsoft.Reporting.WinForms
         End Function
 
         Private Shared Function Escapar(linea As String) As String
-            Dim s = If(linea, "").Replace(vbCr, " ").Replace(vbLf, " ").Replace(vbTab, " ")
-            If s.Length > 110 Then s = s.Substring(0, 110)
-            Return s.Replace("\", "\\").Replace("(", "\(").Replace(")", "\)")
+            Return linea.Replace("\", "\\").Replace("(", "\(").Replace(")", "\)")
         End Function
 
         Private Shared Function Codificacion() As Encoding
