@@ -38,6 +38,15 @@ CREATE TABLE IF NOT EXISTS RGPD_informacion_base (
   tex_info_cabecera TEXT
 );
 
+CREATE TABLE IF NOT EXISTS tbConfiguracion (codConfiguracion INT, `int1` INT);
+
+CREATE TABLE IF NOT EXISTS tbValoresFra_F (NumFraV INT, EsBoleta BOOLEAN, Modificacion INT, fechahora DATETIME);
+
+CREATE TABLE IF NOT EXISTS tbCopiaSeguridad (
+  EmpresaCabecera VARCHAR(100), Titulo_Cabecera VARCHAR(100), Cabecera_Dir1 VARCHAR(100),
+  Cabecera_Dir2 VARCHAR(100), TelefonoFax VARCHAR(40), Cabecera_Web VARCHAR(100)
+);
+
 CREATE TABLE IF NOT EXISTS ticketbai_config (
   activado BOOLEAN NOT NULL DEFAULT 0
 );
@@ -152,14 +161,6 @@ CREATE TABLE IF NOT EXISTS CabeceraCaja (
   serieFactura VARCHAR(10), IRPF DOUBLE, importeTotal DOUBLE, Factura INT, Registro INT,
   observacionesAplazamiento VARCHAR(255), serieFacturaRectificada VARCHAR(10),
   numeroFacturaRectificada INT, fechaFacturaRectificada DATETIME, nombreCliente VARCHAR(100)
-);
-
-CREATE TABLE IF NOT EXISTS LineasTicket (
-  numeroDocumento INT, idCliente INT, idTienda INT, idProducto INT, codigoArticulo VARCHAR(40),
-  descripcionArticulo VARCHAR(100), importeLinea DOUBLE, importeTotalBase DOUBLE,
-  importeTOTALSIN_REDONDEO DOUBLE, tipoVenta INT, fechaVenta DATETIME, serieFactura VARCHAR(10),
-  IRPF DOUBLE, importeTotal DOUBLE, Factura INT, Registro INT, Observaciones VARCHAR(255),
-  nombreCliente VARCHAR(100)
 );
 
 CREATE TABLE IF NOT EXISTS ClientesDireccionesAlternativas (
@@ -343,7 +344,7 @@ CREATE TABLE IF NOT EXISTS ComentariosExtra (Comentario VARCHAR(255));
 CREATE TABLE IF NOT EXISTS Protecciones (Nombre_BandaMagnetica VARCHAR(60), Activo BOOLEAN);
 CREATE TABLE IF NOT EXISTS datosCalculosVarios (campo VARCHAR(60), importe DOUBLE);
 CREATE TABLE IF NOT EXISTS tablaempresa (CodigoQR VARCHAR(255));
-CREATE TABLE IF NOT EXISTS VALES (FECHA DATETIME);
+CREATE TABLE IF NOT EXISTS VALES (FECHA DATE);
 CREATE TABLE IF NOT EXISTS ConfigDisTicket (CODIGO INT AUTO_INCREMENT PRIMARY KEY, Nota1 VARCHAR(255) DEFAULT '');
 CREATE TABLE IF NOT EXISTS ConfiguracionPV (Clave VARCHAR(40), Valor VARCHAR(255));
 CREATE TABLE IF NOT EXISTS ConfiguracionLocal (NumDecimales INT);
