@@ -28,12 +28,29 @@ Public Class CajonYRegaloTests
         Assert.Equal("27,112,0,25,200", Cajetin()("Comando"))
         ' The saved sequence is the USB preset as edited, so its panel stays marked.
         Assert.Equal(Color.Yellow, Control(Of Panel)(f, "Panel7").BackColor)
-
-        ' The paper-cut panel: Editar clears the terminal's row, Guardar then finds none and says so.
-        Pulsar(f, "Button11")
-        Assert.Equal(0, Bd().ConsultaBD_DataTable("SELECT * FROM impresoracorteparcial").Rows.Count)
-        Assert.Equal("Guardar", Control(Of Button)(f, "Button11").Text)
+        Assert.NotEqual(0, Control(Of DataGridView)(f, "grid_Otras").Rows.Count)
+        Assert.NotEqual(0, Control(Of DataGridView)(f, "gridCortePapel").Rows.Count)
         Invocar(f, "cmd_Salir_Click", f, EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Sub ConfCajetin_CorteDePapelEditarYGuardar()
+        Sql("INSERT INTO Cajetin VALUES (1, 'USB', '', 'TPV')")
+        Dim f As New frm_ConfCajetin(Bd(), ut)
+        f.Show()
+        Pulsar(f, "Button11")
+        Assert.Equal("Guardar", Control(Of Button)(f, "Button11").Text)
+        ' Editar keeps the terminal's row, which Guardar updates.
+        Assert.Equal(1, Bd().ConsultaBD_DataTable("SELECT * FROM impresoracorteparcial").Rows.Count)
+        Dim valores = {"27", "109", "0", "0", "0"}
+        For i = 0 To 4
+            Control(Of TextBox)(f, "TextBox" & (34 + i)).Text = valores(i)
+        Next
+        Pulsar(f, "Button11")
+        Assert.Equal("27,109,0,0,0", Bd().ConsultaBD_DataTable("SELECT Comando FROM impresoracorteparcial").Rows(0)(0))
+        Assert.Equal("Editar", Control(Of Button)(f, "Button11").Text)
+        Assert.Equal("109", Control(Of TextBox)(f, "TextBox35").Text)
+        f.Close()
     End Sub
 
     <Fact>
@@ -46,12 +63,18 @@ Public Class CajonYRegaloTests
         Assert.Equal(0, Bd().ConsultaBD_DataTable("SELECT * FROM Cajetin").Rows.Count)
 
         Sql("INSERT INTO Cajetin VALUES (1, 'USB', '', 'TPV')")
+        Control(Of RadioButton)(f, "opt_Com1").Checked = True
         Control(Of RadioButton)(f, "opt_CajonSinImp").Checked = True
         Control(Of TextBox)(f, "txtPuerto").Text = ImpresionTests.PuertoSerie
         Control(Of TextBox)(f, "txtComando").Text = "7"
         Assert.Equal(New Byte() {7}, ImpresionTests.LeidoDelPuerto(Sub() Pulsar(f, "Button12")))
+        Assert.Equal("USB," & ImpresionTests.PuertoSerie, Cajetin()("Puerto"))
         Assert.Equal("7", Cajetin()("Comando"))
         f.Close()
+        ' Opened again, the form reads the saved drawer without failing.
+        Using g As New frm_ConfCajetin(Bd(), ut)
+            g.Show()
+        End Using
     End Sub
 
     <Fact>
