@@ -44,14 +44,15 @@ Public Class ImpresionTests
             Threading.Thread.Sleep(100)
         Loop
         Threading.Thread.Sleep(300)
-        Assert.Equal(New Byte() {27, 112, 0, 25}, File.ReadAllBytes(puerto).Take(4).ToArray())
+        ' Written in the single-byte encoding that the test command gives Mono, as on Windows.
+        Assert.Equal(New Byte() {27, 112, 0, 25, 250, 13, 10}, File.ReadAllBytes(puerto))
     End Sub
 
     <Theory>
-    <InlineData("27;112", New Byte() {27, 0, 0, 0, 0})>
-    <InlineData("27", New Byte() {0, 0, 0, 0, 0})>
+    <InlineData("27;112;0;25", New Byte() {27, 112, 0, 25, 0})>
+    <InlineData("27", New Byte() {27, 0, 0, 0, 0})>
     <InlineData("27;112;0;25;250;99", New Byte() {27, 112, 0, 25, 250})>
-    Sub Cajon_CadaCampoLeidoSoloSiLeSigueOtro(secuencia As String, bytes As Byte())
+    Sub Cajon_CadaCampoPresenteSeEnviaYLosQueFaltanSonCero(secuencia As String, bytes As Byte())
         Assert.Equal(bytes, Impreso(Sub() Call New CajonMonedas().Abrir("TPV", secuencia, "USB"), 5))
     End Sub
 
@@ -87,9 +88,8 @@ Public Class ImpresionTests
             Dim papeles = CType(f.Controls.Find("comboPaperSize", True)(0), ComboBox)
             Assert.Contains(papeles.Items.Cast(Of Printing.PaperSize)(), Function(p) p.PaperName = "A4")
             Assert.Equal("70 mm", papeles.Items.Cast(Of Printing.PaperSize)().Last().PaperName)
-            Dim trabajo = Impreso(Sub() CType(f.Controls.Find("Button1", True)(0), Button).PerformClick(), 100)
-            Assert.StartsWith("%!PS", Text.Encoding.ASCII.GetString(trabajo, 0, 4))
-            Assert.Equal(New Byte() {29, 86, 0, 0, 0}, Impreso(Sub() f.CortarTicket("TPV", "29|86|0|", ""), 5))
+            Assert.Contains("Hola", TextoImpreso(Sub() CType(f.Controls.Find("Button1", True)(0), Button).PerformClick()))
+            Assert.Equal(New Byte() {29, 86, 1, 0, 0}, Impreso(Sub() f.CortarTicket("TPV", "29|86|1", ""), 5))
         End Using
     End Sub
 

@@ -30,6 +30,29 @@ Public Class ImpresorasTests
     End Sub
 
     <Fact>
+    Sub Impresoras_GuardaLaDeTicketsYAlAbrirDeNuevoMarcaSuMarcaYTipo()
+        Dim f = frm_Impresoras.Instance(Bd(), "PC1", "TPV")
+        f.Show()
+        Pulsar(f, "cmdTickets")
+        Dim lista = Control(Of ListBox)(f, "lb_Impresoras")
+        lista.SelectedItem = "TPV"
+        Invocar(f, "lb_Impresoras_Click", lista, EventArgs.Empty)
+        Pulsar(f, "cmdSamsung")
+        Pulsar(f, "cmdTermica")
+        Pulsar(f, "cmdAceptar")
+        Dim fila = Bd().ConsultaBD_DataTable("SELECT NombreImpresora, iTipoImpresora, iModeloImpresora, sTipoLetra FROM Impresoras WHERE sTipoImpresora = 'TICKETS'").Rows(0)
+        Assert.Equal({"TPV", "1", "-1", "ANSI 12x4"}, fila.ItemArray.Select(Function(v) v.ToString()))
+        Pulsar(f, "cmd_Salir")
+        f = frm_Impresoras.Instance(Bd(), "PC1", "TPV")
+        f.Show()
+        Pulsar(f, "cmdTickets")
+        Assert.Equal("TPV", f.Controls.Find("txtImpresora", True)(0).Text)
+        Assert.Equal(Color.Yellow, Control(Of Button)(f, "cmdSamsung").BackColor)
+        Assert.Equal(Color.Yellow, Control(Of Button)(f, "cmdTermica").BackColor)
+        f.Close()
+    End Sub
+
+    <Fact>
     Sub Impresoras_SinTerminalElFormularioAbreVacio()
         Dim f = frm_Impresoras.Instance(Bd(), "OTRO", "PC")
         f.Show()

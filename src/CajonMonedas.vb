@@ -12,13 +12,11 @@ Public Class CajonMonedas
         Dim byte4 As String = ""
         Dim byte5 As String = ""
 
-        ' A field is read only when at least one more follows it, so a lone value with no ";"
-        ' sends nothing but Chr(0) bytes. Missing or blank fields become Chr(0), and fields past
-        ' the fifth are ignored.
-        If UBound(Split(secuencia, ";")) > 0 Then byte1 = Split(secuencia, ";")(0)
-        If UBound(Split(secuencia, ";")) > 1 Then byte2 = Split(secuencia, ";")(1)
-        If UBound(Split(secuencia, ";")) > 2 Then byte3 = Split(secuencia, ";")(2)
-        If UBound(Split(secuencia, ";")) > 3 Then byte4 = Split(secuencia, ";")(3)
+        ' Missing or blank fields become Chr(0), and fields past the fifth are ignored.
+        If UBound(Split(secuencia, ";")) >= 0 Then byte1 = Split(secuencia, ";")(0)
+        If UBound(Split(secuencia, ";")) >= 1 Then byte2 = Split(secuencia, ";")(1)
+        If UBound(Split(secuencia, ";")) >= 2 Then byte3 = Split(secuencia, ";")(2)
+        If UBound(Split(secuencia, ";")) >= 3 Then byte4 = Split(secuencia, ";")(3)
         If UBound(Split(secuencia, ";")) >= 4 Then byte5 = Split(secuencia, ";")(4)
         ' The port name is matched case-insensitively. Any port without "USB", or a blank printer
         ' name, goes to the batch script.

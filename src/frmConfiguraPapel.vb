@@ -95,20 +95,18 @@ Public Class frmConfiguraPapel
         Dim dat3 As String = ""
         Dim dat4 As String = ""
         Dim dat5 As String = ""
-        If UBound(Split(secuencia, "|")) > 0 Then
+        If UBound(Split(secuencia, "|")) >= 0 Then
             dat1 = Split(secuencia, "|")(0)
         End If
-        If UBound(Split(secuencia, "|")) > 1 Then
+        If UBound(Split(secuencia, "|")) >= 1 Then
             dat2 = Split(secuencia, "|")(1)
         End If
-        If UBound(Split(secuencia, "|")) > 2 Then
+        If UBound(Split(secuencia, "|")) >= 2 Then
             dat3 = Split(secuencia, "|")(2)
         End If
-        If UBound(Split(secuencia, "|")) > 3 Then
+        If UBound(Split(secuencia, "|")) >= 3 Then
             dat4 = Split(secuencia, "|")(3)
         End If
-        ' Fields 0 to 3 are read only when another field follows them, but field 4 is read
-        ' whenever it exists. So "29|86|0" fills dat1 and dat2 only.
         If UBound(Split(secuencia, "|")) >= 4 Then
             dat5 = Split(secuencia, "|")(4)
         End If

@@ -272,7 +272,7 @@ Public Class frm_Impresoras
             txtImpresora.Text = IIf(IsDBNull(dt("NombreImpresora")), "", dt("NombreImpresora"))
             If sTipoImpresora = "TICKETS" Or sTipoImpresora = "ETIQUETAS" Then
                 frModelo.Visible = True
-                Select Case dt("iModeloImPresora")
+                Select Case dt("iTipoImPresora")
                     Case 0
                         cmdEpson.BackColor = Color.Yellow
                     Case 1
@@ -281,7 +281,7 @@ Public Class frm_Impresoras
                         cmdOtros.BackColor = Color.Yellow
                 End Select
                 frTipo.Visible = True
-                If dt("Térmica (Sólo recibo)") = True Then '1 pulgada
+                If dt("iModeloImpresora") = True Then '1 pulgada
                     cmdTermica.BackColor = Color.Yellow
                     cmdMatricial.BackColor = Color.White
                 Else '1/2 pulgada
