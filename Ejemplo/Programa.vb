@@ -17,7 +17,7 @@ Module Programa
         "vale <numero> <numvale> <descuento> <fechaHasta> <minProximaCompra> [tamaño] [archivo.pdf]",
         "cajon <impresora> <secuencia> <puerto>",
         "cajonserie <puerto> <comando>",
-        "configurapapel <impresora>",
+        "configurapapel <impresora> [corte [puerto]]",
         "impresoras [disco proc]",
         "altaimpresoras [disco proc]",
         "avisoimpresora [disco proc]",
@@ -79,7 +79,11 @@ Module Programa
             Case "cajonserie"
                 Call New CajonMonedas().AbrirSinImpresora(a(1), a(2))
             Case "configurapapel"
-                Call New frmConfiguraPapel With {.impresora = a(1)}.Show()
+                If a(2) <> "" Then
+                    Call New frmConfiguraPapel().CortarTicket(a(1), a(2), a(3))
+                Else
+                    Call New frmConfiguraPapel With {.impresora = a(1)}.Show()
+                End If
             Case "impresoras"
                 frm_Impresoras.Instance(bd, a(1), a(2)).ShowDialog()
             Case "altaimpresoras"
