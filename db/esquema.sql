@@ -108,7 +108,8 @@ CREATE TABLE IF NOT EXISTS HistoricoPedidos (
   TotalBase DOUBLE, TotalObservaciones DOUBLE NOT NULL DEFAULT 0, PorcentajeDto DOUBLE,
   PorcentajeRappel DOUBLE, NumeroVencimientos INT NOT NULL DEFAULT 0, CodigoObra INT,
   CodigoCCCliente VARCHAR(40), NumeroDoc VARCHAR(40), FechaVto DATETIME, TicketbaiQR VARCHAR(255),
-  DescripcionPago VARCHAR(100), FormaPago INT, FacturaReducida BOOLEAN NOT NULL DEFAULT 0
+  DescripcionPago VARCHAR(100), FormaPago INT, FacturaReducida BOOLEAN NOT NULL DEFAULT 0, Numfactura INT,
+  TxtPagare VARCHAR(20)
 );
 
 CREATE TABLE IF NOT EXISTS LineasVentas (
