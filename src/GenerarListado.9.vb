@@ -59,7 +59,7 @@ Partial Public Class GenerarListado
 
         ' Impuestos is Importe * IvaP / 100, cast to money. Importe 100 at IvaP 21 gives 21.00.
         ' Lines are matched by the sale number in campoNumero_FL.
-        Dim consulta As String = "SELECT " + campoNumero_E + ", " + campoNumero_FL + ", sum(Unidades) as TUnidades," _
+        Dim consulta As String = "SELECT " + campoNumero_E + ", " + campoNumero_FL + ", Unidades, Recargo, Importe, sum(Unidades) as TUnidades," _
                 + " sum(Importe) as TImporteLinea, sum(CAST((" + BaseDatosECI.nombreTabla + ".Importe * " + BaseDatosECI.nombreTabla + ".IvaP / 100) AS money)) as Impuestos FROM " + BaseDatosECI.nombreTabla _
                 + " INNER JOIN " + BaseDatosECI.nombreTablaArticulos _
                 + " ON " + BaseDatosECI.nombreTabla + ".id_Articulo = " + BaseDatosECI.nombreTablaArticulos + ".id WHERE " + campoNumero_FL + " = " + CStr(NumeroVentaImprimir)
@@ -80,41 +80,41 @@ Partial Public Class GenerarListado
             Dim DL As New DatosListados
 
             DL.Numerico1 = NumeroVentaImprimir
-            DL.Texto18 = readerEmp.Item(campoNumero_FL)
-            DL.Texto19 = readerEmp.Item(campoNumero_E)
+            DL.Texto18 = readerEmp.Item(NombreCampoNumero_FL)
+            DL.Texto19 = readerEmp.Item(NombreCampoNumero_E)
 
             ' Once set, the flag stays set for the rest of the lines. This match is
             ' case-sensitive, while the return check below upper-cases the text first.
             If Not EsAbono Then
-                If readerEmp.Item(campoNumero_E).ToString.Contains("ENTREGA A CUENTA") Then
+                If readerEmp.Item(NombreCampoNumero_E).ToString.Contains("ENTREGA A CUENTA") Then
                     EsAbono = True
                 End If
             End If
 
             If Not EsDevolucion Then
-                If UCase(readerEmp.Item(campoNumero_E)).ToString.Contains("DEVOLUCION") Then
+                If UCase(readerEmp.Item(NombreCampoNumero_E)).ToString.Contains("DEVOLUCION") Then
                     EsDevolucion = True
                 End If
             End If
 
-            DL.Numerico2 = readerEmp.Item(BaseDatosECI.nombreTabla + ".Unidades")
+            DL.Numerico2 = readerEmp.Item("Unidades")
             DL.Numerico3 = readerEmp.Item("TImporteLinea")
             DL.Numerico4 = readerEmp.Item("Impuestos")
-            DL.Numerico5 = readerEmp.Item(BaseDatosECI.nombreTabla + ".Recargo")
-            DL.Numerico6 = readerEmp.Item(BaseDatosECI.nombreTabla + ".Importe")
+            DL.Numerico5 = readerEmp.Item("Recargo")
+            DL.Numerico6 = readerEmp.Item("Importe")
 
             ' Without conEnlace, the line amount includes its tax. For example, Importe 100 at
             ' IvaP 21 gives 100 + 21.00 = 121.
             If Not conEnlace Then
-                DL.Numerico6 = readerEmp.Item(BaseDatosECI.nombreTabla + ".Importe") + readerEmp.Item("Impuestos")
+                DL.Numerico6 = readerEmp.Item("Importe") + readerEmp.Item("Impuestos")
             End If
 
             DL.Texto30 = ""
 
             ' facturaTotal collects net amounts, importeTotal gross amounts, and importeRecargo
             ' only the tax. Two lines of 100 at 21% give 200, 242 and 42.
-            facturaTotal += readerEmp.Item(BaseDatosECI.nombreTabla + ".Importe")
-            importeTotal += readerEmp.Item(BaseDatosECI.nombreTabla + ".Importe") + readerEmp.Item("Impuestos")
+            facturaTotal += readerEmp.Item("Importe")
+            importeTotal += readerEmp.Item("Importe") + readerEmp.Item("Impuestos")
             importeRecargo += readerEmp.Item("Impuestos")
 
             listaSalida.Add(DL)
@@ -144,7 +144,7 @@ Partial Public Class GenerarListado
         End If
 
         ' The shipping columns are selected only for budgets.
-        consulta = "SELECT Numero_FL as NumeroDocumento, Codigo_Cliente_Albaran, Modo_Pago, Forma_Pago, Importe_A_Cuenta_A,Cambio, " _
+        consulta = "SELECT Numero_FL as NumeroDocumento, Codigo_Cliente_Albaran, Modo_Pago, Forma_Pago, Importe_A_Cuenta_A,Cambio, Observaciones_L, " _
             + BaseDatosECI.nombreTablaFacturasCli + ".Numero_Factura, " + BaseDatosECI.nombreTablaFacturasCli + ".Fecha_Factura" _
             & IIf(esPresupuesto, ", " + BaseDatosECI.nombreTabla + ".Nombre_Envio, poblacion_Envio, Provincia_Envio, cpostal_envio, pais_envio", "") _
             & " FROM " + BaseDatosECI.nombreTabla _
@@ -197,7 +197,7 @@ Partial Public Class GenerarListado
                 DL.Texto20 = numeroFactura
                 ' A positive invoice number means an invoiced sale. Otherwise the sale is labelled
                 ' "Contado" and the payment slots are cleared.
-                If readerEmp.Item("NumeroFactura") > 0 Then
+                If readerEmp.Item("Numero_Factura") > 0 Then
 
                     Dim textoModoPago As String = ""
                     Dim textoModoPago2 As String = ""
@@ -424,7 +424,7 @@ Partial Public Class GenerarListado
                 End If
 
                 Dim consultaArticulos As String = "select 'Facturado el ' + CONVERT(varchar, " + BaseDatosECI.nombreTabla + ".FechaOperacion, 103) as NumeroDocumento, " + BaseDatosECI.nombreTabla + ".Unidades, " + BaseDatosECI.nombreTabla + ".Importe, " + _
-                    BaseDatosECI.nombreTabla + ".Concepto, " + BaseDatosECI.nombreTabla + ".FechaEntrega, " _
+                    BaseDatosECI.nombreTabla + ".Concepto, FechaOperacion, " + BaseDatosECI.nombreTabla + ".FechaEntrega, " _
                      + BaseDatosECI.nombreTabla + ".FechaRecepcion, " + BaseDatosECI.nombreTabla + ".IvaP, " + BaseDatosECI.nombreTabla + ".Recargo" _
                     + " from " + BaseDatosECI.nombreTabla _
                     + " where Numero_FL = " + CStr(NumeroVentaImprimir) _

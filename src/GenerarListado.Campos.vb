@@ -95,8 +95,8 @@ Partial Public Class GenerarListado
     Dim mostrarAñoFactura As Boolean
     Dim mostrarFechaesLibre As Boolean
     Dim NombreAseguradora As String = ""
-    Dim NombreCampoNumero_E As String = ""
-    Dim NombreCampoNumero_FL As String = ""
+    Dim NombreCampoNumero_E As String = "Numero_E"
+    Dim NombreCampoNumero_FL As String = "Numero_FL"
     Dim nombreCliente As String = ""
     Dim NombreDelTaller As String = ""
     Dim NombreFactura As String = ""
