@@ -230,7 +230,8 @@ CREATE TABLE IF NOT EXISTS ListadosImpresion (
   texto13 VARCHAR(100), texto16 VARCHAR(100), texto17 VARCHAR(100), texto18 VARCHAR(100),
   texto5 VARCHAR(100), textolibre4 VARCHAR(100), VehiculoTaller VARCHAR(60), idVehiculo INT,
   matricula VARCHAR(20), IdVehiculoVenta INT, VehiculoDescripcion VARCHAR(100),
-  matriculaVehiculo VARCHAR(20), `Fecha Matriculacion` DATETIME, FechaEntrega DATETIME
+  matriculaVehiculo VARCHAR(20), `Fecha Matriculacion` DATETIME, FechaEntrega DATETIME, precio DOUBLE,
+  cantidad DOUBLE, dto_imp DOUBLE
 );
 
 CREATE TABLE IF NOT EXISTS Tabla (`NúmeroVenta` INT, idcliente INT, tienda INT);
