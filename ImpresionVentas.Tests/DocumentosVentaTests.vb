@@ -7,7 +7,7 @@ Public Class DocumentosVentaTests
         Sql("DELETE FROM ticketbai_config", "INSERT INTO ticketbai_config VALUES (0)", "DELETE FROM ModoTicketbai",
             "DELETE FROM presupuesto_config", "DELETE FROM Ventas", "DELETE FROM LineasVentas",
             "DELETE FROM HistoricoPedidos", "DELETE FROM LineasHistoricoPedidos", "DELETE FROM DOC", "DELETE FROM LDOC",
-            "DELETE FROM Productos", "DELETE FROM ListadosImpresion", "DELETE FROM CabeceraCaja", "DELETE FROM ClientesDireccionesAlternativas",
+            "DELETE FROM Productos", "DELETE FROM ListadosImpresion", "DELETE FROM Pagares", "DELETE FROM Tabla", "DELETE FROM CabeceraCaja", "DELETE FROM ClientesDireccionesAlternativas",
             "INSERT INTO presupuesto_config VALUES (NULL, NULL, 'Válido un mes')",
             "INSERT INTO Ventas (Venta, Fecha, TotalBase, TotalObservaciones, PorcentajeDto, NumeroVencimientos, NumeroDoc) " &
             "VALUES (100, '2026-12-01', 150, 181.5, 5, 0, 'D-7')",
@@ -88,6 +88,56 @@ Public Class DocumentosVentaTests
         Assert.Equal("TBAI-200", fila.Texto32)
         ' Texto33 is set only once the QR image has been saved.
         Assert.Equal(Application.StartupPath & "\ArchivosAdjuntos\QR.png", fila.Texto33)
+    End Sub
+
+    <Fact>
+    Sub Recibo_PagadoConPagaresMarcaLaFactura()
+        Sql("UPDATE HistoricoPedidos SET Numfactura = 200", "INSERT INTO Pagares (NumFactura, VentaActual, Fecha, Importe, NumeroPagare) " &
+            "VALUES (200, 'False', '2026-12-03', 60, 'PG-1'), (200, 'False', '2026-12-20', 36.8, 'PG-2')")
+        Dim pdf = Path.Combine(Path.GetTempPath(), "recibo200.pdf")
+        Dim m As New MostrarReport(Bd(), "recibo", 200, pdf, "")
+        Dim texto = File.ReadAllText(pdf)
+        For Each v In {"Numerico5=80;", "Numerico6=176.8;", "Numerico9=96.8;", "Pendiente: 0"}
+            Assert.Contains(v, texto)
+        Next
+        Assert.Equal("PAGADO", Bd().ConsultaBD_DataTable("SELECT TxtPagare FROM HistoricoPedidos WHERE Venta = 200").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Sub Boleta_LeeLasColumnasPorSuNombreYSumaLasLineas()
+        Sql("DELETE FROM Boletas", "DELETE FROM Articulos", "DELETE FROM FacturasClientes", "INSERT INTO Articulos VALUES (1, 'EUR'), (2, 'EUR')",
+            "INSERT INTO FacturasClientes VALUES (0, 0, '2026-12-07', NULL, NULL)",
+            "INSERT INTO Boletas (Numero_E, Numero_FL, id_Articulo, Unidades, Importe, IvaP, Recargo, Numero_Factura, Importe_A_Cuenta_A, " &
+            "Cambio, Observaciones_L, Observaciones_Temporada, Observaciones_en_locales, FechaOperacion, Concepto, Exento) VALUES " &
+            "('Silla roble', 40, 1, 2, 100, 21, 0, 0, 0, 0, 0, 0, 0, '2026-12-07', 'Silla', 'False'), " &
+            "('Mesa pino', 40, 2, 1, 50, 21, 0, 0, 0, 0, 0, 0, 0, '2026-12-07', 'Mesa', 'True')")
+        Dim pdf = Path.Combine(Path.GetTempPath(), "boleta40.pdf")
+        Dim m As New MostrarReport(Bd(), "boleta", 40, pdf, "")
+        Dim texto = File.ReadAllText(pdf)
+        ' The lines' query sums with no GROUP BY: one row per boleta, with the first line's own columns.
+        For Each v In {"Texto8=Contado;", "Texto18=40;", "Texto19=Silla roble;", "Numerico2=2;", "Numerico3=150;", "Numerico4=31.5;",
+                       "Numerico6=131.5;", "Numerico7=131.5;", "Numerico9=100;", "1 Mesa Uds:-1"}
+            Assert.Contains(v, texto)
+        Next
+    End Sub
+
+    <Fact>
+    Sub TallerVentas_LineasEnlazadasConPrecioCantidadYDescuento()
+        Sql("INSERT INTO ListadosImpresion (NumeroVenta, NumeroFactura, `pvp mano obra`, Texto15, importe, `IVA % Manoobra`, `% IVA Piezas`, " &
+            "`% IVA Pintura`, PVP_Mano, IVAManoObra, Fecha) VALUES (600, 600, '45', 'Cambio de aceite', 60, 21, 21, 21, 50, 10.5, '2026-12-08'), " &
+            "(600, 600, '30', 'Filtro de aire', 36.3, 21, 21, 21, 30, 6.3, '2026-12-08')",
+            "INSERT INTO ListadosImpresion (NumeroVenta, FraEnlazada, importe, precio, cantidad, dto_imp) VALUES (601, 600, 48, 12, 4, 0), (601, 600, 18, 20, 1, 2)",
+            "INSERT INTO Tabla VALUES (600, NULL, NULL), (601, NULL, NULL)")
+        Dim taller As New ConexionBD.ConexionBD
+        taller.conexion = New MySqlConnector.MySqlConnection(ConfigurationManager.ConnectionStrings("ConexionBD").ConnectionString & ";Application Name=TALLER")
+        Dim pdf = Path.Combine(Path.GetTempPath(), "ventas600.pdf")
+        Dim m As New MostrarReport(taller, "ventas", 600, pdf, "")
+        Dim texto = File.ReadAllText(pdf)
+        For Each v In {"Numerico2=60;", "Numerico6=60.5;", "Numerico2=36.3;", "Numerico7=122;", "Numerico9=80;", "Numerico2=12; Numerico3=4;",
+                       "Numerico1=18; Numerico2=20; Numerico3=1; Numerico4=2;"}
+            Assert.Contains(v, texto)
+        Next
+        taller.conexion.Close()
     End Sub
 
     <Fact>
