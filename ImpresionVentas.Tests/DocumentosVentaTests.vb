@@ -106,6 +106,21 @@ Public Class DocumentosVentaTests
     End Sub
 
     <Fact>
+    Sub Albaran_ElConstructorConsultaLaVentaDelNumeroDado()
+        Sql("INSERT INTO Ventas (NumeroVenta, numcliente, codigo, BaseImponible, IVA, Importe, totalSinIVA) VALUES (5, 'C-1', 'ART-1', 100, 21, 121, 100)")
+        ' Once its query has found sale 5, the builder stops at its hidden column name (dr1("")), which
+        ' ends the process: the job runs in the example's own process.
+        Dim ejemplo As New ProcessStartInfo("mono", "Ejemplo.exe albaran 5 """" " & Path.Combine(Path.GetTempPath(), "albaran5.pdf")) With {
+            .WorkingDirectory = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../Ejemplo/bin/Release/net48"),
+            .UseShellExecute = False, .RedirectStandardError = True}
+        Using p = Process.Start(ejemplo)
+            Dim errores = p.StandardError.ReadToEnd()
+            Assert.Matches("SQL rechazada: .* \| 5\n", errores)
+            Assert.Contains("Column '' does not belong to table ventas", errores)
+        End Using
+    End Sub
+
+    <Fact>
     Sub Abono_AmbasFormasConYSinPdf()
         Dim pdf = Path.Combine(Path.GetTempPath(), "abono5.pdf")
         Dim a As New MostrarReportAbono(Bd(), 5, Point.Empty, New Size(200, 50), pdf, "rPrint")

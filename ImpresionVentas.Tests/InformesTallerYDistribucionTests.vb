@@ -3,13 +3,14 @@ Imports System.IO
 Public Class InformesTallerYDistribucionTests
 
     Sub New()
-        Sql("DELETE FROM NotasEntrega", "DELETE FROM LineasNotasEntrega", "DELETE FROM LineasNotasEntregaHistorico",
+        Sql("DELETE FROM NotasEntrega", "DELETE FROM NotasEntregaHistorico", "DELETE FROM LineasNotasEntrega", "DELETE FROM LineasNotasEntregaHistorico",
             "DELETE FROM configuracionticket", "DELETE FROM Empresa", "DELETE FROM LineasVentas",
             "INSERT INTO NotasEntrega (idVenta, porcentajeIRPF, fecha) VALUES (600, 15, '2026-12-04')",
             "INSERT INTO LineasNotasEntrega (idVenta, linea, idMaterial, unidades, medidaVenta, medidas_ancho, medidas_ancho_cm, " &
             "medidas_largo, precio_sin_iva, precio_kilo_sin_iva, importeIVALinea, porcentajeIGIC, idFormaVenta) VALUES " &
             "(600, '1', 'MAT-1', 2, 100, 1, 10, 21, 50, 50, 21, 7, 1), (600, '2', 'MAT-2', 1, 50, 1, 5, 10.5, 50, 50, 10.5, 7, 1)",
-            "INSERT INTO LineasNotasEntregaHistorico SELECT * FROM LineasNotasEntrega")
+            "INSERT INTO LineasNotasEntregaHistorico SELECT * FROM LineasNotasEntrega",
+            "INSERT INTO NotasEntregaHistorico (idVenta, fecha, validezPresupuesto) VALUES (600, '2026-12-04', '30 días')")
     End Sub
 
     <Theory>
@@ -22,27 +23,45 @@ Public Class InformesTallerYDistribucionTests
     End Sub
 
     <Theory>
-    <InlineData("NE", "A4", "ImpresionVentas.RepNotaEntrega_A4.rdlc", 0)>
-    <InlineData("AV", "", "ImpresionVentas.RepNotaEntrega.rdlc", 181.5)>
-    <InlineData("", "", "ImpresionVentas.RepAlbaran.rdlc", 0)>
-    <InlineData("A5H", "A5H", "_A5H.rdlc", 181.5)>
-    Sub NotaEntrega_LineasTotalesEInforme(tipo As String, tamaño As String, informe As String, total As Double)
+    <InlineData("NE", "A4", "ImpresionVentas.RepNotaEntrega_A4.rdlc")>
+    <InlineData("AV", "", "ImpresionVentas.RepNotaEntrega.rdlc")>
+    <InlineData("", "", "ImpresionVentas.RepAlbaran.rdlc")>
+    <InlineData("A5H", "A5H", "_A5H.rdlc")>
+    Sub NotaEntrega_LineasTotalesEInforme(tipo As String, tamaño As String, informe As String)
         Dim m As New MostrarReportNotaEntrega(Bd(), tipo, 600, "", tamaño)
         Dim f = TomarGrafico()
         Assert.Equal(informe, f.ReportViewer1.LocalReport.ReportEmbeddedResource)
         Assert.Equal({"MAT-1", "MAT-2"}, f.tabla.Select(Function(d) d.Texto19))
-        ' Budgets read the history header, which has no row here, so they carry no totals.
-        Assert.Equal(total, f.tabla(0).Numerico7)
+        Assert.Equal(181.5, f.tabla(0).Numerico7)
         Dim impuesto = Assert.Single(f.desgloseImpuestos)
         Assert.Equal(150, impuesto.Numerico3)
     End Sub
 
     <Fact>
-    Sub Talleres_OrdenDeTrabajoConPieDeListados()
-        Sql("INSERT INTO Empresa (EMP_OBSERVACIONES) VALUES ('Garantía de 3 meses')")
+    Sub NotaEntrega_PresupuestoConValidezYFormaDePagoDeLaCabecera()
+        Sql("UPDATE NotasEntregaHistorico SET dctoPP_base = 150, formaPago = 'Transferencia', banco = 'Banco Norte'")
+        Dim m As New MostrarReportNotaEntrega(Bd(), "AB", 600)
+        Dim fila = TomarGrafico().tabla(1)
+        Assert.Equal(" - Validez: 30 días", fila.Texto22)
+        Assert.Equal("Transferencia", fila.Texto8)
+        Assert.Equal("Banco Norte", fila.Texto9)
+    End Sub
+
+    <Fact>
+    Sub Talleres_OrdenDeTrabajoConLineasTotalesYPie()
+        Sql("DELETE FROM Ventas1", "DELETE FROM LineasPres1", "DELETE FROM cdgCli",
+            "INSERT INTO Ventas1 (NumVenta, CodGestion, NomArt, Fecha, precio, Total, BaseImpo, TotalImpuesto1, TotalImpuesto2, Seccion, " &
+            "UnidadEntrada, Empleado) VALUES (800, 'MO-1', 'Mano de obra', '2026-12-05', 40, 48.4, 40, 0, 8.4, 2, 'HORAS', 3), " &
+            "(800, 'REC-7', 'Filtro de aceite', '2026-12-05', 12.5, 30.25, 25, 0, 5.25, 2, 'UDS', 3)",
+            "INSERT INTO LineasPres1 (NumVenta, NumLinea, Cantidad, precio, Total) VALUES (800, 2, 2, 12.5, 30.25), (800, 1, 1, 40, 48.4)",
+            "INSERT INTO cdgCli (CodCliente, CobPortes, ImportePortesFijo, IdVehiculo) VALUES (7, 0, 0, 0)",
+            "INSERT INTO Empresa (EMP_OBSERVACIONES) VALUES ('Garantía de 3 meses')")
         Dim m As New MostrarReportTalleres(Bd(), "PR", 800, "", "A4", 2)
         Dim f = TomarGrafico()
         Assert.Equal("ImpresionVentas.RepOrdenTrabajo_A4.rdlc", f.ReportViewer1.LocalReport.ReportEmbeddedResource)
+        Assert.Equal({48.4, 30.25}, f.tabla.Select(Function(d) d.Numerico3))
+        Assert.Equal(127.05, f.tabla(1).Numerico9, 6)
+        Assert.Equal({1.0, 2.0}, f.desgloseImpuestos.Select(Function(d) d.Numerico1))
         Assert.Equal("Garantía de 3 meses", f.Observaciones(0).Texto1)
         Assert.Equal("GRACIAS POR SU VISITA", f.Observaciones(1).Texto2)
     End Sub

@@ -253,7 +253,11 @@ CREATE TABLE IF NOT EXISTS NotasEntrega (
   cabeceraNotaEntrega VARCHAR(100), fecha DATETIME, observVentas VARCHAR(255),
   dctoPP_importe DOUBLE NOT NULL DEFAULT 0, dctoPP_base DOUBLE NOT NULL DEFAULT 0, dctoPP_porcentaje DOUBLE,
   vencimientoRepresentantes VARCHAR(60), idPlazoPago INT, idContacto INT, dir_envio VARCHAR(150),
-  idClienteDireccionEnvio INT, desgloseIVA BOOLEAN NOT NULL DEFAULT 0
+  idClienteDireccionEnvio INT, desgloseIVA BOOLEAN NOT NULL DEFAULT 0, validezPresupuesto VARCHAR(60),
+  formaPago VARCHAR(60), modoPago VARCHAR(40), banco VARCHAR(60), telefono VARCHAR(20), iban VARCHAR(40),
+  swift VARCHAR(20), fax VARCHAR(20), email VARCHAR(100), web VARCHAR(100), ncc VARCHAR(40), ncc2 VARCHAR(40),
+  texto_alternativo_forma VARCHAR(100), texto_alternativo_banco VARCHAR(100), ibanBanco VARCHAR(40),
+  swiftBanco VARCHAR(20), emailBanco VARCHAR(100), webBanco VARCHAR(100), nccBanco VARCHAR(40), ncc2Banco VARCHAR(40)
 );
 CREATE TABLE IF NOT EXISTS NotasEntregaHistorico LIKE NotasEntrega;
 
@@ -288,6 +292,14 @@ CREATE TABLE IF NOT EXISTS LineasPres1 (
 CREATE TABLE IF NOT EXISTS LineasLC1 LIKE LineasPres1;
 CREATE TABLE IF NOT EXISTS Empleados (cod_Empleados INT, nombre VARCHAR(60), apellido1 VARCHAR(60), activo INT);
 CREATE TABLE IF NOT EXISTS Seccion (id_Seccion INT, Descripcion_seccion VARCHAR(60));
+CREATE TABLE IF NOT EXISTS Talleres (cod_taller INT, Descripcion_seccion VARCHAR(60));
+CREATE TABLE IF NOT EXISTS cdgCli (
+  CodCliente INT, Tienda INT, CobPortes DOUBLE, ImportePortesFijo DOUBLE, IdVehiculo INT NOT NULL DEFAULT 0,
+  NumBastidor VARCHAR(40), NumSerie VARCHAR(40), Telefono VARCHAR(20), CodigoPostal VARCHAR(10),
+  Domicilio VARCHAR(150), FechaMatriculacion VARCHAR(20), Modelo VARCHAR(60), Km VARCHAR(20),
+  CodSeguridad VARCHAR(40), nSerie INT NOT NULL DEFAULT 0, Garantia VARCHAR(60), CajaFuerte INT,
+  DescripcionComercial VARCHAR(100), MovilPresupuesto VARCHAR(20)
+);
 
 -- Footer remarks of the listings (CrearListaObservaciones).
 CREATE TABLE IF NOT EXISTS configuracionticket (

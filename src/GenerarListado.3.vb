@@ -36,10 +36,9 @@ Partial Public Class GenerarListado
         Dim NombreSeguro As String = ""
         Dim NombreAuxSeguro As String = ""
         Dim NumeroBD As String = " "
-        Dim NumeroW As String = "'"
-        ' For a presupuesto, NumeroW wraps every column name in a single quote. For a sale it is
-        ' empty, so the columns go bare. Both strings are spliced into every query below, so they
-        ' must be set before any query is built.
+        Dim NumeroW As String = ""
+        ' NumeroW goes around every column name, bare for a presupuesto and a sale alike. Both strings
+        ' are spliced into every query below, so they must be set before any query is built.
         If Not esPresupuesto Then
             NumeroBD = " "
             NumeroW = ""
@@ -356,7 +355,7 @@ Partial Public Class GenerarListado
             End If
         End If
 
-        r_sqlL &= " ORDER BY " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "NumVenta" & NumeroW & " ASC, " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "NumLinea" & NumeroW & " ASC"
+        r_sqlL &= " ORDER BY " & NumeroW & "NumVenta" & NumeroW & " ASC, " & NumeroW & "NumLinea" & NumeroW & " ASC"
 
         dtPresupuesto = CDClienteVenta.ConsultaBD_DataTableReader(r_sqlL)
         While dtPresupuesto.Read()

@@ -197,8 +197,9 @@ Public Class MostrarReportAlbaran
         oListado = New GenerarListado(bd)
         oListado.esDevolucionProductos = esDevolucionProductos
         oListado.NumeroAbonoImprimir = numeroAbono
-        ' Only NumeroAbonoImprimir is set here, not NumeroVentaImprimir. esDevolucionProductos is
+        ' CrearListadoAlbaran reads the number as NumeroVentaImprimir. esDevolucionProductos is
         ' chosen by the constructor overload.
+        oListado.NumeroVentaImprimir = numeroAbono
         t = New Threading.Thread(AddressOf oListado.CrearListadoAlbaran)
         t.Start()
         mostrarEspera(True)
