@@ -332,24 +332,11 @@ CREATE TABLE IF NOT EXISTS Impresora (
   Impresora VARCHAR(100), NumLineasMaxTicket INT, Caracteres INT, Tamano VARCHAR(20),
   Logotipo VARCHAR(100), LogotipoTicket VARCHAR(100), CodBarras VARCHAR(1) NOT NULL DEFAULT 'N'
 );
-CREATE TABLE IF NOT EXISTS LineasImpresora (id INT, Linea VARCHAR(255));
+-- frm_DiseñoTicket opens with the lines that its Guardar writes to tbDiseñoTicket.
+DROP TABLE IF EXISTS LineasImpresora;
+CREATE OR REPLACE VIEW LineasImpresora AS SELECT NumLinea AS id, CamposTickets AS Linea FROM tbDiseñoTicket;
 CREATE TABLE IF NOT EXISTS tbNumLineas (NumLineas INT);
 CREATE TABLE IF NOT EXISTS serverconfig (EmpresaCabecera VARCHAR(100));
-CREATE TABLE IF NOT EXISTS Empresas (
-  NombreEmpresa VARCHAR(100), DireccionEmpresa VARCHAR(150), PoblacionEmpresa VARCHAR(60),
-  ProvinciaEmpresa VARCHAR(60), CifEmpresa VARCHAR(20), WebEmpresa VARCHAR(100), TelefonoEmpresa VARCHAR(20),
-  EmailEmpresa VARCHAR(100), Desglose BOOLEAN, MostrarSubTotal BOOLEAN, CodigoBarras_Descripcion BOOLEAN,
-  VariasLineasDesc BOOLEAN, Comentario_Empleado VARCHAR(100), Comentario_Empleado_Textos VARCHAR(100),
-  Comentario_Cliente VARCHAR(100), Comentario_DNI VARCHAR(100), Comentario_Direccion VARCHAR(100),
-  Comentario_Poblacion VARCHAR(100), MostrarPUnit BOOLEAN, Imprimir_Cantidad_Literal BOOLEAN,
-  Forma_Pago VARCHAR(100), Impuestos_Incluidos VARCHAR(100), Despedida VARCHAR(100),
-  Comentario_Fin_Factura VARCHAR(255), Uds VARCHAR(20), Concepto VARCHAR(40), P_Unit VARCHAR(20),
-  Importe VARCHAR(20), Importe_Final_Col VARCHAR(20), Entregado VARCHAR(20), Cambio VARCHAR(20),
-  Nombre_Impuesto VARCHAR(20), Base_Imponible VARCHAR(20), Cuota VARCHAR(20),
-  NumeroLineas INT NOT NULL DEFAULT 0, DatosEmpresa_Online BOOLEAN
-);
-CREATE TABLE IF NOT EXISTS ComentariosExtra (Comentario VARCHAR(255));
-CREATE TABLE IF NOT EXISTS Protecciones (Nombre_BandaMagnetica VARCHAR(60), Activo BOOLEAN);
 CREATE TABLE IF NOT EXISTS datosCalculosVarios (campo VARCHAR(60), importe DOUBLE);
 CREATE TABLE IF NOT EXISTS tablaempresa (CodigoQR VARCHAR(255));
 CREATE TABLE IF NOT EXISTS VALES (FECHA DATE);
@@ -380,6 +367,27 @@ CREATE OR REPLACE VIEW UltimoDisenoPV AS
   UNION ALL SELECT 5, Linea6 FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV)
   UNION ALL SELECT 6, Linea7 FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV)
   UNION ALL SELECT 7, Linea8 FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV);
+-- frm_DisTicketOnOff opens with the design it saved: Empresas is the latest ParametrosPV row under the
+-- names its load reads (the header lines in load order; the company's data is the first row), and
+-- ComentariosExtra and Protecciones are the barcode and data-protection switches it saved in ConfiguracionPV.
+DROP TABLE IF EXISTS Empresas, ComentariosExtra, Protecciones;
+CREATE OR REPLACE VIEW Empresas AS
+  SELECT Linea1 AS NombreEmpresa, Linea2 AS DireccionEmpresa, Linea3 AS PoblacionEmpresa, Linea4 AS ProvinciaEmpresa,
+    Linea5 AS CifEmpresa, Linea6 AS WebEmpresa, Linea7 AS TelefonoEmpresa, Linea8 AS EmailEmpresa,
+    VerDesglose AS Desglose, VerSubTotal AS MostrarSubTotal, VerCodigoBarrasDescripcion AS CodigoBarras_Descripcion,
+    VerVariasLineasDescripcion AS VariasLineasDesc, NombreTicket AS Comentario_Empleado,
+    NombreEmpleado AS Comentario_Empleado_Textos, NombreCliente AS Comentario_Cliente, DNI AS Comentario_DNI,
+    DireccionEnvio AS Comentario_Direccion, Poblacion AS Comentario_Poblacion, VerPrecioUnitario AS MostrarPUnit,
+    VerTotalEnLetras AS Imprimir_Cantidad_Literal, FormaPago AS Forma_Pago, ImpuestosIncluidos AS Impuestos_Incluidos,
+    Gracias AS Despedida, ComentarioFinal AS Comentario_Fin_Factura, Uds, Descripcion AS Concepto, PUnit AS P_Unit,
+    Total AS Importe, TotalFinal AS Importe_Final_Col, Entrega AS Entregado, Cambio, NombreImpuesto AS Nombre_Impuesto,
+    Base AS Base_Imponible, Cuota, IFNULL(NumeroLineas, '0') AS NumeroLineas, NULL AS DatosEmpresa_Online
+  FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV);
+CREATE OR REPLACE VIEW ComentariosExtra AS
+  SELECT Valor AS Comentario FROM ConfiguracionPV WHERE Clave = 'CODIGO_BARRAS' AND Valor = 'SI';
+CREATE OR REPLACE VIEW Protecciones AS
+  SELECT 'Protección_Datos' AS Nombre_BandaMagnetica, TRUE AS Activo FROM ConfiguracionPV
+  WHERE Clave = 'PROTECCION_DATOS' AND Valor = 'SI';
 
 -- Cash drawer and paper cut (frm_ConfCajetin).
 CREATE TABLE IF NOT EXISTS TERMINAL_ENLAZADO (VALOR_ENLAZADO VARCHAR(100), NOMBRE_TERMINAL VARCHAR(40));

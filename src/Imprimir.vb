@@ -75,9 +75,9 @@ Public Class Imprimir
         Enviar(impresora, Cortar(lineas, caracteres), 1, 0, Nothing)
     End Sub
 
-    ''' <summary>Lines still free in the ticket design.</summary>
+    ''' <summary>Lines still free in the ticket design: the lines it holds less those with text.</summary>
     Public Function numLineasDisponibles() As String
-        Return CStr(valor - LineasDiseño(0).Count)
+        Return CStr(valor - LineasDiseño(0).FindAll(Function(l) l <> "").Count)
     End Function
 
     Private Function LineasDiseño(caracteres As Integer) As List(Of String)
@@ -118,7 +118,14 @@ Public Class Imprimir
         End If
         Dim alto As Single = fuente.GetHeight(e.Graphics)
         Do While siguiente < lineasImprimir.Count AndAlso y + alto <= e.MarginBounds.Bottom
-            e.Graphics.DrawString(lineasImprimir(siguiente), fuente, Brushes.Black, x, y)
+            Dim linea As String = lineasImprimir(siguiente)
+            If InStr(linea, "<C>") > 0 Then
+                ' A line that the designer marks as centred (<C>) is centred on the printer's width, without the marker.
+                linea = Replace(linea, "<C>", "")
+                e.Graphics.DrawString(linea, fuente, Brushes.Black, e.MarginBounds.Left + (e.MarginBounds.Width - e.Graphics.MeasureString(linea, fuente).Width) / 2, y)
+            Else
+                e.Graphics.DrawString(linea, fuente, Brushes.Black, x, y)
+            End If
             y += alto
             siguiente += 1
         Loop

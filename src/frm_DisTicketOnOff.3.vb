@@ -267,10 +267,10 @@ Partial Public Class frm_DisTicketOnOff
     Private Sub Labels_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNomTicket.TextChanged, txtCambio.TextChanged, txtEntrega.TextChanged, txtTotalFinal.TextChanged, txtTotal.TextChanged, txtPUnit.TextChanged, txtDescripcion.TextChanged, txtUds.TextChanged, txtDireccion.TextChanged, txtTelefono.TextChanged, txtDNI.TextChanged, _
     txtCliente.TextChanged, txtEmpleado.TextChanged, txtCuota.TextChanged, txtBase.TextChanged, txtNomImpuesto.TextChanged, txtComentarioFinal.TextChanged, txtGracias.TextChanged, txtImpuestosIncluidos.TextChanged, txtFormaPago.TextChanged, txtPoblacion.TextChanged
         On Error Resume Next
-        ' Each source control is mirrored into the control named "txt" plus its own name, e.g.
-        ' txtCambio updates txttxtCambio. If none exists, the error is skipped and nothing is
+        ' Each source control is mirrored into its preview box, "lbl_" plus its own name, e.g.
+        ' txtCambio updates lbl_txtCambio. If none exists, the error is skipped and nothing is
         ' copied.
-        Dim TextControl As TextBox = Me.Controls.Find("txt" & sender.Name, True)(0)
+        Dim TextControl As TextBox = Me.Controls.Find("lbl_" & sender.Name, True)(0)
         If Not IsNothing(TextControl) Then
             TextControl.Text = sender.Text
         End If

@@ -86,7 +86,7 @@ Partial Public Class frm_DiseñoTicket
         mColorear = New Redimensionar.Colorear(mBD.conexion, mUtilidades.disco_num, mUtilidades.proc)
         mColorear.ColorearFormulario(Me)
         BD = mBD : conBD = mBD : conexion = mBD : objUtilidades = mUtilidades : objColorear = mColorear : tColor = mColorear
-        nombreImpresora = ImpresoraDeTickets()
+        nombreImpresora = ImpresoraDeTickets() : strTabla = nombreImpresora
 
         mColorLetra = mColorear.Obtenercolorletra
         ' Read after ColorearFormulario so the stored border colour is the themed one, not the

@@ -33,8 +33,8 @@ Partial Public Class frm_DiseñoTicket
     Sub PantallaInicial()
         CargarDatosCabecera()
         CargarDatosImpresora()
-        CargarLineas()
         CargarDatosIniciales()
+        CargarLineas()
         frGrabado.Visible = False
         ' frGrabado sits exactly where fr_botones is, so MostrarGuardado can swap one for the
         ' other in the same place.

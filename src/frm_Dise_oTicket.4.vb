@@ -38,7 +38,7 @@ Partial Public Class frm_DiseñoTicket
             conBD.Insert_BD_Local("tbDiseñoTicket", Linea, "")
 
             Linea = "INSERT INTO tbDiseñoTicket(NumLinea,CamposTickets) values(" & 2 & ","
-            Linea = Linea & "'" & TextoSQL(lectorCopiaSeguridad.Item("Cabecera_Dir1")) & "','" & TextoSQL(lectorCopiaSeguridad.Item("Cabecera_Dir2")) & "')"
+            Linea = Linea & "'" & TextoSQL(lectorCopiaSeguridad.Item("Cabecera_Dir1")) & " " & TextoSQL(lectorCopiaSeguridad.Item("Cabecera_Dir2")) & "')"
             conBD.Insert_BD_Local("tbDiseñoTicket", Linea, "")
 
             Linea = "INSERT INTO tbDiseñoTicket(NumLinea,CamposTickets) values(" & 3 & ","
@@ -159,10 +159,10 @@ Partial Public Class frm_DiseñoTicket
     Private Sub cmdAceptarCaracteres_Click(sender As System.Object, e As System.EventArgs) Handles cmdAceptarCaracteres.Click
         If txtCaracteres.Text.Length = 0 Then
             ' An empty box falls back to 38 characters per line.
-            conBD.Update_BD_Local("tbDiseñoTicket", "NumLinea=38", "CamposTicket='" & strTabla & "'")
+            conBD.Update_BD_Local("tbDiseñoTicket", "NumLinea=38", "CamposTickets='" & strTabla & "'")
             OcultarEditarCaracteres(38)
         Else
-            conBD.Update_BD_Local("tbDiseñoTicket", "NumLinea=" & txtCaracteres.Text & "'", "CamposTicket='" & strTabla & "'")
+            conBD.Update_BD_Local("tbDiseñoTicket", "NumLinea=" & txtCaracteres.Text, "CamposTickets='" & strTabla & "'")
             OcultarEditarCaracteres(txtCaracteres.Text)
         End If
 
