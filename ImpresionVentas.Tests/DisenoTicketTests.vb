@@ -3,9 +3,9 @@ Public Class DisenoTicketTests
     Private ReadOnly ut As New Utilidades.Utilidades1(Bd().conexion, "PC1", "TPV", "", "")
 
     Sub New()
-        Sql("DELETE FROM Empresas", "DELETE FROM Empresa", "DELETE FROM config_TPV_pcs", "DELETE FROM Impresoras", "DELETE FROM Impresora",
+        Sql("DELETE FROM Empresa", "DELETE FROM config_TPV_pcs", "DELETE FROM Impresoras", "DELETE FROM Impresora", "DELETE FROM ConfiguracionPV",
             "DELETE FROM ParametrosPV", "DELETE FROM tbDiseñoTicket", "DELETE FROM tbNumLineas", "DELETE FROM RGPD_informacion_base",
-            "INSERT INTO Empresas (NombreEmpresa, DireccionEmpresa, PoblacionEmpresa, CifEmpresa, NumeroLineas) VALUES ('BICIS SOL', 'C/ Mayor 5', 'Madrid', 'B11111111', 3)",
+            "INSERT INTO ParametrosPV (Linea1, Linea2, Linea3, Linea4, NumeroLineas) VALUES ('BICIS SOL', 'C/ Mayor 5', 'Madrid', 'B11111111', '3')",
             "INSERT INTO Empresa (ct_datos_0, ct_datos_1, ct_datos_3, ct_datos_4) VALUES ('BICIS SOL', 'B11111111', 'C/ Mayor 5', 'Madrid')",
             "INSERT INTO config_TPV_pcs (disco, Terminal, idProceso) VALUES ('PC1TPV', 'T1', 'TICKETS')",
             "INSERT INTO Impresoras (NombreImpresora, terminal, sTipoImpresora, NumCaracteres) VALUES ('TPV', 'T1', 'TICKETS', 40)",
@@ -27,33 +27,50 @@ Public Class DisenoTicketTests
     End Sub
 
     <Fact>
-    Sub DisTicket_VistaPreviaGuardarEImprimirPrueba()
+    Sub DisTicket_ReabreLoGuardadoCentraAlImprimirYVistaPrevia()
+        Sql("DELETE FROM ParametrosPV")
         Dim f = frm_DisTicketOnOff.Instance(Bd(), ut)
         f.Show()
-        ' The switches of the company data that the database holds are on, and the preview shows it.
-        Assert.Equal({"BICIS SOL", "C/ Mayor 5", "Madrid", "B11111111"},
-                     Enumerable.Range(1, 4).Select(Function(i) Control(Of TextBox)(f, "txtLinea_" & i).Text))
-        Assert.False(Control(Of TextBox)(f, "txtLinea_5").Visible)
-        Assert.Equal("40", Control(Of Label)(f, "lblNumCaracteres").Text)
-        Dim nombre = Control(Of btnOnOff)(f, "btnOnOffNombre")
-        nombre.Controls.OfType(Of CheckBox)().Single().Checked = True
+        For Each nombre In {"btnOnOffNombre", "btnOnOffDireccion"}
+            Dim boton = Control(Of btnOnOff)(f, nombre)
+            Invocar(boton, "lblValor_Click", boton, EventArgs.Empty)
+            Control(Of TextBox)(f, "txtEditar").Text = If(nombre = "btnOnOffNombre", "BICIS SOL", "C/ Mayor 5")
+        Next
+        Control(Of btnOnOff)(f, "btnOnOffNombre").Controls.OfType(Of CheckBox)().Single().Checked = True
         Assert.Equal(HorizontalAlignment.Center, Control(Of TextBox)(f, "txtLinea_1").TextAlign)
-        Invocar(nombre, "lblValor_Click", nombre, EventArgs.Empty)
-        Assert.False(nombre.Valor)
-        Assert.Equal("C/ Mayor 5", Control(Of TextBox)(f, "txtLinea_1").Text)
+        Control(Of TextBox)(f, "txtNomTicket").Text = "Factura"
+        Assert.Equal("Factura", Control(Of TextBox)(f, "lbl_txtNomTicket").Text)
 
         AceptarMensaje()
-        Dim texto = ImpresionTests.TextoImpreso(Sub() Pulsar(f, "cmdImprimirPrueba"))
-        Dim diseno = Bd().ConsultaBD_DataTable("SELECT CamposTickets FROM tbDiseñoTicket ORDER BY NumLinea")
-        Assert.Equal({"C/ Mayor 5", "Madrid", "B11111111"}, diseno.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
-        Assert.Contains("C/ Mayor 5", texto)
-        Assert.DoesNotContain("BICIS SOL", texto)
+        Dim lineas = ImpresionTests.TextoImpreso(Sub() Pulsar(f, "cmdImprimirPrueba")).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Dim centrada = lineas.Single(Function(l) l.Contains("BICIS SOL"))
+        Assert.DoesNotContain("<C>", centrada)
+        Assert.True(centrada.IndexOf("BICIS SOL") > lineas.Single(Function(l) l.Contains("C/ Mayor 5")).IndexOf("C/ Mayor 5") + 10)
+        f.Close()
 
-        Invocar(f, "Button1_Click", f, EventArgs.Empty)
+        Dim g As New frm_DisTicketOnOff(Bd(), ut)
+        g.Show()
+        Assert.True(Control(Of btnOnOff)(g, "btnOnOffNombre").Valor)
+        Assert.True(Control(Of btnOnOff)(g, "btnOnOffDireccion").Valor)
+        Assert.False(Control(Of btnOnOff)(g, "btnOnOffPoblacion").Valor)
+        Assert.Equal({"BICIS SOL", "C/ Mayor 5"}, {Control(Of TextBox)(g, "txtLinea_1").Text, Control(Of TextBox)(g, "txtLinea_2").Text})
+        Assert.Equal("Factura", Control(Of TextBox)(g, "txtNomTicket").Text)
+
+        Invocar(g, "Button1_Click", g, EventArgs.Empty)
         Dim proteccion = Application.OpenForms.OfType(Of frmProteccionDatos)().Single()
         proteccion.Controls.Find("txtTexto", True)(0).Text = "Sus datos se tratan según el RGPD."
         Pulsar(proteccion, "cmdGuardar")
         Assert.Equal("Sus datos se tratan según el RGPD.", Bd().ConsultaBD_DataTable("SELECT tex_info_cabecera FROM RGPD_informacion_base").Rows(0)(0))
+        g.Close()
+    End Sub
+
+    <Fact>
+    Sub DisTicket_ReabreLosInterruptoresDeCodigoDeBarrasYProteccion()
+        Sql("INSERT INTO ConfiguracionPV VALUES ('CODIGO_BARRAS', 'SI'), ('PROTECCION_DATOS', 'SI')")
+        Dim f As New frm_DisTicketOnOff(Bd(), ut)
+        f.Show()
+        Assert.True(Control(Of btnOnOff)(f, "btnOnOffCodBarras").Valor)
+        Assert.True(Control(Of btnOnOff)(f, "BtnOnOffProteccionDeDatos").Valor)
         f.Close()
     End Sub
 
@@ -84,22 +101,57 @@ Public Class DisenoTicketTests
     End Sub
 
     <Fact>
-    Sub DisenoTicket_CampoEnLineaGuardarYPrueba()
+    Sub DisenoTicket_CampoEnLineaGuardarReabrirYPrueba()
         Dim f = frm_DiseñoTicket.Instance(Bd(), ut)
         f.Show()
+        ' Every control the code uses has a place and a size inside its panel.
+        Dim controles = f.Controls.Find("fr_cabecera", False)(0).Controls.Cast(Of Windows.Forms.Control)().ToList()
+        Dim i = 0
+        Do While i < controles.Count
+            If TypeOf controles(i) Is Panel Then controles.AddRange(controles(i).Controls.Cast(Of Windows.Forms.Control)())
+            i += 1
+        Loop
+        Assert.All(controles, Sub(c) Assert.True(c.Width > 0 AndAlso c.Height > 0 AndAlso c.Parent.ClientRectangle.Contains(c.Bounds), c.Name))
+        Assert.Equal("30", Control(Of Label)(f, "lblNumLineas").Text)
+
         Dim campo = Control(Of TextBox)(f, "lbl_datos_0")
         Dim linea = Control(Of TextBox)(f, "ct_datos_2")
         Invocar(f, "lbl_datos_3_Click", campo, EventArgs.Empty)
         Invocar(f, "ct_datos_Click", linea, EventArgs.Empty)
         Assert.Equal("BICIS SOL", linea.Text)
-        Control(Of Label)(f, "lblNumLineas").Text = "12"
+        Control(Of TextBox)(f, "ct_datos_3").Text = "Gracias por su visita"
         Pulsar(f, "cmdGuardarDiseño")
         Dim diseno = Bd().ConsultaBD_DataTable("SELECT NumLinea, CamposTickets FROM tbDiseñoTicket ORDER BY NumLinea")
         Assert.Equal(21, diseno.Rows.Count)
-        Assert.Equal("BICIS SOL", diseno.Rows(2)("CamposTickets"))
-        Assert.Equal(12, CInt(Bd().ConsultaBD_DataTable("SELECT NumLineas FROM tbNumLineas").Rows(0)(0)))
-        Assert.Contains("BICIS SOL", ImpresionTests.TextoImpreso(Sub() Pulsar(f, "cmdPrueba")))
-        ' Salir is hidden while the saved notice shows.
+        Assert.Equal({"BICIS SOL", "Gracias por su visita"}, {diseno.Rows(2)("CamposTickets"), diseno.Rows(3)("CamposTickets")})
+        Assert.Equal(30, CInt(Bd().ConsultaBD_DataTable("SELECT NumLineas FROM tbNumLineas").Rows(0)(0)))
+        Assert.Contains("Gracias por su visita", ImpresionTests.TextoImpreso(Sub() Pulsar(f, "cmdPrueba")))
+        Invocar(f, "cmd_Salir_Click", f, EventArgs.Empty)
+
+        f = frm_DiseñoTicket.Instance(Bd(), ut)
+        f.Show()
+        Assert.Equal("BICIS SOL", Control(Of TextBox)(f, "ct_datos_2").Text)
+        Assert.Equal("Gracias por su visita", Control(Of TextBox)(f, "ct_datos_3").Text)
+        Assert.Equal("28", Control(Of Label)(f, "lblNumLineas").Text)
+        Invocar(f, "cmd_Salir_Click", f, EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Sub DisenoTicket_AceptarCaracteresDejaLasLineasYPredefinidoEscribeLaCabecera()
+        Sql("DELETE FROM tbCopiaSeguridad", "DELETE FROM serverconfig",
+            "INSERT INTO tbCopiaSeguridad VALUES ('BICIS SOL', 'Bicicletas', 'C/ Mayor 5', 'Madrid', '910000001', 'www.bicis.es')",
+            "INSERT INTO tbDiseñoTicket VALUES (0, 'BICIS SOL'), (1, ''), (2, 'Gracias')")
+        Dim f = frm_DiseñoTicket.Instance(Bd(), ut)
+        f.Show()
+        Control(Of TextBox)(f, "txtCaracteres").Text = "32"
+        Pulsar(f, "cmdAceptarCaracteres")
+        Assert.Equal({"BICIS SOL", "", "Gracias"}, Enumerable.Range(0, 3).Select(Function(i) Control(Of TextBox)(f, "ct_datos_" & i).Text))
+        Assert.Equal(3, Bd().ConsultaBD_DataTable("SELECT NumLinea FROM tbDiseñoTicket WHERE NumLinea < 3").Rows.Count)
+
+        Pulsar(f, "Button1")
+        Pulsar(f, "cmdPredefinido")
+        Assert.Equal("C/ Mayor 5 Madrid", Control(Of TextBox)(f, "ct_datos_2").Text)
+        Assert.Equal("DatosArticulos", Control(Of TextBox)(f, "ct_datos_5").Text)
         Invocar(f, "cmd_Salir_Click", f, EventArgs.Empty)
     End Sub
 

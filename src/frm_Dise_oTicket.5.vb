@@ -116,7 +116,7 @@ Partial Public Class frm_DiseñoTicket
         Dim impresoras As New frm_Impresoras(conexion, objUtilidades.disco_num, objUtilidades.proc)
         impresoras.ShowDialog()
         ' Clears the shared reference so it does not point at this closed form.
-        instancia = Nothing
+        mInstancia = Nothing
         Close()
     End Sub
 
