@@ -97,7 +97,7 @@ Public Class DocumentosVentaTests
         Dim pdf = Path.Combine(Path.GetTempPath(), "recibo200.pdf")
         Dim m As New MostrarReport(Bd(), "recibo", 200, pdf, "")
         Dim texto = File.ReadAllText(pdf)
-        For Each v In {"Numerico5=80;", "Numerico6=176.8;", "Numerico9=96.8;", "Pendiente: 0"}
+        For Each v In {"Numerico5=80;", $"Numerico6={176.8};", $"Numerico9={96.8};", "Pendiente: 0"}
             Assert.Contains(v, texto)
         Next
         Assert.Equal("PAGADO", Bd().ConsultaBD_DataTable("SELECT TxtPagare FROM HistoricoPedidos WHERE Venta = 200").Rows(0)(0))
@@ -115,8 +115,8 @@ Public Class DocumentosVentaTests
         Dim m As New MostrarReport(Bd(), "boleta", 40, pdf, "")
         Dim texto = File.ReadAllText(pdf)
         ' The lines' query sums with no GROUP BY: one row per boleta, with the first line's own columns.
-        For Each v In {"Texto8=Contado;", "Texto18=40;", "Texto19=Silla roble;", "Numerico2=2;", "Numerico3=150;", "Numerico4=31.5;",
-                       "Numerico6=131.5;", "Numerico7=131.5;", "Numerico9=100;", "1 Mesa Uds:-1"}
+        For Each v In {"Texto8=Contado;", "Texto18=40;", "Texto19=Silla roble;", "Numerico2=2;", "Numerico3=150;", $"Numerico4={31.5};",
+                       $"Numerico6={131.5};", $"Numerico7={131.5};", "Numerico9=100;", "1 Mesa Uds:-1"}
             Assert.Contains(v, texto)
         Next
     End Sub
@@ -133,7 +133,7 @@ Public Class DocumentosVentaTests
         Dim pdf = Path.Combine(Path.GetTempPath(), "ventas600.pdf")
         Dim m As New MostrarReport(taller, "ventas", 600, pdf, "")
         Dim texto = File.ReadAllText(pdf)
-        For Each v In {"Numerico2=60;", "Numerico6=60.5;", "Numerico2=36.3;", "Numerico7=122;", "Numerico9=80;", "Numerico2=12; Numerico3=4;",
+        For Each v In {"Numerico2=60;", $"Numerico6={60.5};", $"Numerico2={36.3};", "Numerico7=122;", "Numerico9=80;", "Numerico2=12; Numerico3=4;",
                        "Numerico1=18; Numerico2=20; Numerico3=1; Numerico4=2;"}
             Assert.Contains(v, texto)
         Next
