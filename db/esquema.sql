@@ -108,7 +108,8 @@ CREATE TABLE IF NOT EXISTS HistoricoPedidos (
   TotalBase DOUBLE, TotalObservaciones DOUBLE NOT NULL DEFAULT 0, PorcentajeDto DOUBLE,
   PorcentajeRappel DOUBLE, NumeroVencimientos INT NOT NULL DEFAULT 0, CodigoObra INT,
   CodigoCCCliente VARCHAR(40), NumeroDoc VARCHAR(40), FechaVto DATETIME, TicketbaiQR VARCHAR(255),
-  DescripcionPago VARCHAR(100), FormaPago INT, FacturaReducida BOOLEAN NOT NULL DEFAULT 0
+  DescripcionPago VARCHAR(100), FormaPago INT, FacturaReducida BOOLEAN NOT NULL DEFAULT 0, Numfactura INT,
+  TxtPagare VARCHAR(20)
 );
 
 CREATE TABLE IF NOT EXISTS LineasVentas (
@@ -229,7 +230,8 @@ CREATE TABLE IF NOT EXISTS ListadosImpresion (
   texto13 VARCHAR(100), texto16 VARCHAR(100), texto17 VARCHAR(100), texto18 VARCHAR(100),
   texto5 VARCHAR(100), textolibre4 VARCHAR(100), VehiculoTaller VARCHAR(60), idVehiculo INT,
   matricula VARCHAR(20), IdVehiculoVenta INT, VehiculoDescripcion VARCHAR(100),
-  matriculaVehiculo VARCHAR(20), `Fecha Matriculacion` DATETIME, FechaEntrega DATETIME
+  matriculaVehiculo VARCHAR(20), `Fecha Matriculacion` DATETIME, FechaEntrega DATETIME, precio DOUBLE,
+  cantidad DOUBLE, dto_imp DOUBLE
 );
 
 CREATE TABLE IF NOT EXISTS Tabla (`NúmeroVenta` INT, idcliente INT, tienda INT);
@@ -253,7 +255,11 @@ CREATE TABLE IF NOT EXISTS NotasEntrega (
   cabeceraNotaEntrega VARCHAR(100), fecha DATETIME, observVentas VARCHAR(255),
   dctoPP_importe DOUBLE NOT NULL DEFAULT 0, dctoPP_base DOUBLE NOT NULL DEFAULT 0, dctoPP_porcentaje DOUBLE,
   vencimientoRepresentantes VARCHAR(60), idPlazoPago INT, idContacto INT, dir_envio VARCHAR(150),
-  idClienteDireccionEnvio INT, desgloseIVA BOOLEAN NOT NULL DEFAULT 0
+  idClienteDireccionEnvio INT, desgloseIVA BOOLEAN NOT NULL DEFAULT 0, validezPresupuesto VARCHAR(60),
+  formaPago VARCHAR(60), modoPago VARCHAR(40), banco VARCHAR(60), telefono VARCHAR(20), iban VARCHAR(40),
+  swift VARCHAR(20), fax VARCHAR(20), email VARCHAR(100), web VARCHAR(100), ncc VARCHAR(40), ncc2 VARCHAR(40),
+  texto_alternativo_forma VARCHAR(100), texto_alternativo_banco VARCHAR(100), ibanBanco VARCHAR(40),
+  swiftBanco VARCHAR(20), emailBanco VARCHAR(100), webBanco VARCHAR(100), nccBanco VARCHAR(40), ncc2Banco VARCHAR(40)
 );
 CREATE TABLE IF NOT EXISTS NotasEntregaHistorico LIKE NotasEntrega;
 
@@ -288,6 +294,14 @@ CREATE TABLE IF NOT EXISTS LineasPres1 (
 CREATE TABLE IF NOT EXISTS LineasLC1 LIKE LineasPres1;
 CREATE TABLE IF NOT EXISTS Empleados (cod_Empleados INT, nombre VARCHAR(60), apellido1 VARCHAR(60), activo INT);
 CREATE TABLE IF NOT EXISTS Seccion (id_Seccion INT, Descripcion_seccion VARCHAR(60));
+CREATE TABLE IF NOT EXISTS Talleres (cod_taller INT, Descripcion_seccion VARCHAR(60));
+CREATE TABLE IF NOT EXISTS cdgCli (
+  CodCliente INT, Tienda INT, CobPortes DOUBLE, ImportePortesFijo DOUBLE, IdVehiculo INT NOT NULL DEFAULT 0,
+  NumBastidor VARCHAR(40), NumSerie VARCHAR(40), Telefono VARCHAR(20), CodigoPostal VARCHAR(10),
+  Domicilio VARCHAR(150), FechaMatriculacion VARCHAR(20), Modelo VARCHAR(60), Km VARCHAR(20),
+  CodSeguridad VARCHAR(40), nSerie INT NOT NULL DEFAULT 0, Garantia VARCHAR(60), CajaFuerte INT,
+  DescripcionComercial VARCHAR(100), MovilPresupuesto VARCHAR(20)
+);
 
 -- Footer remarks of the listings (CrearListaObservaciones).
 CREATE TABLE IF NOT EXISTS configuracionticket (
@@ -324,24 +338,11 @@ CREATE TABLE IF NOT EXISTS Impresora (
   Impresora VARCHAR(100), NumLineasMaxTicket INT, Caracteres INT, Tamano VARCHAR(20),
   Logotipo VARCHAR(100), LogotipoTicket VARCHAR(100), CodBarras VARCHAR(1) NOT NULL DEFAULT 'N'
 );
-CREATE TABLE IF NOT EXISTS LineasImpresora (id INT, Linea VARCHAR(255));
+-- frm_DiseñoTicket opens with the lines that its Guardar writes to tbDiseñoTicket.
+DROP TABLE IF EXISTS LineasImpresora;
+CREATE OR REPLACE VIEW LineasImpresora AS SELECT NumLinea AS id, CamposTickets AS Linea FROM tbDiseñoTicket;
 CREATE TABLE IF NOT EXISTS tbNumLineas (NumLineas INT);
 CREATE TABLE IF NOT EXISTS serverconfig (EmpresaCabecera VARCHAR(100));
-CREATE TABLE IF NOT EXISTS Empresas (
-  NombreEmpresa VARCHAR(100), DireccionEmpresa VARCHAR(150), PoblacionEmpresa VARCHAR(60),
-  ProvinciaEmpresa VARCHAR(60), CifEmpresa VARCHAR(20), WebEmpresa VARCHAR(100), TelefonoEmpresa VARCHAR(20),
-  EmailEmpresa VARCHAR(100), Desglose BOOLEAN, MostrarSubTotal BOOLEAN, CodigoBarras_Descripcion BOOLEAN,
-  VariasLineasDesc BOOLEAN, Comentario_Empleado VARCHAR(100), Comentario_Empleado_Textos VARCHAR(100),
-  Comentario_Cliente VARCHAR(100), Comentario_DNI VARCHAR(100), Comentario_Direccion VARCHAR(100),
-  Comentario_Poblacion VARCHAR(100), MostrarPUnit BOOLEAN, Imprimir_Cantidad_Literal BOOLEAN,
-  Forma_Pago VARCHAR(100), Impuestos_Incluidos VARCHAR(100), Despedida VARCHAR(100),
-  Comentario_Fin_Factura VARCHAR(255), Uds VARCHAR(20), Concepto VARCHAR(40), P_Unit VARCHAR(20),
-  Importe VARCHAR(20), Importe_Final_Col VARCHAR(20), Entregado VARCHAR(20), Cambio VARCHAR(20),
-  Nombre_Impuesto VARCHAR(20), Base_Imponible VARCHAR(20), Cuota VARCHAR(20),
-  NumeroLineas INT NOT NULL DEFAULT 0, DatosEmpresa_Online BOOLEAN
-);
-CREATE TABLE IF NOT EXISTS ComentariosExtra (Comentario VARCHAR(255));
-CREATE TABLE IF NOT EXISTS Protecciones (Nombre_BandaMagnetica VARCHAR(60), Activo BOOLEAN);
 CREATE TABLE IF NOT EXISTS datosCalculosVarios (campo VARCHAR(60), importe DOUBLE);
 CREATE TABLE IF NOT EXISTS tablaempresa (CodigoQR VARCHAR(255));
 CREATE TABLE IF NOT EXISTS VALES (FECHA DATE);
@@ -372,6 +373,27 @@ CREATE OR REPLACE VIEW UltimoDisenoPV AS
   UNION ALL SELECT 5, Linea6 FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV)
   UNION ALL SELECT 6, Linea7 FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV)
   UNION ALL SELECT 7, Linea8 FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV);
+-- frm_DisTicketOnOff opens with the design it saved: Empresas is the latest ParametrosPV row under the
+-- names its load reads (the header lines in load order; the company's data is the first row), and
+-- ComentariosExtra and Protecciones are the barcode and data-protection switches it saved in ConfiguracionPV.
+DROP TABLE IF EXISTS Empresas, ComentariosExtra, Protecciones;
+CREATE OR REPLACE VIEW Empresas AS
+  SELECT Linea1 AS NombreEmpresa, Linea2 AS DireccionEmpresa, Linea3 AS PoblacionEmpresa, Linea4 AS ProvinciaEmpresa,
+    Linea5 AS CifEmpresa, Linea6 AS WebEmpresa, Linea7 AS TelefonoEmpresa, Linea8 AS EmailEmpresa,
+    VerDesglose AS Desglose, VerSubTotal AS MostrarSubTotal, VerCodigoBarrasDescripcion AS CodigoBarras_Descripcion,
+    VerVariasLineasDescripcion AS VariasLineasDesc, NombreTicket AS Comentario_Empleado,
+    NombreEmpleado AS Comentario_Empleado_Textos, NombreCliente AS Comentario_Cliente, DNI AS Comentario_DNI,
+    DireccionEnvio AS Comentario_Direccion, Poblacion AS Comentario_Poblacion, VerPrecioUnitario AS MostrarPUnit,
+    VerTotalEnLetras AS Imprimir_Cantidad_Literal, FormaPago AS Forma_Pago, ImpuestosIncluidos AS Impuestos_Incluidos,
+    Gracias AS Despedida, ComentarioFinal AS Comentario_Fin_Factura, Uds, Descripcion AS Concepto, PUnit AS P_Unit,
+    Total AS Importe, TotalFinal AS Importe_Final_Col, Entrega AS Entregado, Cambio, NombreImpuesto AS Nombre_Impuesto,
+    Base AS Base_Imponible, Cuota, IFNULL(NumeroLineas, '0') AS NumeroLineas, NULL AS DatosEmpresa_Online
+  FROM ParametrosPV WHERE Id = (SELECT MAX(Id) FROM ParametrosPV);
+CREATE OR REPLACE VIEW ComentariosExtra AS
+  SELECT Valor AS Comentario FROM ConfiguracionPV WHERE Clave = 'CODIGO_BARRAS' AND Valor = 'SI';
+CREATE OR REPLACE VIEW Protecciones AS
+  SELECT 'Protección_Datos' AS Nombre_BandaMagnetica, TRUE AS Activo FROM ConfiguracionPV
+  WHERE Clave = 'PROTECCION_DATOS' AND Valor = 'SI';
 
 -- Cash drawer and paper cut (frm_ConfCajetin).
 CREATE TABLE IF NOT EXISTS TERMINAL_ENLAZADO (VALOR_ENLAZADO VARCHAR(100), NOMBRE_TERMINAL VARCHAR(40));
