@@ -6,6 +6,7 @@ Public Module DialectoSQL
 
     Private ReadOnly Literal As New Regex("'(?:[^']|'')*'")
     Private ReadOnly Top As New Regex("^\s*select\s+top\s+(\d+)\s+", RegexOptions.IgnoreCase)
+    Private ReadOnly Llamada As New Regex("\b(isnull|convert)\s*\(", RegexOptions.IgnoreCase)
 
     ''' <summary>Returns sql in MariaDB's dialect.</summary>
     Public Function AMariaDB(sql As String) As String
@@ -39,10 +40,9 @@ Public Module DialectoSQL
 
     ''' <summary>Two-argument isnull(a, b) becomes ifnull(a, b); CONVERT(varchar[(n)], x, 103|111) becomes date_format.</summary>
     Private Function Funciones(sql As String) As String
-        Dim llamada As New Regex("\b(isnull|convert)\s*\(", RegexOptions.IgnoreCase)
         Dim pos As Integer = 0
         Do
-            Dim m As Match = llamada.Match(sql, pos)
+            Dim m As Match = Llamada.Match(sql, pos)
             If Not m.Success Then Return sql
             Dim partes As List(Of String) = Argumentos(sql, m.Index + m.Length)
             If partes Is Nothing Then Return sql
@@ -61,7 +61,7 @@ Public Module DialectoSQL
                 pos = m.Index + m.Length
             Else
                 sql = sql.Substring(0, m.Index) & nuevo & sql.Substring(fin)
-                pos = m.Index + If(nuevo.StartsWith("ifnull"), 7, 12)
+                pos = m.Index + nuevo.IndexOf("("c) + 1
             End If
         Loop
     End Function
