@@ -43,6 +43,7 @@ Public Class DisenoTicketTests
 
         AceptarMensaje()
         Dim lineas = ImpresionTests.TextoImpreso(Sub() Pulsar(f, "cmdImprimirPrueba")).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal("Factura", lineas(0).Trim())
         Dim centrada = lineas.Single(Function(l) l.Contains("BICIS SOL"))
         Assert.DoesNotContain("<C>", centrada)
         Assert.True(centrada.IndexOf("BICIS SOL") > lineas.Single(Function(l) l.Contains("C/ Mayor 5")).IndexOf("C/ Mayor 5") + 10)
@@ -55,6 +56,12 @@ Public Class DisenoTicketTests
         Assert.False(Control(Of btnOnOff)(g, "btnOnOffPoblacion").Valor)
         Assert.Equal({"BICIS SOL", "C/ Mayor 5"}, {Control(Of TextBox)(g, "txtLinea_1").Text, Control(Of TextBox)(g, "txtLinea_2").Text})
         Assert.Equal("Factura", Control(Of TextBox)(g, "txtNomTicket").Text)
+        ' The centred line reopens with its box ticked and keeps its marker through another save.
+        Assert.True(Control(Of btnOnOff)(g, "btnOnOffNombre").Controls.OfType(Of CheckBox)().Single().Checked)
+        Assert.False(Control(Of btnOnOff)(g, "btnOnOffDireccion").Controls.OfType(Of CheckBox)().Single().Checked)
+        AceptarMensaje()
+        Pulsar(g, "cmdGuardarDiseño")
+        Assert.Equal({"BICIS SOL<C>", "C/ Mayor 5"}, Bd().ConsultaBD_DataTable("SELECT CamposTickets FROM tbDiseñoTicket WHERE CamposTickets <> '' ORDER BY NumLinea").Rows.Cast(Of DataRow)().Select(Function(r) r(0)))
 
         Invocar(g, "Button1_Click", g, EventArgs.Empty)
         Dim proteccion = Application.OpenForms.OfType(Of frmProteccionDatos)().Single()

@@ -113,11 +113,26 @@ Public Class DocumentosVentaTests
             "('Mesa pino', 40, 2, 1, 50, 21, 0, 0, 0, 0, 0, 0, 0, '2026-12-07', 'Mesa', 'True')")
         Dim pdf = Path.Combine(Path.GetTempPath(), "boleta40.pdf")
         Dim m As New MostrarReport(Bd(), "boleta", 40, pdf, "")
-        Dim texto = File.ReadAllText(pdf)
-        ' The lines' query sums with no GROUP BY: one row per boleta, with the first line's own columns.
-        For Each v In {"Texto8=Contado;", "Texto18=40;", "Texto19=Silla roble;", "Numerico2=2;", "Numerico3=150;", $"Numerico4={31.5};",
-                       $"Numerico6={131.5};", $"Numerico7={131.5};", "Numerico9=100;", "1 Mesa Uds:-1"}
-            Assert.Contains(v, texto)
+        ' One row per boleta, each with its own amounts; the totals add both.
+        Dim filas = File.ReadAllText(pdf).Split({"Texto1=Numero cliente"}, StringSplitOptions.None)
+        Assert.Equal(3, filas.Length)
+        For Each v In {"Texto8=Contado;", "Numerico2=2;", "Numerico3=100;", "Numerico4=21;", "Numerico6=121;", $"Numerico7={181.5};", "Numerico9=150;"}
+            Assert.Contains(v, filas.Single(Function(f) f.Contains("Texto19=Silla roble;")))
+        Next
+        For Each v In {"Numerico3=50;", $"Numerico4={10.5};", $"Numerico6={60.5};", $"Numerico7={181.5};"}
+            Assert.Contains(v, filas.Single(Function(f) f.Contains("Texto19=Mesa pino;")))
+        Next
+        Assert.Contains("1 Mesa Uds:-1", filas.Last())
+
+        ' An invoiced boleta reads the company and shipping columns of its invoice query.
+        Sql("INSERT INTO FacturasClientes VALUES (9, 9, '2026-12-08', NULL, NULL)",
+            "INSERT INTO Boletas (Numero_E, Numero_FL, id_Articulo, Unidades, Importe, IvaP, Recargo, Numero_Factura, Importe_A_Cuenta_A, " &
+            "Cambio, Observaciones_L, Observaciones, idEmpresa, nombre_Via_Envio, Nombre_Envio, Numero_Envio, poblacion_Envio, Notas) VALUES " &
+            "('B-9', 41, 1, 1, 20, 21, 0, 9, 0, 0, 0, 0, 3, 'Calle', 'Ana Ruiz', '12', 'Soria', 'Por la tarde')")
+        m = New MostrarReport(Bd(), "boleta", 41, pdf, "")
+        Dim factura = File.ReadAllText(pdf)
+        For Each v In {"Texto10=3;", "Texto12=Calle;", "Texto13=Ana Ruiz;", "Texto15=Soria;"}
+            Assert.Contains(v, factura)
         Next
     End Sub
 

@@ -185,7 +185,8 @@ CREATE TABLE IF NOT EXISTS Boletas (
   poblacion_Envio VARCHAR(60), Provincia_Envio VARCHAR(60), cpostal_envio VARCHAR(10),
   pais_envio VARCHAR(60), Observaciones_L INT, Observaciones_Temporada DOUBLE,
   Observaciones_en_locales DOUBLE, Observaciones DOUBLE, FechaOperacion DATETIME,
-  FechaEntrega DATETIME, FechaRecepcion DATETIME, Concepto VARCHAR(100), Exento VARCHAR(5)
+  FechaEntrega DATETIME, FechaRecepcion DATETIME, Concepto VARCHAR(100), Exento VARCHAR(5),
+  idEmpresa INT, nombre_Via_Envio VARCHAR(60), Numero_Envio VARCHAR(20), Notas TEXT
 );
 
 CREATE TABLE IF NOT EXISTS Articulos (id INT, Moneda VARCHAR(5));

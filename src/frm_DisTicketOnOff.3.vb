@@ -101,6 +101,7 @@ Partial Public Class frm_DisTicketOnOff
     Private Sub cmdImprimirPrueba_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdImprimirPrueba.Click
         ' The design is saved before the test ticket is printed; keep this order.
         Call cmdGuardarDiseño_Click(cmdGuardarDiseño, Nothing)
+        strNomTicket = txtNomTicket.Text
         objImprimir.ImprimirTicket1(strNomTicket, intIDTerminal, strImpresora, -1, "", 0, 0, Nothing)
     End Sub
 

@@ -176,10 +176,10 @@ Partial Public Class frm_DisTicketOnOff
         btnOnOffPUnitario_CambiaValor()
     End Sub
 
-    ''' <summary>Applies the centring of each header switch to its line.</summary>
+    ''' <summary>Ticks the "Centrado" box of each header switch whose loaded line holds the centring marker.</summary>
     Private Sub GirosFaltaCentradoBils()
         For Each boton In {btnOnOffNombre, btnOnOffDireccion, btnOnOffPoblacion, btnOnOffProvincia, btnOnOffCIF, btnOnOffWeb, btnOnOffTelefono, btnOnOffEmail}
-            ValidaCentrado(boton)
+            boton.chkCentrado.Checked = boton.Linea <> -1 AndAlso InStr(ListaCabecera.Items.Item(boton.Linea), strCentrado) <> 0
         Next
     End Sub
 
