@@ -110,16 +110,17 @@ Public Class DocumentosVentaTests
             "INSERT INTO Boletas (Numero_E, Numero_FL, id_Articulo, Unidades, Importe, IvaP, Recargo, Numero_Factura, Importe_A_Cuenta_A, " &
             "Cambio, Observaciones_L, Observaciones_Temporada, Observaciones_en_locales, FechaOperacion, Concepto, Exento) VALUES " &
             "('Silla roble', 40, 1, 2, 100, 21, 0, 0, 0, 0, 0, 0, 0, '2026-12-07', 'Silla', 'False'), " &
+            "('Silla roble', 40, 1, 1, 30, 21, 0, 0, 0, 0, 0, 0, 0, '2026-12-07', 'Silla', 'False'), " &
             "('Mesa pino', 40, 2, 1, 50, 21, 0, 0, 0, 0, 0, 0, 0, '2026-12-07', 'Mesa', 'True')")
         Dim pdf = Path.Combine(Path.GetTempPath(), "boleta40.pdf")
         Dim m As New MostrarReport(Bd(), "boleta", 40, pdf, "")
-        ' One row per boleta, each with its own amounts; the totals add both.
+        ' One row per sale line, each with its own amounts; the totals add all three.
         Dim filas = File.ReadAllText(pdf).Split({"Texto1=Numero cliente"}, StringSplitOptions.None)
-        Assert.Equal(3, filas.Length)
-        For Each v In {"Texto8=Contado;", "Numerico2=2;", "Numerico3=100;", "Numerico4=21;", "Numerico6=121;", $"Numerico7={181.5};", "Numerico9=150;"}
-            Assert.Contains(v, filas.Single(Function(f) f.Contains("Texto19=Silla roble;")))
+        Assert.Equal(4, filas.Length)
+        For Each v In {"Texto8=Contado;", "Numerico2=2;", "Numerico4=21;", "Numerico6=121;", $"Numerico7={217.8};", "Numerico9=180;"}
+            Assert.Contains(v, filas.Single(Function(f) f.Contains("Texto19=Silla roble;") AndAlso f.Contains("Numerico3=100;")))
         Next
-        For Each v In {"Numerico3=50;", $"Numerico4={10.5};", $"Numerico6={60.5};", $"Numerico7={181.5};"}
+        For Each v In {"Numerico3=50;", $"Numerico4={10.5};", $"Numerico6={60.5};", $"Numerico7={217.8};"}
             Assert.Contains(v, filas.Single(Function(f) f.Contains("Texto19=Mesa pino;")))
         Next
         Assert.Contains("1 Mesa Uds:-1", filas.Last())

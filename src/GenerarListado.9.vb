@@ -13,7 +13,7 @@ Imports Redimensionar
 Partial Public Class GenerarListado
 
     ''' <summary>
-    ''' Fills listaResultado (one row per boleta) and listaSubInforme (the observations rows) for
+    ''' Fills listaResultado (one row per sale line) and listaSubInforme (the observations rows) for
     ''' the sale in NumeroVentaImprimir. It also adds notes to listaObservaciones and may set
     ''' TieneIRPF. Every row in listaResultado carries the same header, totals and payment fields,
     ''' copied into each one.
@@ -58,7 +58,7 @@ Partial Public Class GenerarListado
         conEnlace = EstablecerConexion(campoNumero_E, NumeroVentaImprimir)
 
         ' Impuestos is Importe * IvaP / 100, cast to money. Importe 100 at IvaP 21 gives 21.00.
-        ' Lines are matched by the sale number in campoNumero_FL and summed per boleta.
+        ' Lines are matched by the sale number in campoNumero_FL.
         Dim consulta As String = "SELECT " + campoNumero_E + ", " + campoNumero_FL + ", Unidades, Recargo, Importe, sum(Unidades) as TUnidades," _
                 + " sum(Importe) as TImporteLinea, sum(CAST((" + BaseDatosECI.nombreTabla + ".Importe * " + BaseDatosECI.nombreTabla + ".IvaP / 100) AS money)) as Impuestos FROM " + BaseDatosECI.nombreTabla _
                 + " INNER JOIN " + BaseDatosECI.nombreTablaArticulos _
@@ -73,7 +73,7 @@ Partial Public Class GenerarListado
             End If
         End If
 
-        consulta += " GROUP BY " + campoNumero_E + ", " + campoNumero_FL
+        consulta += " GROUP BY " + campoNumero_E + ", " + campoNumero_FL + ", Unidades, Recargo, Importe"
         Dim readerEmp As DataTableReader = documentoCliente.ConsultaBD_DataTableReader(consulta)
 
         While readerEmp.Read
