@@ -127,8 +127,8 @@ Partial Public Class GenerarListado
                 If Not IsDBNull(rs("Texto26")) Then
                     datosListados.Texto30 = "Versión Política de privacidad " & rs("Texto26")
 
-                    If Not IsDBNull(rs("Texto57")) Then
-                        datosListados.Texto30 = datosListados.Texto30 + ", Versión Clausula RRGPD " & rs("Texto57")
+                    If Not IsDBNull(rs("Texto25")) Then
+                        datosListados.Texto30 = datosListados.Texto30 + ", Versión Clausula RRGPD " & rs("Texto25")
 
                     End If
                 End If
@@ -196,9 +196,9 @@ Partial Public Class GenerarListado
               " WHERE vs.numero " & NumeroVentaImprimir
 
         If conexion.idCliente > -1 Then
-            sql = sql + " and " + numeroVentasTickectBaiDatosVehiculoPresupuestoTaller + ".idCliente = " + conexion.idCliente.ToString + " or idTiendaVenta = " + conexion.idCliente.ToString
+            sql = sql + " and " + numeroVentasTickectBaiDatosVehiculoPresupuestoTaller + ".idCliente = " + conexion.idCliente.ToString
             If conexion.tienda > -1 Then
-                sql = sql + " and " + numeroVentasTickectBaiDatosVehiculoPresupuestoTaller + ".idTiendaVenta = " + conexion.tienda.ToString + " or idTiendaVenta = " + conexion.tienda.ToString
+                sql = sql + " and " + numeroVentasTickectBaiDatosVehiculoPresupuestoTaller + ".idTiendaVenta = " + conexion.tienda.ToString
             End If
         End If
         rs = conexion.ConsultaBD_DataTableReader(sql)
@@ -496,7 +496,7 @@ Partial Public Class GenerarListado
                 sql = sql + " And idCliente = " + conexion.idCliente.ToString
 
                 If conexion.tienda > -1 Then
-                    sql = sql + " or idTiendaVenta = " + conexion.tienda.ToString
+                    sql = sql + " And idTiendaVenta = " + conexion.tienda.ToString
                 End If
 
             End If
@@ -652,12 +652,13 @@ Partial Public Class GenerarListado
                         ' Any failure while encoding or saving is swallowed. Texto33 then stays
                         ' unset and the document prints without the QR.
                         Try
-                            Dim bmCode As Drawing.Image = codificador.Encode(qrcode, System.Text.Encoding.UTF8)
-                            anchoqr = bmCode.Height
+                            Using bmCode As Drawing.Image = codificador.Encode(qrcode, System.Text.Encoding.UTF8)
+                                anchoqr = bmCode.Height
 
-                            ' The same file name is used on every call, so each invoice printed
-                            ' overwrites the previous image.
-                            bmCode.Save(Application.StartupPath + "\QRTicketBai.png", Imaging.ImageFormat.Png)
+                                ' The same file name is used on every call, so each invoice printed
+                                ' overwrites the previous image.
+                                bmCode.Save(Application.StartupPath + "\QRTicketBai.png", Imaging.ImageFormat.Png)
+                            End Using
 
                             For Each datos As DatosListados In listado
                                 datos.Texto33 = Application.StartupPath + "\QRTicketBai.png"
