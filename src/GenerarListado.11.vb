@@ -273,6 +273,12 @@ Partial Public Class GenerarListado
                     ' fields either way.
                     If tieneDatosFacturacion Then
                         Dim sqlComparar As String = "select telefonoCliente as telefonoCliente ," & "telefonoFacturacion as telefonoFacturacion ," & "direccionCliente as direccionCliente ," & "cifCliente as cifCliente ," & "metodoPago as metodoPago ," & "nombreCliente as nombreCliente ," & "emailCliente as emailCliente ," & "ciudadCliente as ciudadCliente ," & "codigoPostalCliente as codigoPostalCliente ," & "paisCliente as paisCliente ," & "datosFiscales as datosFiscales ," & "metodoPagoTarjeta as metodoPagoTarjeta " & "from " & NOMBRETABLA_PRESUPUESTOCABECERA & " where " & "numeroDocumento" & "=" & NumeroVentaImprimir & " "
+                        If conexion.idCliente > -1 Then
+                            sqlComparar = sqlComparar & " and idCliente=" & conexion.idCliente
+                            If conexion.tienda > -1 Then
+                                sqlComparar = sqlComparar & " and idTienda=" & conexion.tienda
+                            End If
+                        End If
                         Dim ReaderComparar As DataTableReader
                         ReaderComparar = conexion.ConsultaBD_DataTableReader(sqlComparar)
                         ' When no quote header row matches, seCreaLinea stays False and the
@@ -403,17 +409,17 @@ Partial Public Class GenerarListado
         ' row per article code and description.
         If Not esFacturaRectificativa Then
 
-            sql = "SELECT sum(" & NOMBRETABLA_LINEASTICKET & ".importeLinea) as importeLinea, sum(" & NOMBRETABLA_LINEASTICKET & ".importeTotalBase) as importeTotalBase,sum(" & NOMBRETABLA_LINEASTICKET & ".importeTOTALSIN_REDONDEO) as importeTotalSinIva, max(" & NOMBRETABLA_PRODUCTOS & ".iva) as iva  FROM" & " " & NOMBRETABLA_LINEASTICKET & " left join " & NOMBRETABLA_PRODUCTOS & " ON " & NOMBRETABLA_LINEASTICKET & ".codigoArticulo=" & NOMBRETABLA_PRODUCTOS & ".codigoArticulo WHERE " & prefijo & ".numeroDocumento=" & NumeroVentaImprimir
+            sql = "SELECT sum(" & NOMBRETABLA_LINEASTICKET & ".importeLinea) as importeLinea, sum(" & NOMBRETABLA_LINEASTICKET & ".importeTotalBase) as importeTotalBase,sum(" & NOMBRETABLA_LINEASTICKET & ".importeTOTALSIN_REDONDEO) as importeTotalSinIva, max(" & NOMBRETABLA_PRODUCTOS & ".iva) as iva  FROM" & " " & NOMBRETABLA_LINEASTICKET & " left join " & NOMBRETABLA_PRODUCTOS & " ON " & NOMBRETABLA_LINEASTICKET & ".codigoArticulo=" & NOMBRETABLA_PRODUCTOS & ".codigoArticulo WHERE " & NOMBRETABLA_LINEASTICKET & ".numeroDocumento=" & NumeroVentaImprimir
 
         Else
-            sql = "SELECT sum(" & NOMBRETABLA_LINEASTICKET & ".importeLinea) as importeLinea, sum(" & NOMBRETABLA_LINEASTICKET & ".importeTotalBase) as importeTotalBase,sum(" & NOMBRETABLA_LINEASTICKET & ".importeTOTALSIN_REDONDEO) as importeTotalSinIva, max(" & NOMBRETABLA_PRODUCTOS & ".iva) as iva  FROM" & " " & NOMBRETABLA_LINEASTICKET & " left join " & NOMBRETABLA_PRODUCTOS & " ON " & NOMBRETABLA_LINEASTICKET & ".idProducto=" & NOMBRETABLA_PRODUCTOS & ".Id WHERE " & prefijo & ".numeroDocumento=" & NumeroVentaImprimir
+            sql = "SELECT sum(" & NOMBRETABLA_LINEASTICKET & ".importeLinea) as importeLinea, sum(" & NOMBRETABLA_LINEASTICKET & ".importeTotalBase) as importeTotalBase,sum(" & NOMBRETABLA_LINEASTICKET & ".importeTOTALSIN_REDONDEO) as importeTotalSinIva, max(" & NOMBRETABLA_PRODUCTOS & ".iva) as iva  FROM" & " " & NOMBRETABLA_LINEASTICKET & " left join " & NOMBRETABLA_PRODUCTOS & " ON " & NOMBRETABLA_LINEASTICKET & ".idProducto=" & NOMBRETABLA_PRODUCTOS & ".Id WHERE " & NOMBRETABLA_LINEASTICKET & ".numeroDocumento=" & NumeroVentaImprimir
 
         End If
 
         If conexion.idCliente > -1 Then
-            sql = sql & " and " & prefijo & ".idCliente=" & conexion.idCliente
+            sql = sql & " and " & NOMBRETABLA_LINEASTICKET & ".idCliente=" & conexion.idCliente
             If conexion.tienda > -1 Then
-                sql = sql & " and " & prefijo & ".idTienda=" & conexion.tienda
+                sql = sql & " and " & NOMBRETABLA_LINEASTICKET & ".idTienda=" & conexion.tienda
             End If
         End If
 
