@@ -44,7 +44,7 @@ Partial Public Class GenerarListado
         ' Empresa decides which sign convention is used below. The branch that tests it against
         ' the same text copies amounts as stored. The other branch is the refund case and negates
         ' them.
-        Dim Empresa As String = FuncionEmpresa(TablaImprimir, NumeroVentaImprimir)
+        Dim Empresa As String = FuncionEmpresa(TablaImprimir, NumeroAbonoImprimir)
         esEmpresa = FuncionEsEmpresa(TablaImprimir, NumeroAbonoImprimir)
 
         Dim Consulta As String = pers360.traduccionTexto(44619) & Texto7Pie & pers360.traduccionTexto(94417) & Texto7Pie & pers360.traduccionTexto(94456) & Texto7Pie & pers360.traduccionTexto(94499) _
