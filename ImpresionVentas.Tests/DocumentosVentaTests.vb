@@ -149,7 +149,7 @@ Public Class DocumentosVentaTests
         Dim pdf = Path.Combine(Path.GetTempPath(), "ventas600.pdf")
         Dim m As New MostrarReport(taller, "ventas", 600, pdf, "")
         Dim texto = File.ReadAllText(pdf)
-        For Each v In {"Numerico2=60;", $"Numerico6={60.5};", $"Numerico2={36.3};", "Numerico7=122;", "Numerico9=80;", "Numerico2=12; Numerico3=4;",
+        For Each v In {"Numerico2=60;", $"Numerico6={60.5};", $"Numerico2={36.3};", $"Numerico7={16.8};", "Numerico9=80;", "Numerico2=12; Numerico3=4;",
                        "Numerico1=18; Numerico2=20; Numerico3=1; Numerico4=2;"}
             Assert.Contains(v, texto)
         Next

@@ -46,9 +46,9 @@ Partial Public Class GenerarListado
         consulta = "select * from listadosimpresion where numeroventa=" & NumeroVentaImprimir
         ' The store filter is added only when a client filter is also present.
         If coneccionParts.idCliente > -1 Then
-            consulta = consulta & " AND tabla.idcliente=" & coneccionParts.idCliente
+            consulta = consulta & " AND listadosimpresion.idcliente=" & coneccionParts.idCliente
             If coneccionParts.tienda > -1 Then
-                consulta = consulta & " AND tabla.tienda=" & coneccionParts.tienda
+                consulta = consulta & " AND listadosimpresion.tienda=" & coneccionParts.tienda
             End If
         End If
 
@@ -97,7 +97,7 @@ Partial Public Class GenerarListado
             End If
 
             totalBase = totalBase + lector("PVP_Mano")
-            totalIVA = totalIVA + (lector("PVP_Mano") + lector("% IVA Piezas"))
+            totalIVA = totalIVA + lector("IVAManoObra")
             totalRecargoE = totalRecargoE + lector("% IVA Piezas")
 
             listaPlantillas.Add(datosAseg)
@@ -306,7 +306,7 @@ Partial Public Class GenerarListado
 
                 End If
 
-                linea.Texto16 = My.Resources.RecursoLang.ModeloIVAIncluido
+                linea.Texto16 = tipoModelo
                 ' None of these strings may be Nothing, because .Length is read to choose the
                 ' branch.
                 linea.Texto1 = IIf(textoMatricula.Length = 0, "", textoMatricula)
@@ -364,6 +364,7 @@ Partial Public Class GenerarListado
             Next
 
         End If
+        lector.Close()
 
         listasub = New List(Of DatosListados)
 
@@ -373,9 +374,9 @@ Partial Public Class GenerarListado
             consulta = "SELECT * FROM ListadosImpresion LEFT JOIN Tabla2 ON ListadosImpresion.[NumeroVenta]=Tabla2.[NúmeroVenta2] WHERE (((ListadosImpresion.FraEnlazada) = " & NumeroVentaImprimir
         End If
         If coneccionParts.idCliente > -1 Then
-            consulta = consulta & " AND tabla.idcliente=" & coneccionParts.idCliente
+            consulta = consulta & " AND " & IIf(esEmbajada, "ListadosImpresion", "tabla") & ".idcliente=" & coneccionParts.idCliente
             If coneccionParts.tienda > -1 Then
-                consulta = consulta & " AND tabla.tienda=" & coneccionParts.tienda
+                consulta = consulta & " AND " & IIf(esEmbajada, "ListadosImpresion", "tabla") & ".tienda=" & coneccionParts.tienda
             End If
         End If
         ' This closes the parentheses opened in the WHERE clause, which keeps the client and store
@@ -396,6 +397,7 @@ Partial Public Class GenerarListado
                 listasub.Add(linea)
             End If
         Loop
+        lector.Close()
 
         deshacerVenta()
 
@@ -423,6 +425,7 @@ Partial Public Class GenerarListado
                 hayCliente = True
             End If
         End If
+        lector.Close()
 
         If hayPieza Then
             consulta = "select * from ventasrefaccionescompras where idventa=" & NumeroVentaImprimir & " AND [pedido taller]=0"
