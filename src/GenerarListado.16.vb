@@ -155,7 +155,7 @@ Partial Public Class GenerarListado
         End If
         consultaBD = tradHT(118963) & RazonEncabezadoAlbaran & tradHT(115967) & NumeroVentaImprimir
         If clienteFactura.idCliente > -1 Then
-            consultaBD = consultaBD & " AND idEmpresa = " & clienteFactura.idCliente & " OR idEmpresa = " & clienteFactura.idCliente
+            consultaBD = consultaBD & " AND (idEmpresa = " & clienteFactura.idCliente & " OR idEmpresa = " & clienteFactura.idCliente & ")"
             If clienteFactura.tienda > -1 Then
                 consultaBD = consultaBD & tradHT(116336) & clienteFactura.tienda & tradHT(89251) & clienteFactura.tienda
             End If
@@ -447,7 +447,7 @@ Partial Public Class GenerarListado
             registro.Texto48 = traducirTexto(clienteFactura, tradHT(109365))
             registro.Texto51 = traducirTexto(clienteFactura, tradHT(109378))
             registro.Texto29 = traducirTexto(clienteFactura, tradHT(11134))
-            registro.Texto31 = traducirTexto(clienteFactura, tradHT(109401))
+            If registro.Texto31 Is Nothing Then registro.Texto31 = traducirTexto(clienteFactura, tradHT(109401))
             registro.Texto52 = traducirTexto(clienteFactura, tradHT(109416))
             registro.Texto53 = traducirTexto(clienteFactura, tradHT(11198))
             registro.Texto45 = traducirTexto(clienteFactura, tradHT(46929))
