@@ -140,6 +140,7 @@ Partial Public Class GenerarListado
 
             lista.Add(d)
         End If
+        dr.Close()
 
         listaResultado = lista
     End Sub
