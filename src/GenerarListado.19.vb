@@ -430,9 +430,9 @@ Partial Public Class GenerarListado
         VerificarCambiosEsquemaTablas()
 
         Dim tieneServiciosConbaseImponible0 As Boolean = False
-        ' ArrListado(0) needs the sale to have at least one line. With no lines this throws
-        ' ArgumentOutOfRangeException.
-        Dim servicioContratoNumConBaseImpCero = ArrListado(0).Numerico11
+        ' ArrListado(0) is read only when the sale has at least one line. With no lines the value
+        ' is 0.
+        Dim servicioContratoNumConBaseImpCero = If(ArrListado.Count > 0, ArrListado(0).Numerico11, 0)
         Dim mostrarServiciosContrato As Boolean = False
 
         ' For client 1 with fiscal accounts, the observations are dropped when the transport label
@@ -449,7 +449,7 @@ Partial Public Class GenerarListado
             Rg.Texto48 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(109365))
             Rg.Texto51 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(109378))
             Rg.Texto29 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(11134))
-            Rg.Texto31 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(109401))
+            If Rg.Texto31 Is Nothing Then Rg.Texto31 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(109401))
             Rg.Texto52 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(109416))
             Rg.Texto53 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(11198))
             Rg.Texto45 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(46929))
@@ -459,10 +459,10 @@ Partial Public Class GenerarListado
             Rg.Texto37 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(31509))
             Rg.Texto38 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(31304))
             Rg.Texto39 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(102442))
-            Rg.Texto40 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(109477))
+            If Rg.Texto40 Is Nothing Then Rg.Texto40 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(109477))
             Rg.Texto43 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(109484))
-            Rg.Texto41 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(31185))
-            Rg.Texto42 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(106726))
+            If Rg.Texto41 Is Nothing Then Rg.Texto41 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(31185))
+            If Rg.Texto42 Is Nothing Then Rg.Texto42 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(106726))
 
             Rg.Texto50 = traducirTexto(Conexion, Principal.MenuPrincipal2.TraducirTexto(110720))
 
