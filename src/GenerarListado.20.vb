@@ -335,6 +335,7 @@ Partial Public Class GenerarListado
 
             Next
         End If
+        rsAbonos.Close()
 
         Dim subListado As List(Of DatosListados) = New List(Of DatosListados)
         ' IRPF operations read the breakdown from a different query, which returns the gross
@@ -406,6 +407,7 @@ Partial Public Class GenerarListado
             item.Numerico30 = decDIVISA
             subListado.Add(item)
         Loop
+        rsTmp.Close()
 
         agregarProductosLote()
 
