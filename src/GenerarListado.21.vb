@@ -53,7 +53,9 @@ Partial Public Class GenerarListado
             Dim DataReaderPrincipal2 As DataTableReader
             DataReaderPrincipal2 = conexion.ConsultaBD_DataTableReader("SELECT EMP_OBSERVACIONES FROM EMPRESA")
             If DataReaderPrincipal2.Read Then
-                TextoObservaciones = DataReaderPrincipal2("EMP_OBSERVACIONES")
+                If Not IsDBNull(DataReaderPrincipal2("EMP_OBSERVACIONES")) Then
+                    TextoObservaciones = DataReaderPrincipal2("EMP_OBSERVACIONES")
+                End If
             End If
             DataReaderPrincipal2.Close()
             Dim AuxIndice As Integer = 1
