@@ -64,6 +64,7 @@ Partial Public Class GenerarListado
             End If
             lista.Add(registro)
         End If
+        dt.Close()
 
         listaResultado = lista
     End Sub
