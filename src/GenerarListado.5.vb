@@ -196,7 +196,7 @@ Partial Public Class GenerarListado
                 fila.Texto18 = t_PagadoPropietarioOriginal
                 fila.Texto19 = t_PagadoVencimiento
                 fila.Texto21 = t_PagadoVencimiento2
-                If t("Telf_Movil1") > 0 Then
+                If Not IsDBNull(t("Telf_Movil1")) AndAlso t("Telf_Movil1") > 0 Then
                     fila.Texto8 = IIf(IsDBNull(t("Texto17")), "", t("Texto17"))
                     fila.Texto9 = IIf(IsDBNull(t("Texto18")), "", t("Texto18"))
                     fila.Texto10 = IIf(IsDBNull(t("Texto19")), "", t("Texto19"))
@@ -303,8 +303,8 @@ Partial Public Class GenerarListado
         If Not esPresupuesto Then
             ' Takes the first row's Numerico11, which is Lino1 from the header query. Every row
             ' holds the same value when the header was read. If both queries returned nothing the
-            ' list is empty and this index throws.
-            Dim t_importePendiente As Double = t_listaResultado(0).Numerico11
+            ' list is empty and zero is used.
+            Dim t_importePendiente As Double = If(t_listaResultado.Count > 0, t_listaResultado(0).Numerico11, 0)
             Dim t_sinPagos As Boolean = False
 
             strSql = "" & CStr(NumeroVentaImprimir)
@@ -353,7 +353,7 @@ Partial Public Class GenerarListado
                     For Each dataRow As DataRow In t_datatable.Rows
                         ' Each payment lowers the pending amount, rounded. For pending 100 and
                         ' payments 30 and 20.5, the lines show 70 and then 49.5.
-                        t_importePendiente = Math.Round(t_importePendiente - dataRow("Codigo"), aDecimales, MidpointRounding.AwayFromZero)
+                        t_importePendiente = Math.Round(t_importePendiente - dataRow("Importe"), aDecimales, MidpointRounding.AwayFromZero)
                         Dim fila3 As New DatosListados
                         fila3.Texto1 = dataRow("Fecha_Albaran") & "                " & dataRow("Codigo") & " " &
                                        dataRow("Importe") & " PAGADO" & t_importePendiente
