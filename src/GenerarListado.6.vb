@@ -36,7 +36,7 @@ Partial Public Class GenerarListado
         Dim enviar As Boolean = False
         Dim dr As DataTableReader = bd.ConsultaBD_DataTableReader("select coUsarDatosEnvio from tbConfiguraciones")
         If dr.Read Then
-            enviar = True
+            enviar = IIf(IsDBNull(dr.Item("coUsarDatosEnvio")), False, dr.Item("coUsarDatosEnvio"))
         End If
         dr.Close()
         Return enviar
