@@ -67,9 +67,9 @@ Public Class DocumentosVentaTests
         l.CrearListadoPresupuesto()
         Assert.Equal({"ART-1", "ART-2"}, l.listaResultado.Select(Function(d) d.Texto19))
         Dim fila = l.listaResultado(1)
-        Assert.Equal(184, fila.Numerico7)
-        Assert.Equal(2.5, fila.Numerico8)
-        Assert.Equal(181.5, fila.Numerico9)
+        Assert.Equal(150, fila.Numerico7)
+        Assert.Equal(181.5, fila.Numerico8)
+        Assert.Equal(331.5, fila.Numerico9)
         Assert.Equal(5, fila.Numerico20)
         Assert.Equal("Descuento", fila.Texto21)
         Assert.Equal("Contado", fila.Texto8)
@@ -97,7 +97,7 @@ Public Class DocumentosVentaTests
         Dim pdf = Path.Combine(Path.GetTempPath(), "recibo200.pdf")
         Dim m As New MostrarReport(Bd(), "recibo", 200, pdf, "")
         Dim texto = File.ReadAllText(pdf)
-        For Each v In {"Numerico5=80;", $"Numerico6={176.8};", $"Numerico9={96.8};", "Pendiente: 0"}
+        For Each v In {"Numerico5=80;", $"Numerico6={176.8};", $"Numerico9={176.8};", "Pendiente: 0"}
             Assert.Contains(v, texto)
         Next
         Assert.Equal("PAGADO", Bd().ConsultaBD_DataTable("SELECT TxtPagare FROM HistoricoPedidos WHERE Venta = 200").Rows(0)(0))

@@ -161,9 +161,9 @@ Partial Public Class GenerarListado
             End If
 
             'Calculo de totales
-            Impte_Total_Factura = Impte_Total_Factura + consultasql!TotalIva
-            BaseImponible = BaseImponible + (consultasql!TotalIva + consultasql!Dto)
-            Impte_Iva_Factura = Impte_Iva_Factura + consultasql!Dto
+            Impte_Total_Factura = Impte_Total_Factura + (consultasql!TotalIva + consultasql!TotalBase)
+            BaseImponible = BaseImponible + consultasql!TotalBase
+            Impte_Iva_Factura = Impte_Iva_Factura + consultasql!TotalIva
 
 
             listados.Add(productos)
@@ -694,10 +694,10 @@ Partial Public Class GenerarListado
             linea.Texto48 = traducirTexto(miconexion, "dto.")
             linea.Texto51 = traducirTexto(miconexion, "dto")
             linea.Texto29 = traducirTexto(miconexion, "base")
-            linea.Texto31 = traducirTexto(miconexion, "R.E.:")
+            If Not VentaFacturaReducida Then linea.Texto31 = traducirTexto(miconexion, "R.E.:")
             linea.Texto52 = traducirTexto(miconexion, "cuota")
             linea.Texto53 = traducirTexto(miconexion, "total")
-            linea.Texto45 = traducirTexto(miconexion, "sin obra")
+            If String.IsNullOrEmpty(linea.Texto45) Then linea.Texto45 = traducirTexto(miconexion, "sin obra")
             linea.Texto44 = traducirTexto(miconexion, "obra: ")
             linea.Texto47 = traducirTexto(miconexion, "TICKET REGALO")
             linea.Texto46 = traducirTexto(miconexion, "no facturable")
