@@ -69,7 +69,7 @@ Partial Public Class GenerarListado
 
         Dim bdDatos As DataTableReader
         ' Single quotes are doubled so the text stays one SQL string literal.
-        bdDatos = bd.ConsultaBD_DataTableReader("SELECT * FROM tbTraducciones WHERE Original LIKE '" + Replace(origen, "'", "''") + "'")
+        bdDatos = bd.ConsultaBD_DataTableReader("SELECT * FROM tbTraducciones WHERE Original = '" + Replace(origen, "'", "''") + "'")
         If bdDatos.Read() Then
             If Not IsDBNull(bdDatos("Traduccion")) Then
                 ' An empty translation counts as missing and the original is returned, but no new
