@@ -135,7 +135,7 @@ Partial Public Class GenerarListado
     End Function
     Public Function ObtenerTextoProteccionDatos() As String
         Dim texto As String = ""
-        Dim consulta As String = "SELECT top 1 tex_info_cabecera FROM RGPD_informacion_base"
+        Dim consulta As String = "SELECT top 1 tex_info_cabecera FROM RGPD_informacion_base where camposolo ='FT' or camposolo is null"
         Dim dt As DataTableReader = bdConexion.ConsultaBD_DataTableReader(consulta)
         If dt.Read Then
             texto = IIf(IsDBNull(dt.Item("tex_info_cabecera")), "", dt.Item("tex_info_cabecera"))
