@@ -125,6 +125,7 @@ Partial Public Class GenerarListado
 
             lista.Add(datos)
         Loop
+        rsListado.Close()
 
         ' The previous result is replaced only after every row is built.
         listaResultado = lista
