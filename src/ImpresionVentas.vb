@@ -193,6 +193,7 @@ Public Class MostrarReportAlbaran
         timerEspera.Enabled = False
         pnlEspera.Size = tamEspera
         pnlEspera.Location = posicionEspera
+        If Windows.Forms.Form.ActiveForm IsNot Nothing Then Windows.Forms.Form.ActiveForm.Controls.Add(pnlEspera)
 
         oListado = New GenerarListado(bd)
         oListado.esDevolucionProductos = esDevolucionProductos
@@ -232,9 +233,11 @@ Public Class MostrarReportAlbaran
         'muestra y oculta la ventana de espera 
         If bMostrar = True Then
             pnlEspera.Visible = True
+            pnlEspera.BringToFront()
             timerEspera.Enabled = True
         Else
             pnlEspera.Visible = False
+            If pnlEspera.Parent IsNot Nothing Then pnlEspera.Parent.Controls.Remove(pnlEspera)
             timerEspera.Enabled = False
         End If
     End Sub
