@@ -26,7 +26,7 @@ Public Class InformesTallerYDistribucionTests
     <InlineData("NE", "A4", "ImpresionVentas.RepNotaEntrega_A4.rdlc")>
     <InlineData("AV", "", "ImpresionVentas.RepNotaEntrega.rdlc")>
     <InlineData("", "", "ImpresionVentas.RepAlbaran.rdlc")>
-    <InlineData("A5H", "A5H", "_A5H.rdlc")>
+    <InlineData("A5H", "A5H", "ImpresionVentas.RepNotaEntrega_A5H.rdlc")>
     Sub NotaEntrega_LineasTotalesEInforme(tipo As String, tamaño As String, informe As String)
         Dim m As New MostrarReportNotaEntrega(Bd(), tipo, 600, "", tamaño)
         Dim f = TomarGrafico()

@@ -85,7 +85,7 @@ Public Class MostrarReportNotaEntrega
         If tamaño = "A4" Then
             reporte = reporte + "_A4"
         ElseIf tamaño = "A5H" Then
-            reporte = "_A5H"
+            reporte = reporte + "_A5H"
         Else
         End If
         miGrafico.ReportViewer1.LocalReport.ReportEmbeddedResource = reporte + ".rdlc"
