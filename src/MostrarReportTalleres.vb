@@ -55,7 +55,7 @@ Public Class MostrarReportTalleres
             reporte = reporte + "_A4"
         ElseIf tamaño = "A5H" Then
 
-            reporte = "_A5H"
+            reporte = reporte + "_A5H"
         Else
         End If
         miGrafico.ReportViewer1.LocalReport.ReportEmbeddedResource = reporte + ".rdlc"
