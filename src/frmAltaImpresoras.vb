@@ -224,6 +224,7 @@ Public Class frmAltaImpresoras
                     indexfila = e.RowIndex
                     indexcolumna = grid_impresora_zona.CurrentCell.ColumnIndex
                     disco = grid_impresora_zona.Rows(indexfila).Cells(0).Value.ToString
+                    impresora = disco
                     nombrecampo = grid_impresora_zona.Columns(e.ColumnIndex).Name
                     ' An empty cell means this role has no printer yet, so the click assigns it;
                     ' clicking a filled cell only removes the local assignment for this terminal
@@ -243,6 +244,8 @@ Public Class frmAltaImpresoras
                                 tipoImpresora = objFrmTipoImpresora.tipo
                                 bd.GrabacionBD(Traducir(3236))
                                 bd.GrabacionBD(Traducir(3355) & tipoImpresora & Traducir(3497))
+                            Else
+                                Exit Sub
                             End If
                         End If
                         ' The local row for this terminal and role is deleted before the insert,
