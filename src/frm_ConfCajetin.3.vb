@@ -88,7 +88,7 @@ Partial Public Class frm_ConfCajetin
             Else
                 ' Every port not matched above, including an empty one, is treated as USB.
                 Me.opt_USB.Checked = True
-                If RsCaj("Comando") = "" Then
+                If RsCaj("Comando").ToString = "" Then
                     Panel8.BackColor = ColorSeleccion
                 ElseIf RsCaj("Comando") = TextBox41.Text & "," & TextBox42.Text & "," & TextBox43.Text & "," & TextBox44.Text & "," & TextBox45.Text Then
                     Panel7.BackColor = ColorSeleccion
