@@ -70,7 +70,7 @@ Partial Public Class frm_DisTicketOnOff
         Else
             resGeneral = True
         End If
-        btnOnOffPUnitario.Valor = resGeneral
+        btnOnOffPUnitario.Valor = resGeneral AndAlso numCaracteres >= 32
     End Sub
 
 End Class
