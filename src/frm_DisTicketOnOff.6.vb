@@ -110,6 +110,8 @@ Partial Public Class frm_DisTicketOnOff
                 Me.lblPosImagen.Text = IIf(IsDBNull(resultado(p_POSICION)), 0, resultado(p_POSICION))
             End If
             resultado.Close()
+        Else
+            resultado.Close()
         End If
 
         Me.btnOnOffImagen_CambiaValor()
@@ -376,6 +378,7 @@ Partial Public Class frm_DisTicketOnOff
         Else
             CONTA.GrabacionBD(CONSULTA_INSERTAR_LINEAS_CODIGO_BARRAS & IIf(btnOnOffCodBarras.Valor, VALOR_SI, VALOR_NO) & "')")
         End If
+        lect.Close()
     End Sub
 
     Private Sub PictureBox12_Click(sender As Object, e As EventArgs) Handles picLogo.Click
