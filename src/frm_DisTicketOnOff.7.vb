@@ -350,6 +350,8 @@ Partial Public Class frm_DisTicketOnOff
             result = IIf(IsDBNull(query.Item("CodigoQR")), "", query.Item("CodigoQR"))
         End If
 
+        query.Close()
+
         Return result
 
     End Function
