@@ -142,8 +142,9 @@ Partial Public Class frm_DiseñoTicket
         ' a break at index 5 gives a last line that starts at position 7.
         If texto.Contains("") Then ultimaLinea = Mid(texto, texto.LastIndexOf("") + 2)
         ' Reaching the limit counts as going over it. With a limit of 32, a 32-character line
-        ' returns True. txtCaracteres must hold a number.
-        If ultimaLinea.Length >= CDbl(txtCaracteres.Text) Then resultado = True
+        ' returns True. If txtCaracteres does not hold a number, no limit applies.
+        Dim limite As Double
+        If Double.TryParse(txtCaracteres.Text, limite) AndAlso ultimaLinea.Length >= limite Then resultado = True
         Return resultado
     End Function
 
