@@ -486,9 +486,9 @@ Partial Public Class GenerarListado
 
             Dim total As Double
 
-            ' listado must hold at least one row here. If the first query returned nothing,
-            ' listado(0) throws ArgumentOutOfRangeException.
-            total = listado(0).Numerico11
+            ' listado(0) is read only when the first query returned a row. If it returned nothing,
+            ' the total is 0.
+            total = If(listado.Count > 0, listado(0).Numerico11, 0)
             Dim noMostrarIdioma As Boolean = False
             sql = "Select numero, numerovendedor From ventas where numero=" + NumeroVentaImprimir.ToString
             If conexion.idCliente > -1 Then

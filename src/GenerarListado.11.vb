@@ -455,8 +455,8 @@ Partial Public Class GenerarListado
         If Not esPresupuesto Then
 
             ' The pending amount starts from the header importeTotal copied onto every line.
-            ' This reads the first line, so it expects the document to have at least one line.
-            Dim importePendiente As Double = tablaDatos(0).Numerico11
+            ' This reads the first line; a document with no lines starts from 0.
+            Dim importePendiente As Double = If(tablaDatos.Count > 0, tablaDatos(0).Numerico11, 0)
 
             Dim CambiadoID As Boolean = False
 

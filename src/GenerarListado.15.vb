@@ -3,8 +3,7 @@ Partial Public Class GenerarListado
 
     ''' <summary>
     ''' Fills listaResultado, listaSubInforme and listaObservaciones for the workshop delivery note
-    ''' of sale NumeroVentaImprimir. The first query must return at least one line, because
-    ''' listaPlantillas(0) is read further down.
+    ''' of sale NumeroVentaImprimir.
     ''' </summary>
     Public Sub CrearListadoAlbaranTalleres()
 
@@ -405,7 +404,7 @@ Partial Public Class GenerarListado
         hayCliente = False
         ' The running balance starts from the operario value stored on the first line, which is
         ' set only when the header query returned a row.
-        baseTotal = listaPlantillas(0).Numerico11
+        baseTotal = If(listaPlantillas.Count > 0, listaPlantillas(0).Numerico11, 0)
         hayPieza = False
         consulta = "select * from ventasrefacciones where idventa=" & NumeroVentaImprimir
         If coneccionParts.idCliente > -1 Then

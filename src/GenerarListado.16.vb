@@ -362,10 +362,9 @@ Partial Public Class GenerarListado
         ObtenerObservacionesVenta()
 
         nulo = False
-        ' Needs at least one sale line. With an empty listaFacturaActual, index 0 throws before
-        ' any balance is worked out. The pending balance starts from the header's totalSinIVA as
-        ' copied onto the line records.
-        TotalConImpuestosSinRedondear = listaFacturaActual(0).Numerico11
+        ' The pending balance starts from the header's totalSinIVA as copied onto the line
+        ' records, or from 0 when the sale has no lines.
+        TotalConImpuestosSinRedondear = If(listaFacturaActual.Count > 0, listaFacturaActual(0).Numerico11, 0)
         unidadesNegativo = False
 
         consultaBD = tradHT(117094) & NumeroVentaImprimir

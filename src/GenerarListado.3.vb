@@ -371,9 +371,9 @@ Partial Public Class GenerarListado
         End While
         CrearListaObservaciones()
         If Not esPresupuesto Then
-            ' dlst(0) needs the first query to have returned at least one line. With none, this
-            ' index throws before any order-line notes are built.
-            Dim sAT As Double = dlst(0).Numerico11
+            ' dlst(0) is read only when the first query returned at least one line. With none,
+            ' the value is 0.
+            Dim sAT As Double = If(dlst.Count > 0, dlst(0).Numerico11, 0)
             Dim encAs As Boolean = False
             'consulta lc
             r_sqlL = " SELECT " & NumeroBD & "LPXV.* FROM " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & " where " & NumeroBD & "LPXV.NumVenta= " & NumeroVentaImprimir

@@ -502,9 +502,9 @@ Partial Public Class GenerarListado
         Dim pagareEncontrado As Boolean = False
 
         If esPresupuesto = False Then
-            ' An invoice must have at least one line here; with none, listados(0) throws.
+            ' listados(0) is read only when the invoice has at least one line; with none, 0 is used.
             ' Numerico11 holds TotalObservaciones only if the header row was found.
-            Dim importePendiente As Double = listados(0).Numerico11
+            Dim importePendiente As Double = If(listados.Count > 0, listados(0).Numerico11, 0)
             importePendiente = FormatNumber(importePendiente, 2)
             Dim buscarPagares As Boolean = False
 
@@ -597,7 +597,7 @@ Partial Public Class GenerarListado
                 pagare.Texto1 = "Vencimiento: " & textoVencimiento
                 listaObservaciones.Add(pagare)
             Else
-                If listados(0).Numerico11 <> 0 Then
+                If listados.Count > 0 AndAlso listados(0).Numerico11 <> 0 Then
                     Dim dato As DatosListados = New DatosListados
                     dato.Texto1 = IIf(esPresupuesto, "Presupuesto", "Factura") & " sin pagare"
                     listaObservaciones.Add(dato)

@@ -392,9 +392,9 @@ Partial Public Class GenerarListado
         Dim PagoRealizado As Boolean = False
 
         If Not esPresupuesto Then
-            ' The sale must have at least one line. With an empty listaSalida, index 0 throws
-            ' here.
-            Dim sumaUd As Double = listaSalida(0).Numerico11
+            ' listaSalida(0) is read only when the sale has at least one line. With none, the
+            ' value is 0.
+            Dim sumaUd As Double = If(listaSalida.Count > 0, listaSalida(0).Numerico11, 0)
             Dim contado As Boolean = False
             consulta = "select * from " + BaseDatosECI.nombreTabla + " where Numero_FL = " + CStr(NumeroVentaImprimir)
             If documentoCliente.idCliente > -1 Then
@@ -480,7 +480,7 @@ Partial Public Class GenerarListado
                 listaObservaciones.Add(New DatosListados With {
                         .Texto1 = "Hash de char.: " + TextoObsAdic})
             Else
-                If listaSalida(0).Numerico11 <> 0 Then
+                If listaSalida.Count > 0 AndAlso listaSalida(0).Numerico11 <> 0 Then
                     listaObservaciones.Add(New DatosListados With {
                         .Texto1 = IIf(esPresupuesto, "Espera de confirmacíón por parte del cliente.", "Identificación fiscal VAT") & " : "})
 
