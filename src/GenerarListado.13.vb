@@ -423,6 +423,7 @@ Partial Public Class GenerarListado
                         ' A single fixed file under the startup folder is overwritten on every
                         ' print. Every row points to it.
                         img.Save(Application.StartupPath & pers360.traduccionTexto(109332), System.Drawing.Imaging.ImageFormat.Png)
+                        img.Dispose()
                         For Each p As DatosListados In listaDatos
                             p.Texto33 = Application.StartupPath & pers360.traduccionTexto(109332)
                         Next

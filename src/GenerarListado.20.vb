@@ -445,6 +445,7 @@ Partial Public Class GenerarListado
                 posicionQR = uri.Height
                 ' A single fixed file under the startup path is overwritten on every print.
                 uri.Save(Application.StartupPath & traducirTexto(8, 126683), System.Drawing.Imaging.ImageFormat.Png)
+                uri.Dispose()
                 For Each item As DatosListados In lista
                     item.Texto33 = Application.StartupPath & traducirTexto(8, 126683)
                 Next

@@ -662,6 +662,7 @@ Partial Public Class GenerarListado
                                 ' encoding or saving fails, the exception is swallowed and Texto33
                                 ' stays unset, so no image path reaches the report.
                                 imagen.Save(Application.StartupPath & utilidades.constantes.CARPETA_ARCHIVOS_ADJUNTOS & "QR.png", ImageFormat.Png)
+                                imagen.Dispose()
                                 For Each producto In listados
                                     producto.Texto33 = Application.StartupPath & utilidades.constantes.CARPETA_ARCHIVOS_ADJUNTOS & "QR.png"
                                 Next

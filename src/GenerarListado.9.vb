@@ -538,6 +538,7 @@ Partial Public Class GenerarListado
                             ' Every call overwrites the same file, and all rows point to that one
                             ' path.
                             img2.Save(System.Windows.Forms.Application.StartupPath + "\Resources\qrticket.png", System.Drawing.Imaging.ImageFormat.Png)
+                            img2.Dispose()
                             For Each DL As DatosListados In listaSalida
 
                                 DL.Texto33 = System.Windows.Forms.Application.StartupPath + "\Resources\qrticket.png"
