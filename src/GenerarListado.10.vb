@@ -534,7 +534,7 @@ Partial Public Class GenerarListado
                     sql = sql + " And idCliente = " + conexion.idCliente.ToString + "" + conexion.idCliente.ToString
 
                     If conexion.tienda > -1 Then
-                        sql = sql + " or idTiendaVenta = " + conexion.tienda.ToString + "" + conexion.tienda.ToString
+                        sql = sql + " And idTiendaVenta = " + conexion.tienda.ToString + "" + conexion.tienda.ToString
                     End If
                 End If
 
