@@ -33,6 +33,7 @@ Partial Public Class frm_DisTicketOnOff
     Public Sub New(_bd As ConexionBD.ConexionBD, _ut As Utilidades.Utilidades1)
         bd = _bd
         ut = _ut
+        conxBaseDatos = bd.conexion
 
         disco = ut.disco_num
         proceso = ut.proc
