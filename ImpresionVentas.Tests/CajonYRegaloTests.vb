@@ -75,6 +75,11 @@ Public Class CajonYRegaloTests
         Using g As New frm_ConfCajetin(Bd(), ut)
             g.Show()
         End Using
+        Sql("UPDATE Cajetin SET Puerto = 'USB', Comando = NULL")
+        Using h As New frm_ConfCajetin(Bd(), ut)
+            h.Show()
+            Assert.Equal(Color.Yellow, Control(Of Panel)(h, "Panel8").BackColor)
+        End Using
     End Sub
 
     <Fact>

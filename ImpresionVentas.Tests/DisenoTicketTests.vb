@@ -168,6 +168,9 @@ Public Class DisenoTicketTests
         Dim f = frm_DiseñoTicket.Instance(Bd(), ut)
         f.Show()
         Assert.True(Control(Of Panel)(f, "frAvisoImpresora").Visible)
+        ' With no printer the character limit is empty, and typing a line sets none.
+        Control(Of TextBox)(f, "ct_datos_16").Text = "Gracias por su compra"
+        Assert.Equal("Gracias por su compra", Control(Of TextBox)(f, "ct_datos_16").Text)
         AlAbrir(Of frm_Impresoras)(Sub(d) d.Close())
         Pulsar(f, "Button2")
         Assert.True(f.IsDisposed)

@@ -45,6 +45,9 @@ Public Class DocumentosVentaTests
         Assert.True(New GenerarListado(Bd()).MuestraProteccionDatos)
         Sql("UPDATE RGPD_informacion_base SET camposolo = 'PR'")
         Assert.False(New GenerarListado(Bd()).MuestraProteccionDatos)
+        Sql("DELETE FROM RGPD_informacion_base",
+            "INSERT INTO RGPD_informacion_base VALUES ('PR', 'Aviso de promociones'), ('FT', 'Sus datos se tratan según el RGPD')")
+        Assert.Equal("Sus datos se tratan según el RGPD", New GenerarListado(Bd()).ObtenerTextoProteccionDatos())
         Sql("DELETE FROM RGPD_informacion_base")
     End Sub
 
@@ -76,6 +79,18 @@ Public Class DocumentosVentaTests
         Assert.Equal("Válido un mes", fila.Memo1)
         Assert.Equal(2, l.listaSubInforme.Count)
         Assert.True(l.TieneIRPF)
+    End Sub
+
+    <Fact>
+    Sub Presupuesto_FacturaReducidaCuentaDelClienteYDatosDeEnvio()
+        Sql("UPDATE Ventas SET NumeroVencimientos = 1, CodigoCCCliente = 'CC-42', FacturaReducida = 1 WHERE Venta = 100", "UPDATE LineasVentas SET IdFacturaVenta = 0",
+            "DELETE FROM tbConfiguraciones", "INSERT INTO tbConfiguraciones (coUsarDatosEnvio) VALUES (0)")
+        Dim l As New GenerarListado(Bd()) With {.NumeroVentaImprimir = 100}
+        l.CrearListadoPresupuesto()
+        Sql("DELETE FROM tbConfiguraciones")
+        Assert.Equal("A.", l.listaResultado(0).Texto31)
+        Assert.Equal("CC-42", l.listaResultado(0).Texto45)
+        Assert.Equal("", l.listaResultado(0).Texto12)
     End Sub
 
     <Fact>

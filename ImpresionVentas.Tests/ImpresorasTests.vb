@@ -72,6 +72,11 @@ Public Class ImpresorasTests
         f.Show()
         Dim rejilla = CType(f.Controls.Find("grid_impresora_zona", True)(0), DataGridView)
         Assert.Equal({"TPV", "Oficina"}, rejilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(0).Value))
+        ' Closing the kind dialog assigns nothing.
+        AlAbrir(Of frmSelTipoImpresora)(Sub(d) d.Close())
+        rejilla.CurrentCell = rejilla.Rows(0).Cells(1)
+        Invocar(f, "grid_impresora_zona_CellClick", rejilla, New DataGridViewCellEventArgs(1, 0))
+        Assert.False(Control(Of Label)(f, "lblConfirmacion").Visible)
         Dim errores As New StringWriter
         Dim anterior = Console.Error
         Console.SetError(errores)
@@ -81,6 +86,7 @@ Public Class ImpresorasTests
         Console.SetError(anterior)
         ' The form's SQL is hidden, so the statement that stores the chosen kind is just its value.
         Assert.Contains("| 2" & Environment.NewLine, errores.ToString())
+        Assert.Equal("TPV", Control(Of Label)(f, "lblConfirmacion").Text)
         f.Close()
     End Sub
 

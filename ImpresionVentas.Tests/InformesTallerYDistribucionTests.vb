@@ -15,6 +15,7 @@ Public Class InformesTallerYDistribucionTests
 
     <Theory>
     <InlineData("PR", "A4", "ImpresionVentas.RepPresupuesto_A4.rdlc")>
+    <InlineData("PR", "A5H", "ImpresionVentas.RepPresupuesto_A5H.rdlc")>
     <InlineData("PD", "", ".rdlc")>
     <InlineData("PD", "A5H", "_A5H.rdlc")>
     Sub Distribucion_EligeElInforme(tipo As String, tamaño As String, informe As String)
@@ -35,6 +36,16 @@ Public Class InformesTallerYDistribucionTests
         Assert.Equal(181.5, f.tabla(0).Numerico7)
         Dim impuesto = Assert.Single(f.desgloseImpuestos)
         Assert.Equal(150, impuesto.Numerico3)
+    End Sub
+
+    <Fact>
+    Sub NotaEntregaAlbaranYRecibo_SinLineasNoSeRompen()
+        Dim l As New GenerarListado(Bd()) With {.NumeroVentaImprimir = 600}
+        l.CrearListadoNotaEntregaAlbaran()
+        Assert.Empty(l.listaResultado)
+        l = New GenerarListado(Bd()) With {.NumeroVentaImprimir = 999, .esPresupuesto = False}
+        l.CrearListadoPresupuesto()
+        Assert.Empty(l.listaResultado)
     End Sub
 
     <Fact>
@@ -64,6 +75,8 @@ Public Class InformesTallerYDistribucionTests
         Assert.Equal({1.0, 2.0}, f.desgloseImpuestos.Select(Function(d) d.Numerico1))
         Assert.Equal("Garantía de 3 meses", f.Observaciones(0).Texto1)
         Assert.Equal("GRACIAS POR SU VISITA", f.Observaciones(1).Texto2)
+        m = New MostrarReportTalleres(Bd(), "PR", 800, "", "A5H", 2)
+        Assert.Equal("ImpresionVentas.RepOrdenTrabajo_A5H.rdlc", TomarGrafico().ReportViewer1.LocalReport.ReportEmbeddedResource)
     End Sub
 
     <Fact>

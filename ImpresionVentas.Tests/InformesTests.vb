@@ -70,5 +70,9 @@ Public Class InformesTests
         Dim t = Bd().ConsultaBD_DataTable("SELECT IdTraduccion, Traduccion FROM tbTraducciones WHERE Original = 'Cliente''s'")
         Assert.Equal(8, CInt(t.Rows(0)("IdTraduccion")))
         Assert.True(IsDBNull(t.Rows(0)("Traduccion")))
+        ' An underscore is no wildcard: "Otros_Datos:" is not "Otros Datos:", and is added.
+        Sql("INSERT INTO tbTraducciones VALUES (20, 'Otros Datos:', 'Other data:')")
+        Assert.Equal("Otros_Datos:", l.traducirTexto(Bd(), "Otros_Datos:"))
+        Assert.Equal(1, Bd().ConsultaBD_DataTable("SELECT * FROM tbTraducciones WHERE Original = 'Otros_Datos:'").Rows.Count)
     End Sub
 End Class
