@@ -43,20 +43,20 @@ Partial Public Class GenerarListado
         Dim consulta As String = "" & NumeroAbonoImprimir & ""
 
         ' An idCliente or tienda of -1 means that filter is not applied.
-        If c8c325b12392febcfa2a4701dd2b933cf.idCliente > -1 Then
+        If bdConexion.idCliente > -1 Then
 
-            consulta = consulta & " AND (idCliente = " & c8c325b12392febcfa2a4701dd2b933cf.idCliente
+            consulta = consulta & " AND (idCliente = " & bdConexion.idCliente
 
             ' The shop filter is only added inside the customer filter, so a shop without a
             ' customer does not filter anything.
-            If c8c325b12392febcfa2a4701dd2b933cf.tienda > -1 Then
-                consulta = consulta & " AND (tienda = " & c8c325b12392febcfa2a4701dd2b933cf.tienda
+            If bdConexion.tienda > -1 Then
+                consulta = consulta & " AND (tienda = " & bdConexion.tienda
             End If
         End If
 
         consulta = consulta + " ORDER BY idObservacion"
 
-        Dim dr As DataTableReader = c8c325b12392febcfa2a4701dd2b933cf.ConsultaBD_DataTableReader(consulta)
+        Dim dr As DataTableReader = bdConexion.ConsultaBD_DataTableReader(consulta)
         While dr.Read
             ' Observations are joined in idObservacion order with no separator, so a word can run
             ' across two records.
@@ -95,7 +95,7 @@ Partial Public Class GenerarListado
         Dim dsDatosReportHijo As DatosListados = New DatosListados
         ' The caption row is always added, even when there are no observations, so the list never
         ' ends up empty.
-        dsDatosReportHijo.Texto2 = traducirTexto(c8c325b12392febcfa2a4701dd2b933cf, "")
+        dsDatosReportHijo.Texto2 = traducirTexto(bdConexion, "")
         drDatosReport.Add(dsDatosReportHijo)
 
         listaObservaciones = drDatosReport
@@ -116,17 +116,17 @@ Partial Public Class GenerarListado
         If esRecogida = True Then
             consulta = "" & NumeroVentaImprimir & ""
         End If
-        If c8c325b12392febcfa2a4701dd2b933cf.idCliente > -1 Then
-            consulta = consulta & " AND (idCliente = " & c8c325b12392febcfa2a4701dd2b933cf.idCliente
+        If bdConexion.idCliente > -1 Then
+            consulta = consulta & " AND (idCliente = " & bdConexion.idCliente
 
-            If c8c325b12392febcfa2a4701dd2b933cf.tienda > -1 Then
-                consulta = consulta & " AND (tienda = " & c8c325b12392febcfa2a4701dd2b933cf.tienda
+            If bdConexion.tienda > -1 Then
+                consulta = consulta & " AND (tienda = " & bdConexion.tienda
             End If
         End If
 
         consulta = consulta + " ORDER BY idObservacion"
 
-        Dim dr As DataTableReader = c8c325b12392febcfa2a4701dd2b933cf.ConsultaBD_DataTableReader(consulta)
+        Dim dr As DataTableReader = bdConexion.ConsultaBD_DataTableReader(consulta)
         While dr.Read
             CadenaLarga = CadenaLarga & dr("texto")
         End While
@@ -156,7 +156,7 @@ Partial Public Class GenerarListado
         End If
 
         Dim dsDatosReportHijo As DatosListados = New DatosListados
-        dsDatosReportHijo.Texto2 = traducirTexto(c8c325b12392febcfa2a4701dd2b933cf, "")
+        dsDatosReportHijo.Texto2 = traducirTexto(bdConexion, "")
         drDatosReport.Add(dsDatosReportHijo)
 
         listaObservaciones = drDatosReport
@@ -172,17 +172,17 @@ Partial Public Class GenerarListado
         Dim CadenaLarga As String = ""
         Dim consulta As String = "" & NumeroVentaImprimir & ""
 
-        If c8c325b12392febcfa2a4701dd2b933cf.idCliente > -1 Then
-            consulta = consulta & " AND (idCliente = " & c8c325b12392febcfa2a4701dd2b933cf.idCliente
+        If bdConexion.idCliente > -1 Then
+            consulta = consulta & " AND (idCliente = " & bdConexion.idCliente
 
-            If c8c325b12392febcfa2a4701dd2b933cf.tienda > -1 Then
-                consulta = consulta & " AND (tienda = " & c8c325b12392febcfa2a4701dd2b933cf.tienda
+            If bdConexion.tienda > -1 Then
+                consulta = consulta & " AND (tienda = " & bdConexion.tienda
             End If
         End If
 
         consulta = consulta + " ORDER BY idObservacion"
 
-        Dim dr As DataTableReader = c8c325b12392febcfa2a4701dd2b933cf.ConsultaBD_DataTableReader(consulta)
+        Dim dr As DataTableReader = bdConexion.ConsultaBD_DataTableReader(consulta)
         While dr.Read
             CadenaLarga = CadenaLarga & dr("texto")
         End While
@@ -212,7 +212,7 @@ Partial Public Class GenerarListado
         End If
 
         Dim dsDatosReportHijo As DatosListados = New DatosListados
-        dsDatosReportHijo.Texto2 = traducirTexto(c8c325b12392febcfa2a4701dd2b933cf, "")
+        dsDatosReportHijo.Texto2 = traducirTexto(bdConexion, "")
         drDatosReport.Add(dsDatosReportHijo)
 
         listaObservaciones = drDatosReport
@@ -222,7 +222,7 @@ Partial Public Class GenerarListado
         Dim drDatosReport As List(Of DatosListados) = New List(Of DatosListados)
 
         Dim CadenaLarga As String = ""
-        Dim dr As DataTableReader = c8c325b12392febcfa2a4701dd2b933cf.ConsultaBD_DataTableReader("")
+        Dim dr As DataTableReader = bdConexion.ConsultaBD_DataTableReader("")
         If dr.Read Then
             ' Only the first row is read.
             CadenaLarga = dr("")

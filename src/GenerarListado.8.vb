@@ -18,7 +18,6 @@ Imports VB = Microsoft.VisualBasic
 Imports ConexionBD
 
 Partial Public Class GenerarListado
-    Dim c8c325b12392febcfa2a4701dd2b933cf As ConexionBD.ConexionBD
 
     Public Function ObtenerNumFacturaRD(ByVal bd As ConexionBD.ConexionBD, numVenta As Long) As String
         Dim cadenanumero As String = ""

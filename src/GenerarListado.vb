@@ -77,7 +77,7 @@ Partial Public Class GenerarListado
 
     Public Sub New(_bd As ConexionBD.ConexionBD)
         bdConexion = _bd
-        bd = _bd : cn = _bd : conexion = _bd : con = _bd : c8c325b12392febcfa2a4701dd2b933cf = _bd
+        bd = _bd : cn = _bd : conexion = _bd : con = _bd
         DatosConexion = _bd : miconexion = _bd : coneccionParts = _bd : clienteFactura = _bd : documentoCliente = _bd : gestorBD = _bd
         CDClienteVenta = _bd : gDocumento = _bd : datosCliente = _bd
         ' Either text anywhere in the lower-cased connection string turns on the recogida mode.
