@@ -44,14 +44,14 @@ Partial Public Class GenerarListado
         esEmbajada = CargarConfiguracionGeneral("ImprimirTituloEmbajadas", NumeroVentaImprimir)
         consulta = "select * from listadosimpresion where numeroventa=" & NumeroVentaImprimir
         ' The store filter is added only when a client filter is also present.
-        If coneccionParts.idCliente > -1 Then
-            consulta = consulta & " AND listadosimpresion.idcliente=" & coneccionParts.idCliente
-            If coneccionParts.tienda > -1 Then
-                consulta = consulta & " AND listadosimpresion.tienda=" & coneccionParts.tienda
+        If bdConexion.idCliente > -1 Then
+            consulta = consulta & " AND listadosimpresion.idcliente=" & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then
+                consulta = consulta & " AND listadosimpresion.tienda=" & bdConexion.tienda
             End If
         End If
 
-        lector = coneccionParts.ConsultaBD_DataTableReader(consulta)
+        lector = bdConexion.ConsultaBD_DataTableReader(consulta)
 
         Dim datosAseg As DatosListados
         Do While lector.Read
@@ -113,7 +113,7 @@ Partial Public Class GenerarListado
 
         ' Only client 1 gets these footers, and they override any signature image. Commission
         ' takes precedence over transport costs.
-        If coneccionParts.idCliente = 1 Then
+        If bdConexion.idCliente = 1 Then
             If tieneComision Then
                 rutaImagen = Application.StartupPath & My.Resources.RecursoLang.LOPDTalleres
                 textoMatricula = My.Resources.RecursoLang.LOPDTextoTalleres
@@ -130,27 +130,27 @@ Partial Public Class GenerarListado
         ' rutaFinal is appended to the next query, so it must stay empty unless client 1 uses the
         ' equivalence surcharge.
         If TratamientoRecargoEquivalencia Then
-            If coneccionParts.idCliente = 1 Then
+            If bdConexion.idCliente = 1 Then
                 rutaFinal = My.Resources.RecursoLang.REEquivalencia
             End If
 
         End If
 
         consulta = My.Resources.RecursoLang.PintarTituloEmbajadas & rutaFinal & " AND listadosImpresion.NumeroFactura = " & NumeroVentaImprimir
-        If coneccionParts.idCliente > -1 Then
-            consulta = consulta & " AND ListadosImpresion.idcliente = " & coneccionParts.idCliente & " AND tabla.idcliente=" & coneccionParts.idCliente
-            If coneccionParts.tienda > -1 Then
-                consulta = consulta & " AND ListadosImpresion.tienda = " & coneccionParts.tienda & " AND tabla.tienda=" & coneccionParts.tienda
+        If bdConexion.idCliente > -1 Then
+            consulta = consulta & " AND ListadosImpresion.idcliente = " & bdConexion.idCliente & " AND tabla.idcliente=" & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then
+                consulta = consulta & " AND ListadosImpresion.tienda = " & bdConexion.tienda & " AND tabla.tienda=" & bdConexion.tienda
             End If
         End If
 
-        lector = coneccionParts.ConsultaBD_DataTableReader(consulta)
+        lector = bdConexion.ConsultaBD_DataTableReader(consulta)
 
         ' Only the first header row is used. If there is none, the lines get no totals, customer
         ' or vehicle data, and observacionLOPD stays empty.
         If lector.Read Then
 
-            If TratamientoRecargoEquivalencia AndAlso coneccionParts.idCliente = 1 Then
+            If TratamientoRecargoEquivalencia AndAlso bdConexion.idCliente = 1 Then
                 If Not IsDBNull(lector("RE")) Then
                     ' Any RE value other than 1 or 2 keeps the default VAT-included model.
                     If lector("RE") = 1 Then
@@ -237,7 +237,7 @@ Partial Public Class GenerarListado
                     PasoS = False
                     If TratamientoRecargoEquivalencia Then
                         consultaS = "select * from DatosSubClientes where numeroventa = " & NumeroVentaImprimir & " order by idDatosSubclientes"
-                        lectorS = coneccionParts.ConsultaBD_DataTableReader(consultaS)
+                        lectorS = bdConexion.ConsultaBD_DataTableReader(consultaS)
                         If lectorS.Read Then
                             t1 = IIf(IsDBNull(lectorS("NumeroSiniestro")), "", lectorS("NumeroSiniestro"))
                             t2 = IIf(IsDBNull(lectorS("Nombre")), "", lectorS("Nombre"))
@@ -372,17 +372,17 @@ Partial Public Class GenerarListado
         Else
             consulta = "SELECT * FROM ListadosImpresion LEFT JOIN Tabla2 ON ListadosImpresion.[NumeroVenta]=Tabla2.[NúmeroVenta2] WHERE (((ListadosImpresion.FraEnlazada) = " & NumeroVentaImprimir
         End If
-        If coneccionParts.idCliente > -1 Then
-            consulta = consulta & " AND " & IIf(esEmbajada, "ListadosImpresion", "tabla") & ".idcliente=" & coneccionParts.idCliente
-            If coneccionParts.tienda > -1 Then
-                consulta = consulta & " AND " & IIf(esEmbajada, "ListadosImpresion", "tabla") & ".tienda=" & coneccionParts.tienda
+        If bdConexion.idCliente > -1 Then
+            consulta = consulta & " AND " & IIf(esEmbajada, "ListadosImpresion", "tabla") & ".idcliente=" & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then
+                consulta = consulta & " AND " & IIf(esEmbajada, "ListadosImpresion", "tabla") & ".tienda=" & bdConexion.tienda
             End If
         End If
         ' This closes the parentheses opened in the WHERE clause, which keeps the client and store
         ' filters inside them. Only rows with no Garantia value are kept.
         consulta = consulta & ") AND IsNull(Garantia))"
 
-        lector = coneccionParts.ConsultaBD_DataTableReader(consulta)
+        lector = bdConexion.ConsultaBD_DataTableReader(consulta)
         Do While lector.Read
             ' Linked lines with a zero amount are left out of the sub-report.
             If lector("Importe") <> 0 Then
@@ -407,14 +407,14 @@ Partial Public Class GenerarListado
         baseTotal = If(listaPlantillas.Count > 0, listaPlantillas(0).Numerico11, 0)
         hayPieza = False
         consulta = "select * from ventasrefacciones where idventa=" & NumeroVentaImprimir
-        If coneccionParts.idCliente > -1 Then
-            consulta = consulta & " AND idcliente = " & coneccionParts.idCliente
-            If coneccionParts.tienda > -1 Then
-                consulta = consulta & " AND tienda = " & coneccionParts.tienda
+        If bdConexion.idCliente > -1 Then
+            consulta = consulta & " AND idcliente = " & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then
+                consulta = consulta & " AND tienda = " & bdConexion.tienda
             End If
         End If
 
-        lector = coneccionParts.ConsultaBD_DataTableReader(consulta)
+        lector = bdConexion.ConsultaBD_DataTableReader(consulta)
         ' Only the first ventasrefacciones row counts. A tipoventa of 0 means parts, and any other
         ' value counts as a customer.
         If lector.Read Then
@@ -428,16 +428,16 @@ Partial Public Class GenerarListado
 
         If hayPieza Then
             consulta = "select * from ventasrefaccionescompras where idventa=" & NumeroVentaImprimir & " AND [pedido taller]=0"
-            If coneccionParts.idCliente > -1 Then
-                consulta = consulta & " AND idcliente = " & coneccionParts.idCliente & " AND idclientecompra = " & coneccionParts.idCliente
-                If coneccionParts.tienda > -1 Then
-                    consulta = consulta & " AND tienda = " & coneccionParts.tienda & " AND tiendacompra = " & coneccionParts.tienda
+            If bdConexion.idCliente > -1 Then
+                consulta = consulta & " AND idcliente = " & bdConexion.idCliente & " AND idclientecompra = " & bdConexion.idCliente
+                If bdConexion.tienda > -1 Then
+                    consulta = consulta & " AND tienda = " & bdConexion.tienda & " AND tiendacompra = " & bdConexion.tienda
                 End If
             End If
             consulta = consulta & " order by [pedido taller]"
 
             Dim dtObs As DataTable
-            dtObs = coneccionParts.ConsultaBD_DataTable(consulta)
+            dtObs = bdConexion.ConsultaBD_DataTable(consulta)
             ' Any purchase row counts as a customer, and that suppresses the LOPD observations
             ' below.
             If dtObs.Rows.Count > 0 Then
@@ -482,7 +482,7 @@ Partial Public Class GenerarListado
 
         ' RE = 2 empties the whole shared observation list, including entries added before this
         ' method ran.
-        If TratamientoRecargoEquivalencia AndAlso coneccionParts.idCliente = 1 Then
+        If TratamientoRecargoEquivalencia AndAlso bdConexion.idCliente = 1 Then
             If tipoModelo = My.Resources.RecursoLang.NombreTaller Then
                 listaObservaciones.Clear()
             End If
@@ -491,33 +491,33 @@ Partial Public Class GenerarListado
         ' Labels are translated on every line because the report reads them from the line rows.
         For Each linea In listaPlantillas
 
-            linea.Texto58 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Total1)
-            linea.Texto51 = traducirTexto(coneccionParts, My.Resources.RecursoLang.TextoImponibleTaller)
-            linea.Texto59 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Total2)
-            linea.Texto60 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Total3)
-            linea.Texto52 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Total4)
-            linea.Texto53 = traducirTexto(coneccionParts, My.Resources.RecursoLang.IVABase2)
-            linea.Texto54 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Operacion)
-            linea.Texto55 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Tipo)
-            linea.Texto56 = traducirTexto(coneccionParts, My.Resources.RecursoLang.LibroTitulo5)
-            linea.Texto57 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Total5)
+            linea.Texto58 = traducirTexto(bdConexion, My.Resources.RecursoLang.Total1)
+            linea.Texto51 = traducirTexto(bdConexion, My.Resources.RecursoLang.TextoImponibleTaller)
+            linea.Texto59 = traducirTexto(bdConexion, My.Resources.RecursoLang.Total2)
+            linea.Texto60 = traducirTexto(bdConexion, My.Resources.RecursoLang.Total3)
+            linea.Texto52 = traducirTexto(bdConexion, My.Resources.RecursoLang.Total4)
+            linea.Texto53 = traducirTexto(bdConexion, My.Resources.RecursoLang.IVABase2)
+            linea.Texto54 = traducirTexto(bdConexion, My.Resources.RecursoLang.Operacion)
+            linea.Texto55 = traducirTexto(bdConexion, My.Resources.RecursoLang.Tipo)
+            linea.Texto56 = traducirTexto(bdConexion, My.Resources.RecursoLang.LibroTitulo5)
+            linea.Texto57 = traducirTexto(bdConexion, My.Resources.RecursoLang.Total5)
 
-            linea.Texto37 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Mano)
-            linea.Texto38 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Piezas)
-            linea.Texto39 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Pintura)
-            linea.Texto40 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Neumaticos)
+            linea.Texto37 = traducirTexto(bdConexion, My.Resources.RecursoLang.Mano)
+            linea.Texto38 = traducirTexto(bdConexion, My.Resources.RecursoLang.Piezas)
+            linea.Texto39 = traducirTexto(bdConexion, My.Resources.RecursoLang.Pintura)
+            linea.Texto40 = traducirTexto(bdConexion, My.Resources.RecursoLang.Neumaticos)
 
-            linea.Texto63 = traducirTexto(coneccionParts, My.Resources.RecursoLang.VentaNumero)
-            linea.Texto61 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Fecha)
-            linea.Texto62 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Matricula)
-            linea.Texto50 = traducirTexto(coneccionParts, My.Resources.RecursoLang.LIBROCODIGO)
-            linea.Texto64 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Operario)
+            linea.Texto63 = traducirTexto(bdConexion, My.Resources.RecursoLang.VentaNumero)
+            linea.Texto61 = traducirTexto(bdConexion, My.Resources.RecursoLang.Fecha)
+            linea.Texto62 = traducirTexto(bdConexion, My.Resources.RecursoLang.Matricula)
+            linea.Texto50 = traducirTexto(bdConexion, My.Resources.RecursoLang.LIBROCODIGO)
+            linea.Texto64 = traducirTexto(bdConexion, My.Resources.RecursoLang.Operario)
 
-            linea.Texto66 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Total7)
-            linea.Texto67 = traducirTexto(coneccionParts, My.Resources.RecursoLang.LibroTitulo6)
-            linea.Texto68 = traducirTexto(coneccionParts, My.Resources.RecursoLang.VentaViaDescuento)
+            linea.Texto66 = traducirTexto(bdConexion, My.Resources.RecursoLang.Total7)
+            linea.Texto67 = traducirTexto(bdConexion, My.Resources.RecursoLang.LibroTitulo6)
+            linea.Texto68 = traducirTexto(bdConexion, My.Resources.RecursoLang.VentaViaDescuento)
 
-            linea.Texto65 = traducirTexto(coneccionParts, My.Resources.RecursoLang.Horario)
+            linea.Texto65 = traducirTexto(bdConexion, My.Resources.RecursoLang.Horario)
 
         Next
 

@@ -65,15 +65,15 @@ Partial Public Class GenerarListado
         ' idEmpresa applies only when idCliente is above -1, and the filter on Tienda only when
         ' both are above -1.
         consultaBD = "SELECT *, ROUND((BaseImponible+IVA),2)*(1-(PorcentajeDescuento/100)) AS Total FROM Ventas WHERE NumeroVenta = " & NumeroVentaImprimir
-        If Not clienteFactura.idCliente <= -1 Then
-            consultaBD += " AND idEmpresa = " & clienteFactura.idCliente
-            If Not clienteFactura.tienda <= -1 Then
-                consultaBD += " AND Tienda = " & clienteFactura.tienda
+        If Not bdConexion.idCliente <= -1 Then
+            consultaBD += " AND idEmpresa = " & bdConexion.idCliente
+            If Not bdConexion.tienda <= -1 Then
+                consultaBD += " AND Tienda = " & bdConexion.tienda
             End If
         End If
 
 
-        dr1 = clienteFactura.ConsultaBD_DataTableReader(consultaBD)
+        dr1 = bdConexion.ConsultaBD_DataTableReader(consultaBD)
 
         While dr1.Read
             Dim datoFacturaActual As New DatosListados
@@ -132,7 +132,7 @@ Partial Public Class GenerarListado
 
         ' For client 1 this overrides any logo chosen above. IVA4 takes priority over IVA5, and
         ' the CIF text changes only in those two cases.
-        If clienteFactura.idCliente = 1 Then
+        If bdConexion.idCliente = 1 Then
             If conIVATipo4 Then
                 rutaLogo = Application.StartupPath & "\logos\logoIVATipo4.jpg"
                 EmpresaCIF = "H00000000 Titular Ejemplo"
@@ -149,27 +149,27 @@ Partial Public Class GenerarListado
         ' unless ModoBlanco is on and the client is 1.
         RazonEncabezadoAlbaran = ""
         If ModoBlanco Then
-            If clienteFactura.idCliente = 1 Then
+            If bdConexion.idCliente = 1 Then
                 RazonEncabezadoAlbaran = ",'BajaCalidad')"
             End If
         End If
         consultaBD = tradHT(118963) & RazonEncabezadoAlbaran & tradHT(115967) & NumeroVentaImprimir
-        If clienteFactura.idCliente > -1 Then
-            consultaBD = consultaBD & " AND (idEmpresa = " & clienteFactura.idCliente & " OR idEmpresa = " & clienteFactura.idCliente & ")"
-            If clienteFactura.tienda > -1 Then
-                consultaBD = consultaBD & tradHT(116336) & clienteFactura.tienda & tradHT(89251) & clienteFactura.tienda
+        If bdConexion.idCliente > -1 Then
+            consultaBD = consultaBD & " AND (idEmpresa = " & bdConexion.idCliente & " OR idEmpresa = " & bdConexion.idCliente & ")"
+            If bdConexion.tienda > -1 Then
+                consultaBD = consultaBD & tradHT(116336) & bdConexion.tienda & tradHT(89251) & bdConexion.tienda
             End If
         End If
 
 
-        dr1 = clienteFactura.ConsultaBD_DataTableReader(consultaBD)
+        dr1 = bdConexion.ConsultaBD_DataTableReader(consultaBD)
 
         ' Only the first header row is used. If the query returns none, the line records keep
         ' empty header fields and the totals are not adjusted for the surcharge.
         If dr1.Read Then
             ' Only formaVenta 1 or 2 changes the address label. Any other value or a null keeps
             ' the translated default.
-            If ModoBlanco AndAlso clienteFactura.idCliente = 1 Then
+            If ModoBlanco AndAlso bdConexion.idCliente = 1 Then
                 If Not IsDBNull(dr1("formaVenta")) Then
                     If dr1("formaVenta") = 1 Then
                         direccionUsar = "HH"
@@ -230,7 +230,7 @@ Partial Public Class GenerarListado
                 ' row is found, it replaces every address field taken from the header.
                 If ModoBlanco Then
                     Dim consultaEncabezadoFactura As String = "SELECT * FROM PresupuestosProveedor WHERE NumeroVenta=" & NumeroVentaImprimir & tradHT(120575)
-                    Dim drDatosEnvio As DataTableReader = clienteFactura.ConsultaBD_DataTableReader(consultaEncabezadoFactura)
+                    Dim drDatosEnvio As DataTableReader = bdConexion.ConsultaBD_DataTableReader(consultaEncabezadoFactura)
                     If drDatosEnvio.Read Then
                         DatosClientesFacturaDireccion = IIf(IsDBNull(drDatosEnvio(tradHT(9733))), "", drDatosEnvio(tradHT(9733)))
                         DatosClientesFacturaDir2 = IIf(IsDBNull(drDatosEnvio(tradHT(110326))), "", drDatosEnvio(tradHT(110326)))
@@ -279,7 +279,7 @@ Partial Public Class GenerarListado
                 registro.Texto26 = direccionUsar
 
 
-                If ModoBlanco AndAlso clienteFactura.idCliente = 1 Then
+                If ModoBlanco AndAlso bdConexion.idCliente = 1 Then
                     registro.Texto26 = ""
                 End If
 
@@ -334,14 +334,14 @@ Partial Public Class GenerarListado
         Else
             consultaBD = "Select *, Importe,(baseImponible+(importe*(PorcentajeDescuento/100))) AS Total FROM Ventas WHERE NumeroVenta = " & NumeroVentaImprimir
         End If
-        If clienteFactura.idCliente > -1 Then
-            consultaBD = consultaBD & " AND idEmpresa = " & clienteFactura.idCliente
-            If clienteFactura.tienda > -1 Then
-                consultaBD = consultaBD & " AND Tienda = " & clienteFactura.tienda
+        If bdConexion.idCliente > -1 Then
+            consultaBD = consultaBD & " AND idEmpresa = " & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then
+                consultaBD = consultaBD & " AND Tienda = " & bdConexion.tienda
             End If
         End If
         consultaBD = consultaBD & tradHT(100708)
-        dr1 = clienteFactura.ConsultaBD_DataTableReader(consultaBD)
+        dr1 = bdConexion.ConsultaBD_DataTableReader(consultaBD)
         While dr1.Read
 
             ' Rows whose first column is zero are left out of the summary.
@@ -368,13 +368,13 @@ Partial Public Class GenerarListado
         unidadesNegativo = False
 
         consultaBD = tradHT(117094) & NumeroVentaImprimir
-        If clienteFactura.idCliente > -1 Then
-            consultaBD = consultaBD & tradHT(117326) & clienteFactura.idCliente
-            If clienteFactura.tienda > -1 Then
-                consultaBD = consultaBD & tradHT(117411) & clienteFactura.tienda
+        If bdConexion.idCliente > -1 Then
+            consultaBD = consultaBD & tradHT(117326) & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then
+                consultaBD = consultaBD & tradHT(117411) & bdConexion.tienda
             End If
         End If
-        dr1 = clienteFactura.ConsultaBD_DataTableReader(consultaBD)
+        dr1 = bdConexion.ConsultaBD_DataTableReader(consultaBD)
         If dr1.Read Then
             ' A zero in this column sends the code to look up payments. Any other value sets nulo,
             ' which suppresses the payment-method note further down. With no row at all, both
@@ -388,14 +388,14 @@ Partial Public Class GenerarListado
 
         If unidadesNegativo Then
             consultaBD = tradHT(117490) & NumeroVentaImprimir & tradHT(118114)
-            If clienteFactura.idCliente > -1 Then
-                consultaBD = consultaBD & tradHT(117326) & clienteFactura.idCliente & tradHT(101985) & clienteFactura.idCliente
-                If clienteFactura.tienda > -1 Then
-                    consultaBD = consultaBD & tradHT(117411) & clienteFactura.tienda & tradHT(102040) & clienteFactura.tienda
+            If bdConexion.idCliente > -1 Then
+                consultaBD = consultaBD & tradHT(117326) & bdConexion.idCliente & tradHT(101985) & bdConexion.idCliente
+                If bdConexion.tienda > -1 Then
+                    consultaBD = consultaBD & tradHT(117411) & bdConexion.tienda & tradHT(102040) & bdConexion.tienda
                 End If
             End If
             consultaBD = consultaBD & tradHT(102089)
-            dtbuscar = clienteFactura.ConsultaBD_DataTable(consultaBD)
+            dtbuscar = bdConexion.ConsultaBD_DataTable(consultaBD)
             If dtbuscar.Rows.Count > 0 Then
                 nulo = True
                 For Each filaPago As DataRow In dtbuscar.Rows
@@ -436,31 +436,31 @@ Partial Public Class GenerarListado
 
         ' Clears every observation for the "OPA" address, including those loaded by
         ' CargarListaObservaciones and the payment notes added above.
-        If ModoBlanco AndAlso clienteFactura.idCliente = 1 Then
+        If ModoBlanco AndAlso bdConexion.idCliente = 1 Then
             If direccionUsar = "OPA" Then
                 listaObservaciones.Clear()
             End If
         End If
 
         For Each registro As DatosListados In listaFacturaActual
-            registro.Texto48 = traducirTexto(clienteFactura, tradHT(109365))
-            registro.Texto51 = traducirTexto(clienteFactura, tradHT(109378))
-            registro.Texto29 = traducirTexto(clienteFactura, tradHT(11134))
-            If registro.Texto31 Is Nothing Then registro.Texto31 = traducirTexto(clienteFactura, tradHT(109401))
-            registro.Texto52 = traducirTexto(clienteFactura, tradHT(109416))
-            registro.Texto53 = traducirTexto(clienteFactura, tradHT(11198))
-            registro.Texto45 = traducirTexto(clienteFactura, tradHT(46929))
-            registro.Texto44 = traducirTexto(clienteFactura, tradHT(109427))
-            registro.Texto47 = traducirTexto(clienteFactura, tradHT(102461))
-            registro.Texto46 = traducirTexto(clienteFactura, tradHT(109450))
-            registro.Texto37 = traducirTexto(clienteFactura, tradHT(31509))
-            registro.Texto38 = traducirTexto(clienteFactura, tradHT(31304))
-            registro.Texto39 = traducirTexto(clienteFactura, tradHT(102442))
-            registro.Texto40 = traducirTexto(clienteFactura, tradHT(109477))
-            registro.Texto43 = traducirTexto(clienteFactura, tradHT(109484))
-            registro.Texto41 = traducirTexto(clienteFactura, tradHT(31185))
-            registro.Texto42 = traducirTexto(clienteFactura, tradHT(106726))
-            registro.Texto50 = traducirTexto(clienteFactura, tradHT(110720))
+            registro.Texto48 = traducirTexto(bdConexion, tradHT(109365))
+            registro.Texto51 = traducirTexto(bdConexion, tradHT(109378))
+            registro.Texto29 = traducirTexto(bdConexion, tradHT(11134))
+            If registro.Texto31 Is Nothing Then registro.Texto31 = traducirTexto(bdConexion, tradHT(109401))
+            registro.Texto52 = traducirTexto(bdConexion, tradHT(109416))
+            registro.Texto53 = traducirTexto(bdConexion, tradHT(11198))
+            registro.Texto45 = traducirTexto(bdConexion, tradHT(46929))
+            registro.Texto44 = traducirTexto(bdConexion, tradHT(109427))
+            registro.Texto47 = traducirTexto(bdConexion, tradHT(102461))
+            registro.Texto46 = traducirTexto(bdConexion, tradHT(109450))
+            registro.Texto37 = traducirTexto(bdConexion, tradHT(31509))
+            registro.Texto38 = traducirTexto(bdConexion, tradHT(31304))
+            registro.Texto39 = traducirTexto(bdConexion, tradHT(102442))
+            registro.Texto40 = traducirTexto(bdConexion, tradHT(109477))
+            registro.Texto43 = traducirTexto(bdConexion, tradHT(109484))
+            registro.Texto41 = traducirTexto(bdConexion, tradHT(31185))
+            registro.Texto42 = traducirTexto(bdConexion, tradHT(106726))
+            registro.Texto50 = traducirTexto(bdConexion, tradHT(110720))
         Next
 
 

@@ -50,11 +50,11 @@ Partial Public Class GenerarListado
         consulta = consulta & " FROM " & tablaLineas & " WHERE " & tablaLineas & ".idVenta = " & NumeroVentaImprimir
         ' A value of -1 means no filter. The shop filter only applies together with a customer
         ' filter; the same rule is repeated in both later queries.
-        If datosCliente.idCliente > -1 Then
-            consulta = consulta & " AND " & tablaLineas & ".idCliente = " & datosCliente.idCliente
-            If datosCliente.tienda > -1 Then consulta = consulta & " AND " & tablaLineas & ".tiendaCliente = " & datosCliente.tienda
+        If bdConexion.idCliente > -1 Then
+            consulta = consulta & " AND " & tablaLineas & ".idCliente = " & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then consulta = consulta & " AND " & tablaLineas & ".tiendaCliente = " & bdConexion.tienda
         End If
-        Dim DtReader As Data.DataTableReader = datosCliente.ConsultaBD_DataTableReader(consulta)
+        Dim DtReader As Data.DataTableReader = bdConexion.ConsultaBD_DataTableReader(consulta)
 
         Do While DtReader.Read()
             Dim newDatos As New DatosListados()
@@ -119,7 +119,7 @@ Partial Public Class GenerarListado
 
         ' For customer 1 this replaces any logo footer chosen above. A service line takes
         ' precedence over the client subtitle.
-        If datosCliente.idCliente = 1 Then
+        If bdConexion.idCliente = 1 Then
             If esCabeceraServicio Then
                 archivoPie = Application.StartupPath & "\ImpresionReportes\lineasPie_servicio_sin_logo_A_ancho.rdlc"
                 TextoCabecera = RecursosTextosImpresion.CabeceraAnticipoCliente
@@ -132,11 +132,11 @@ Partial Public Class GenerarListado
         End If
 
         consulta = "SELECT *, " & tablaCabecera & ".porcentajeIRPF," & tablaCabecera & ".baseDctoGlobal," & tablaCabecera & ".baseIGIC," & tablaCabecera & ".porcentajeIGIC," & tablaCabecera & ".porcentajeRecargoFinanciero," & tablaCabecera & ".precioBaseRecargoFinanciero," & tablaCabecera & ".importePortes, " & tablaCabecera & ".idFactura, " & tablaCabecera & ".nombreCliente, " & tablaCabecera & ".cabeceraNotaEntrega,  " & tablaCabecera & ".fecha, " & tablaCabecera & ".observVentas, " & tablaCabecera & ".dctoPP_importe, " & tablaCabecera & ".dctoPP_base, " & tablaCabecera & ".dctoPP_porcentaje, " & tablaCabecera & ".vencimientoRepresentantes, " & tablaCabecera & ".idPlazoPago, " & tablaCabecera & ".idContacto, " & tablaCabecera & ".dir_envio, " & tablaCabecera & ".idClienteDireccionEnvio FROM " & tablaCabecera & " WHERE " & tablaCabecera & ".idVenta = " & NumeroVentaImprimir
-        If datosCliente.idCliente > -1 Then
-            consulta = consulta & " AND " & tablaCabecera & ".idCliente = " & datosCliente.idCliente
-            If datosCliente.tienda > -1 Then consulta = consulta & " AND " & tablaCabecera & ".tiendaCliente = " & datosCliente.tienda
+        If bdConexion.idCliente > -1 Then
+            consulta = consulta & " AND " & tablaCabecera & ".idCliente = " & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then consulta = consulta & " AND " & tablaCabecera & ".tiendaCliente = " & bdConexion.tienda
         End If
-        DtReader = datosCliente.ConsultaBD_DataTableReader(consulta)
+        DtReader = bdConexion.ConsultaBD_DataTableReader(consulta)
 
         ' If no header row matches, the line rows keep their unset totals and texts, but they are
         ' still returned.
@@ -196,7 +196,7 @@ Partial Public Class GenerarListado
                     ' no row, the header row is used instead.
                     If usarDatosFormaPagoEnvio Then
                         Dim consultaDatos As String = CONST_LITERAL_CABECERA_DATOSENVIO & NumeroVentaImprimir & CONST_LITERAL_FIN_DATOSENVIO
-                        Dim DtReaderAux As Data.DataTableReader = datosCliente.ConsultaBD_DataTableReader(consultaDatos)
+                        Dim DtReaderAux As Data.DataTableReader = bdConexion.ConsultaBD_DataTableReader(consultaDatos)
                         If DtReaderAux.Read Then
                             textoValor = IIf(IsDBNull(DtReaderAux("formaPago")), "", DtReaderAux("formaPago"))
                             textoIban = IIf(IsDBNull(DtReaderAux("iban")), "", DtReaderAux("iban"))
@@ -316,16 +316,16 @@ Partial Public Class GenerarListado
             consulta = "SELECT porcentajeIGIC, idFormaVenta, SUM(precio_sin_iva * unidades) as TotalSinIva, SUM(importeIVALinea) as TotalIva FROM " & tablaLineas & " WHERE idVenta = " & NumeroVentaImprimir
         End If
 
-        If datosCliente.idCliente > -1 Then
-            consulta = consulta & " AND " & tablaLineas & ".idCliente = " & datosCliente.idCliente
-            If datosCliente.tienda > -1 Then consulta = consulta & " AND " & tablaLineas & ".tiendaCliente = " & datosCliente.tienda
+        If bdConexion.idCliente > -1 Then
+            consulta = consulta & " AND " & tablaLineas & ".idCliente = " & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then consulta = consulta & " AND " & tablaLineas & ".tiendaCliente = " & bdConexion.tienda
         End If
 
         ' Rows are grouped by rate and form of sale, so the same rate can appear in more than one
         ' row. The ORDER BY keeps them sorted by rate.
         consulta = consulta & " GROUP BY porcentajeIGIC, idFormaVenta ORDER BY porcentajeIGIC"
 
-        DtReader = datosCliente.ConsultaBD_DataTableReader(consulta)
+        DtReader = bdConexion.ConsultaBD_DataTableReader(consulta)
 
         Do While DtReader.Read()
             Dim newDatos As New DatosListados()
@@ -343,24 +343,24 @@ Partial Public Class GenerarListado
         ' This runs after the header loop, so these translated labels replace the values set
         ' earlier in Texto31, Texto40 to Texto42 and Texto45.
         For Each resultado In listaDatos ' obtenemos los textos traducidos del pie
-            resultado.Texto48 = traducirTexto(datosCliente, "baseIVA1")
-            resultado.Texto51 = traducirTexto(datosCliente, "baseIVA2")
-            resultado.Texto29 = traducirTexto(datosCliente, "baseIVA")
-            resultado.Texto31 = traducirTexto(datosCliente, "baseIVA1C")
-            resultado.Texto52 = traducirTexto(datosCliente, "baseIVA2C")
-            resultado.Texto53 = traducirTexto(datosCliente, "baseIVAC")
-            resultado.Texto45 = traducirTexto(datosCliente, "dctoFinancieroP")
-            resultado.Texto44 = traducirTexto(datosCliente, "traduccionIVA")
-            resultado.Texto47 = traducirTexto(datosCliente, "basePortes")
-            resultado.Texto46 = traducirTexto(datosCliente, "traduccionDDP")
-            resultado.Texto37 = traducirTexto(datosCliente, "cuota1E")
-            resultado.Texto38 = traducirTexto(datosCliente, "cuota1F")
-            resultado.Texto39 = traducirTexto(datosCliente, "variosPagos")
-            resultado.Texto40 = traducirTexto(datosCliente, "infoPago2")
-            resultado.Texto43 = traducirTexto(datosCliente, "vtoCuota2")
-            resultado.Texto41 = traducirTexto(datosCliente, "cuota2")
-            resultado.Texto42 = traducirTexto(datosCliente, "infoPago")
-            resultado.Texto50 = traducirTexto(datosCliente, "totalPortesPie")
+            resultado.Texto48 = traducirTexto(bdConexion, "baseIVA1")
+            resultado.Texto51 = traducirTexto(bdConexion, "baseIVA2")
+            resultado.Texto29 = traducirTexto(bdConexion, "baseIVA")
+            resultado.Texto31 = traducirTexto(bdConexion, "baseIVA1C")
+            resultado.Texto52 = traducirTexto(bdConexion, "baseIVA2C")
+            resultado.Texto53 = traducirTexto(bdConexion, "baseIVAC")
+            resultado.Texto45 = traducirTexto(bdConexion, "dctoFinancieroP")
+            resultado.Texto44 = traducirTexto(bdConexion, "traduccionIVA")
+            resultado.Texto47 = traducirTexto(bdConexion, "basePortes")
+            resultado.Texto46 = traducirTexto(bdConexion, "traduccionDDP")
+            resultado.Texto37 = traducirTexto(bdConexion, "cuota1E")
+            resultado.Texto38 = traducirTexto(bdConexion, "cuota1F")
+            resultado.Texto39 = traducirTexto(bdConexion, "variosPagos")
+            resultado.Texto40 = traducirTexto(bdConexion, "infoPago2")
+            resultado.Texto43 = traducirTexto(bdConexion, "vtoCuota2")
+            resultado.Texto41 = traducirTexto(bdConexion, "cuota2")
+            resultado.Texto42 = traducirTexto(bdConexion, "infoPago")
+            resultado.Texto50 = traducirTexto(bdConexion, "totalPortesPie")
         Next
 
         listaResultado = listaDatos

@@ -46,15 +46,15 @@ Partial Public Class GenerarListado
 
         ' The shop filter is only added inside the client filter. A shop set without a client is
         ' ignored.
-        If gDocumento.idCliente > -1 Then
-            consultaAbono = consultaAbono & traducirTexto(8, 124096) & gDocumento.idCliente
-            If gDocumento.tienda > -1 Then
-                consultaAbono = consultaAbono & traducirTexto(8, 124157) & gDocumento.tienda
+        If bdConexion.idCliente > -1 Then
+            consultaAbono = consultaAbono & traducirTexto(8, 124096) & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then
+                consultaAbono = consultaAbono & traducirTexto(8, 124157) & bdConexion.tienda
             End If
         End If
 
 
-        Dim rsTmp As DataTableReader = gDocumento.ConsultaBD_DataTableReader(consultaAbono)
+        Dim rsTmp As DataTableReader = bdConexion.ConsultaBD_DataTableReader(consultaAbono)
 
         ' One report item is made per line row. With no rows, lista stays empty and the later
         ' loops do nothing.
@@ -141,7 +141,7 @@ Partial Public Class GenerarListado
 
         ' Client 1 always overrides any background image chosen above. Which file is used depends
         ' on operacionMenosIRPF, so this must stay after the line loop.
-        If gDocumento.idCliente = 1 Then
+        If bdConexion.idCliente = 1 Then
             If operacionMenosIRPF Then
                 nombreArchivo = Application.StartupPath & traducirTexto(8, 107444)
             Else
@@ -153,14 +153,14 @@ Partial Public Class GenerarListado
 
         consultaAbono = traducirTexto(8, 124212) & NumeroAbonoImprimir
 
-        If gDocumento.idCliente > -1 Then
-            consultaAbono = consultaAbono & traducirTexto(8, 125868) & gDocumento.idCliente & traducirTexto(8, 89168) & gDocumento.idCliente
-            If gDocumento.tienda > -1 Then
-                consultaAbono = consultaAbono & traducirTexto(8, 125931) & gDocumento.tienda & traducirTexto(8, 89251) & gDocumento.tienda
+        If bdConexion.idCliente > -1 Then
+            consultaAbono = consultaAbono & traducirTexto(8, 125868) & bdConexion.idCliente & traducirTexto(8, 89168) & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then
+                consultaAbono = consultaAbono & traducirTexto(8, 125931) & bdConexion.tienda & traducirTexto(8, 89251) & bdConexion.tienda
             End If
         End If
 
-        rsAbonos = gDocumento.ConsultaBD_DataTableReader(consultaAbono)
+        rsAbonos = bdConexion.ConsultaBD_DataTableReader(consultaAbono)
 
         ' If the header row is missing, no item gets totals, dates, payment or company data, and
         ' documento stays -1.
@@ -347,17 +347,17 @@ Partial Public Class GenerarListado
         End If
 
 
-        If gDocumento.idCliente > -1 Then
-            consultaAbono = consultaAbono & traducirTexto(8, 124096) & gDocumento.idCliente
-            If gDocumento.tienda > -1 Then
-                consultaAbono = consultaAbono & traducirTexto(8, 124157) & gDocumento.tienda
+        If bdConexion.idCliente > -1 Then
+            consultaAbono = consultaAbono & traducirTexto(8, 124096) & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then
+                consultaAbono = consultaAbono & traducirTexto(8, 124157) & bdConexion.tienda
             End If
         End If
 
         ' This text is appended after the optional filters and must stay last.
         consultaAbono = consultaAbono & traducirTexto(8, 100708)
 
-        rsTmp = gDocumento.ConsultaBD_DataTableReader(consultaAbono)
+        rsTmp = bdConexion.ConsultaBD_DataTableReader(consultaAbono)
 
         Do While rsTmp.Read
 
@@ -455,32 +455,32 @@ Partial Public Class GenerarListado
         End If
 
 
-        ' These labels are translated through gDocumento rather than the fixed 8 used above.
+        ' These labels are translated through bdConexion rather than the fixed 8 used above.
         For Each item As DatosListados In lista
-            item.Texto48 = traducirTexto(gDocumento, 109365)
+            item.Texto48 = traducirTexto(bdConexion, 109365)
 
-            item.Texto51 = traducirTexto(gDocumento, 109378)
-            item.Texto29 = traducirTexto(gDocumento, 11134)
-            item.Texto31 = traducirTexto(gDocumento, 109401)
-            item.Texto52 = traducirTexto(gDocumento, 109416)
+            item.Texto51 = traducirTexto(bdConexion, 109378)
+            item.Texto29 = traducirTexto(bdConexion, 11134)
+            item.Texto31 = traducirTexto(bdConexion, 109401)
+            item.Texto52 = traducirTexto(bdConexion, 109416)
 
-            item.Texto53 = traducirTexto(gDocumento, 11198)
-            item.Texto45 = traducirTexto(gDocumento, 46929)
-            item.Texto44 = traducirTexto(gDocumento, 109427)
-            item.Texto47 = traducirTexto(gDocumento, 102461)
-            item.Texto46 = traducirTexto(gDocumento, 109450)
-            item.Texto37 = traducirTexto(gDocumento, 31509)
-            item.Texto38 = traducirTexto(gDocumento, 31304)
-            item.Texto39 = traducirTexto(gDocumento, 102442)
-            item.Texto40 = traducirTexto(gDocumento, 109477)
-            item.Texto43 = traducirTexto(gDocumento, 109484)
-            item.Texto41 = traducirTexto(gDocumento, 31185)
-            item.Texto42 = traducirTexto(gDocumento, 106726)
+            item.Texto53 = traducirTexto(bdConexion, 11198)
+            item.Texto45 = traducirTexto(bdConexion, 46929)
+            item.Texto44 = traducirTexto(bdConexion, 109427)
+            item.Texto47 = traducirTexto(bdConexion, 102461)
+            item.Texto46 = traducirTexto(bdConexion, 109450)
+            item.Texto37 = traducirTexto(bdConexion, 31509)
+            item.Texto38 = traducirTexto(bdConexion, 31304)
+            item.Texto39 = traducirTexto(bdConexion, 102442)
+            item.Texto40 = traducirTexto(bdConexion, 109477)
+            item.Texto43 = traducirTexto(bdConexion, 109484)
+            item.Texto41 = traducirTexto(bdConexion, 31185)
+            item.Texto42 = traducirTexto(bdConexion, 106726)
 
             If documento > 0 Then
-                item.Texto50 = traducirTexto(gDocumento, 112246) 'Albaran
+                item.Texto50 = traducirTexto(bdConexion, 112246) 'Albaran
             Else
-                item.Texto50 = traducirTexto(gDocumento, 112265) 'Recibo/Factura
+                item.Texto50 = traducirTexto(bdConexion, 112265) 'Recibo/Factura
             End If
 
         Next

@@ -13,7 +13,7 @@ Partial Public Class GenerarListado
     ''' <summary>
     ''' Builds two lists for the work order report. The first has one row per sale line, with the
     ''' header data repeated on each row. The second has one row per order line for the sub-report.
-    ''' NumeroVentaImprimir, esPresupuesto and CDClienteVenta must be set before this is called.
+    ''' NumeroVentaImprimir, esPresupuesto and bdConexion must be set before this is called.
     ''' </summary>
     Public Sub CrearListadoOrdenTrabajo()
 
@@ -77,17 +77,17 @@ Partial Public Class GenerarListado
                                                                   NumeroW & "Empleado" & NumeroW & " FROM " & NumeroBD & "Ventas" & Configuracion.NumEmpresa & " as " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & " WHERE " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "NumVenta" & NumeroW & " = " & Trim(NumeroVentaImprimir)
         ' An idCliente of -1 or less means no customer filter. The store filter applies only
         ' inside a customer filter. The same rule repeats for every query below.
-        If CDClienteVenta.idCliente > -1 Then
-            sqlPresupuesto &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & CDClienteVenta.idCliente
-            If CDClienteVenta.tienda > -1 Then
-                sqlPresupuesto &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & CDClienteVenta.tienda
+        If bdConexion.idCliente > -1 Then
+            sqlPresupuesto &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then
+                sqlPresupuesto &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda
             End If
         End If
         ' A positive uniTiempo narrows the sale to the lines whose CodGestion equals it.
         If ObjDtoCadena1.uniTiempo > 0 Then
             sqlPresupuesto = sqlPresupuesto & " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodGestion" & NumeroW & "=" & ObjDtoCadena1.uniTiempo
         End If
-        Dim dtPresupuesto As DataTableReader = CDClienteVenta.ConsultaBD_DataTableReader(sqlPresupuesto)
+        Dim dtPresupuesto As DataTableReader = bdConexion.ConsultaBD_DataTableReader(sqlPresupuesto)
 
         While dtPresupuesto.Read()
             reg = New DatosListados
@@ -98,7 +98,7 @@ Partial Public Class GenerarListado
 
             reg.Texto40 = obtenerNombreSeccion(dtPresupuesto("Seccion"), dtPresupuesto("UnidadEntrada"))
 
-            reg.Texto46 = ObtenerNomEmpleados(CDClienteVenta, dtPresupuesto("Empleado"))
+            reg.Texto46 = ObtenerNomEmpleados(bdConexion, dtPresupuesto("Empleado"))
             reg.Texto48 = dtPresupuesto("UnidadEntrada")
 
             ' imprimirEstado latches. Once any line's CodGestion contains "LC" it stays True for
@@ -176,17 +176,17 @@ Partial Public Class GenerarListado
                                              NumeroW & "Seccion" & NumeroW & ", " &
                                              NumeroW & "UnidadEntrada" & NumeroW & ", " &
                                              NumeroW & "Empleado" & NumeroW & " FROM " & NumeroBD & "Ventas" & Configuracion.NumEmpresa & " as " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & ", " & NumeroBD & "cdgCli WHERE " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "NumVenta" & NumeroW & " = " & NumeroVentaImprimir
-        If CDClienteVenta.idCliente > -1 Then
-            sqlPresupuesto &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & CDClienteVenta.idCliente & " AND " & NumeroBD & "cdgCli.CodCliente = " & CDClienteVenta.idCliente
-            If CDClienteVenta.tienda > -1 Then
-                sqlPresupuesto &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & CDClienteVenta.tienda & " AND " & NumeroBD & "cdgCli.Tienda = " & CDClienteVenta.tienda
+        If bdConexion.idCliente > -1 Then
+            sqlPresupuesto &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & bdConexion.idCliente & " AND " & NumeroBD & "cdgCli.CodCliente = " & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then
+                sqlPresupuesto &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda & " AND " & NumeroBD & "cdgCli.Tienda = " & bdConexion.tienda
             End If
         End If
 
         If ObjDtoCadena1.uniTiempo > 0 Then
             sqlPresupuesto = sqlPresupuesto & " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodGestion" & NumeroW & "=" & ObjDtoCadena1.uniTiempo
         End If
-        dtPresupuesto = CDClienteVenta.ConsultaBD_DataTableReader(sqlPresupuesto)
+        dtPresupuesto = bdConexion.ConsultaBD_DataTableReader(sqlPresupuesto)
 
         ' Only the first row of the customer join feeds the header. If it returns no row, the
         ' items get no totals, date or vehicle data.
@@ -348,16 +348,16 @@ Partial Public Class GenerarListado
             r_sqlL = " SELECT " & NumeroBD & "LineasPres" & Configuracion.NumEmpresa & ".* FROM " & NumeroBD & "LineasPres" & Configuracion.NumEmpresa & " WHERE " & NumeroBD & "LineasPres" & Configuracion.NumEmpresa & "." & NumeroW & "NumVenta" & NumeroW & " = " & NumeroVentaImprimir
         End If
 
-        If CDClienteVenta.idCliente > -1 Then
-            r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & CDClienteVenta.idCliente
-            If CDClienteVenta.tienda > -1 Then
-                r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & CDClienteVenta.tienda
+        If bdConexion.idCliente > -1 Then
+            r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & bdConexion.idCliente
+            If bdConexion.tienda > -1 Then
+                r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda
             End If
         End If
 
         r_sqlL &= " ORDER BY " & NumeroW & "NumVenta" & NumeroW & " ASC, " & NumeroW & "NumLinea" & NumeroW & " ASC"
 
-        dtPresupuesto = CDClienteVenta.ConsultaBD_DataTableReader(r_sqlL)
+        dtPresupuesto = bdConexion.ConsultaBD_DataTableReader(r_sqlL)
         While dtPresupuesto.Read()
             reg = New DatosListados
             reg.Numerico1 = dtPresupuesto("NumLinea")
@@ -377,14 +377,14 @@ Partial Public Class GenerarListado
             Dim encAs As Boolean = False
             'consulta lc
             r_sqlL = " SELECT " & NumeroBD & "LPXV.* FROM " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & " where " & NumeroBD & "LPXV.NumVenta= " & NumeroVentaImprimir
-            If CDClienteVenta.idCliente > -1 Then
-                r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & CDClienteVenta.idCliente
-                If CDClienteVenta.tienda > -1 Then
-                    r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & CDClienteVenta.tienda
+            If bdConexion.idCliente > -1 Then
+                r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & bdConexion.idCliente
+                If bdConexion.tienda > -1 Then
+                    r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda
                 End If
             End If
 
-            dtPresupuesto = CDClienteVenta.ConsultaBD_DataTableReader(r_sqlL)
+            dtPresupuesto = bdConexion.ConsultaBD_DataTableReader(r_sqlL)
             If dtPresupuesto.Read Then
                 ' Only the first row is checked. A NumSerieLc of 0 enables the order-line notes,
                 ' and any other value sets MuestraPagos.
@@ -407,16 +407,16 @@ Partial Public Class GenerarListado
                     verLC = True
                 End If
                 r_sqlL = " SELECT " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & ".* FROM " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & " where " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "NumVenta= " & NumeroVentaImprimir & " and " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "Estado" & NumeroW & " = " & verLC
-                If CDClienteVenta.idCliente > -1 Then
-                    r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & CDClienteVenta.idCliente
-                    If CDClienteVenta.tienda > -1 Then
-                        r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & CDClienteVenta.tienda & " AND " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & CDClienteVenta.tienda
+                If bdConexion.idCliente > -1 Then
+                    r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & bdConexion.idCliente
+                    If bdConexion.tienda > -1 Then
+                        r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda & " AND " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda
                     End If
                 End If
                 r_sqlL &= " ORDER BY " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "NumVenta" & NumeroW & ", " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "NumLinea" & NumeroW
 
-                dtPresupuesto = CDClienteVenta.ConsultaBD_DataTableReader(r_sqlL)
-                tVentasOT = CDClienteVenta.ConsultaBD_DataTable(r_sqlL)
+                dtPresupuesto = bdConexion.ConsultaBD_DataTableReader(r_sqlL)
+                tVentasOT = bdConexion.ConsultaBD_DataTable(r_sqlL)
 
                 If tVentasOT.Rows.Count > 0 Then
                     encAs = True
@@ -444,26 +444,26 @@ Partial Public Class GenerarListado
         ' earlier in Texto20 to Texto24, Texto32 to Texto34, Texto36 and Texto45, including the
         ' country code, the freight marker, PrefactAux, Km and "SIN DEFINIR".
         For Each cp As DatosListados In dlst
-            cp.Texto20 = traducirTexto(CDClienteVenta, "")
-            cp.Texto21 = traducirTexto(CDClienteVenta, "Gearbox")
-            cp.Texto22 = traducirTexto(CDClienteVenta, "Fabricante")
-            cp.Texto23 = traducirTexto(CDClienteVenta, "Motor")
-            cp.Texto24 = traducirTexto(CDClienteVenta, "Modelo")
-            cp.Texto28 = traducirTexto(CDClienteVenta, "Unidades de Entrada")
-            cp.Texto29 = traducirTexto(CDClienteVenta, "Seccion")
-            cp.Texto44 = traducirTexto(CDClienteVenta, "Telefono")
-            cp.Texto32 = traducirTexto(CDClienteVenta, "DNI")
-            cp.Texto33 = traducirTexto(CDClienteVenta, "SS")
-            cp.Texto34 = traducirTexto(CDClienteVenta, "Prefactura: ")
-            cp.Texto45 = traducirTexto(CDClienteVenta, "Km")
-            cp.Texto36 = traducirTexto(CDClienteVenta, "Estado")
-            cp.Texto37 = traducirTexto(CDClienteVenta, "Cliente")
-            cp.Texto38 = traducirTexto(CDClienteVenta, ": ")
-            cp.Texto39 = traducirTexto(CDClienteVenta, "Presupuesto")
-            cp.Texto41 = traducirTexto(CDClienteVenta, "DNI")
-            cp.Texto42 = traducirTexto(CDClienteVenta, "DOM.")
-            cp.Texto43 = traducirTexto(CDClienteVenta, "Tlfo. ")
-            cp.Texto47 = traducirTexto(CDClienteVenta, "DOM.")
+            cp.Texto20 = traducirTexto(bdConexion, "")
+            cp.Texto21 = traducirTexto(bdConexion, "Gearbox")
+            cp.Texto22 = traducirTexto(bdConexion, "Fabricante")
+            cp.Texto23 = traducirTexto(bdConexion, "Motor")
+            cp.Texto24 = traducirTexto(bdConexion, "Modelo")
+            cp.Texto28 = traducirTexto(bdConexion, "Unidades de Entrada")
+            cp.Texto29 = traducirTexto(bdConexion, "Seccion")
+            cp.Texto44 = traducirTexto(bdConexion, "Telefono")
+            cp.Texto32 = traducirTexto(bdConexion, "DNI")
+            cp.Texto33 = traducirTexto(bdConexion, "SS")
+            cp.Texto34 = traducirTexto(bdConexion, "Prefactura: ")
+            cp.Texto45 = traducirTexto(bdConexion, "Km")
+            cp.Texto36 = traducirTexto(bdConexion, "Estado")
+            cp.Texto37 = traducirTexto(bdConexion, "Cliente")
+            cp.Texto38 = traducirTexto(bdConexion, ": ")
+            cp.Texto39 = traducirTexto(bdConexion, "Presupuesto")
+            cp.Texto41 = traducirTexto(bdConexion, "DNI")
+            cp.Texto42 = traducirTexto(bdConexion, "DOM.")
+            cp.Texto43 = traducirTexto(bdConexion, "Tlfo. ")
+            cp.Texto47 = traducirTexto(bdConexion, "DOM.")
 
         Next
 

@@ -66,15 +66,15 @@ Partial Public Class GenerarListado
 
         ' A value of -1 means no filter. The store filter is added only when a client filter is
         ' also present.
-        If documentoCliente.idCliente > -1 Then
-            consulta += " and id_Cliente = " + CStr(documentoCliente.idCliente)
-            If documentoCliente.tienda > -1 Then
-                consulta += " and id_Tienda = " + CStr(documentoCliente.tienda)
+        If bdConexion.idCliente > -1 Then
+            consulta += " and id_Cliente = " + CStr(bdConexion.idCliente)
+            If bdConexion.tienda > -1 Then
+                consulta += " and id_Tienda = " + CStr(bdConexion.tienda)
             End If
         End If
 
         consulta += " GROUP BY " + campoNumero_E + ", " + campoNumero_FL + ", Unidades, Recargo, Importe"
-        Dim readerEmp As DataTableReader = documentoCliente.ConsultaBD_DataTableReader(consulta)
+        Dim readerEmp As DataTableReader = bdConexion.ConsultaBD_DataTableReader(consulta)
 
         While readerEmp.Read
 
@@ -132,7 +132,7 @@ Partial Public Class GenerarListado
 
         ' Client 1 always gets a ticket layout, whatever rutaInforme says. A deposit ("ENTREGA A
         ' CUENTA") takes precedence over a return.
-        If documentoCliente.idCliente = 1 Then
+        If bdConexion.idCliente = 1 Then
             If EsAbono Then
                 rutaNewDos = System.Windows.Forms.Application.StartupPath + "\Resources\notaRepartoTiendaTicketAbono.rdlc"
                 nombreTicket = "_Ticket_abono"
@@ -152,14 +152,14 @@ Partial Public Class GenerarListado
             & " INNER JOIN " + BaseDatosECI.nombreTablaFacturasCli _
             & " ON " + BaseDatosECI.nombreTabla + ".Numero_Factura = " + BaseDatosECI.nombreTablaFacturasCli + ".Numero_FF" _
             & " where " + campoNumero_FL + " = " & NumeroVentaImprimir
-        If documentoCliente.idCliente > -1 Then
-            consulta += " and id_Cliente = " + CStr(documentoCliente.idCliente) + " and " + BaseDatosECI.nombreTablaFacturasCli + ".id_Cliente = " + CStr(documentoCliente.idCliente)
-            If documentoCliente.tienda > -1 Then
-                consulta += " and id_Tienda = " + CStr(documentoCliente.tienda) + " and " + BaseDatosECI.nombreTablaFacturasCli + ".id_Tienda = " + CStr(documentoCliente.tienda)
+        If bdConexion.idCliente > -1 Then
+            consulta += " and id_Cliente = " + CStr(bdConexion.idCliente) + " and " + BaseDatosECI.nombreTablaFacturasCli + ".id_Cliente = " + CStr(bdConexion.idCliente)
+            If bdConexion.tienda > -1 Then
+                consulta += " and id_Tienda = " + CStr(bdConexion.tienda) + " and " + BaseDatosECI.nombreTablaFacturasCli + ".id_Tienda = " + CStr(bdConexion.tienda)
             End If
         End If
 
-        readerEmp = documentoCliente.ConsultaBD_DataTableReader(consulta)
+        readerEmp = bdConexion.ConsultaBD_DataTableReader(consulta)
 
         ' Only the first invoice row is used, for every sale line.
         If readerEmp.Read Then
@@ -221,7 +221,7 @@ Partial Public Class GenerarListado
                     ' Null columns become "".
                     If UsarNuevaTablaPagos Then
                         Dim consultaPagos As String = "Select * from Pagos where (Id_Documento = " + CStr(NumeroVentaImprimir) + ")"
-                        Dim cPagos As DataTableReader = documentoCliente.ConsultaBD_DataTableReader(consultaPagos)
+                        Dim cPagos As DataTableReader = bdConexion.ConsultaBD_DataTableReader(consultaPagos)
 
                         If cPagos.Read Then
                             textoModoPago = IIf(IsDBNull(cPagos("ModoPago")) = True, "", cPagos("ModoPago"))
@@ -359,17 +359,17 @@ Partial Public Class GenerarListado
                         + " where Numero_FL = " + CStr(NumeroVentaImprimir)
         End If
 
-        If documentoCliente.idCliente > -1 Then
-            consulta += " and id_Cliente = " + CStr(documentoCliente.idCliente)
-            If documentoCliente.tienda > -1 Then
-                consulta += " and id_Tienda = " + CStr(documentoCliente.tienda)
+        If bdConexion.idCliente > -1 Then
+            consulta += " and id_Cliente = " + CStr(bdConexion.idCliente)
+            If bdConexion.tienda > -1 Then
+                consulta += " and id_Tienda = " + CStr(bdConexion.tienda)
             End If
         End If
 
         ' Rows without Numero_E are excluded from the observations rows.
         consulta += " and Numero_E IS NOT NULL"
 
-        readerEmp = documentoCliente.ConsultaBD_DataTableReader(consulta)
+        readerEmp = bdConexion.ConsultaBD_DataTableReader(consulta)
 
         While readerEmp.Read
 
@@ -386,7 +386,7 @@ Partial Public Class GenerarListado
 
         End While
 
-        ' Later queries still go through documentoCliente after this point.
+        ' Later queries still go through bdConexion after this point.
         CerrarConexion()
 
         Dim PagoRealizado As Boolean = False
@@ -397,13 +397,13 @@ Partial Public Class GenerarListado
             Dim sumaUd As Double = If(listaSalida.Count > 0, listaSalida(0).Numerico11, 0)
             Dim contado As Boolean = False
             consulta = "select * from " + BaseDatosECI.nombreTabla + " where Numero_FL = " + CStr(NumeroVentaImprimir)
-            If documentoCliente.idCliente > -1 Then
-                consulta += " and id_Cliente = " + CStr(documentoCliente.idCliente)
-                If documentoCliente.tienda > -1 Then
-                    consulta += " and id_Tienda = " + CStr(documentoCliente.tienda)
+            If bdConexion.idCliente > -1 Then
+                consulta += " and id_Cliente = " + CStr(bdConexion.idCliente)
+                If bdConexion.tienda > -1 Then
+                    consulta += " and id_Tienda = " + CStr(bdConexion.tienda)
                 End If
             End If
-            readerEmp = documentoCliente.ConsultaBD_DataTableReader(consulta)
+            readerEmp = bdConexion.ConsultaBD_DataTableReader(consulta)
 
             ' Only the first line is checked. A Numero_Factura of 0 marks a cash sale, and
             ' anything else counts as already paid.
@@ -431,18 +431,18 @@ Partial Public Class GenerarListado
                     + " where Numero_FL = " + CStr(NumeroVentaImprimir) _
                     + " and " + BaseDatosECI.nombreTabla + ".Numero_Factura = 0 and " + BaseDatosECI.nombreTabla + ".Exento = '" + CStr(impuestosExentos) + "'"
 
-                If documentoCliente.idCliente > -1 Then
-                    consultaArticulos += " and id_Cliente = " + CStr(documentoCliente.idCliente) + " and id_Cliente_Factura = " + CStr(documentoCliente.idCliente)
-                    If documentoCliente.tienda > -1 Then
-                        consultaArticulos += " and id_Tienda = " + CStr(documentoCliente.tienda) + " and id_Tienda_Factura = " + CStr(documentoCliente.tienda)
+                If bdConexion.idCliente > -1 Then
+                    consultaArticulos += " and id_Cliente = " + CStr(bdConexion.idCliente) + " and id_Cliente_Factura = " + CStr(bdConexion.idCliente)
+                    If bdConexion.tienda > -1 Then
+                        consultaArticulos += " and id_Tienda = " + CStr(bdConexion.tienda) + " and id_Tienda_Factura = " + CStr(bdConexion.tienda)
                     End If
                 End If
 
                 consultaArticulos += " order by " + BaseDatosECI.nombreTabla + ".FechaOperacion"
 
-                readerEmp = documentoCliente.ConsultaBD_DataTableReader(consultaArticulos)
+                readerEmp = bdConexion.ConsultaBD_DataTableReader(consultaArticulos)
 
-                Dim datosArticulosContado As DataTable = documentoCliente.ConsultaBD_DataTable(consultaArticulos)
+                Dim datosArticulosContado As DataTable = bdConexion.ConsultaBD_DataTable(consultaArticulos)
 
                 ' Any uninvoiced row means the sale counts as paid, so the signature notes below
                 ' are skipped.
@@ -495,7 +495,7 @@ Partial Public Class GenerarListado
                 Dim ObservacionesVerifactu As String = ""
 
                 If TicketbaiActivado Then
-                    Dim readerTickeBai As DataTableReader = documentoCliente.ConsultaBD_DataTableReader("select TextoTBAI, datosTBAI from Facturas_Ventas where Numero_Factura = " + CStr(NumeroVentaImprimir))
+                    Dim readerTickeBai As DataTableReader = bdConexion.ConsultaBD_DataTableReader("select TextoTBAI, datosTBAI from Facturas_Ventas where Numero_Factura = " + CStr(NumeroVentaImprimir))
                     If readerTickeBai.Read Then
 
                         ObservacionesDirecto = IIf(IsDBNull(readerTickeBai("TextoTBAI")) = True, "", readerTickeBai("TextoTBAI"))
@@ -557,25 +557,25 @@ Partial Public Class GenerarListado
         ' earlier would let those earlier values reach the report.
         For Each DL As DatosListados In listaSalida
 
-            DL.Texto48 = traducirTexto(documentoCliente, "Textotexto42")
-            DL.Texto51 = traducirTexto(documentoCliente, "Textotexto44")
+            DL.Texto48 = traducirTexto(bdConexion, "Textotexto42")
+            DL.Texto51 = traducirTexto(bdConexion, "Textotexto44")
 
-            DL.Texto29 = traducirTexto(documentoCliente, "texto27")
-            DL.Texto31 = traducirTexto(documentoCliente, "texto29")
-            DL.Texto52 = traducirTexto(documentoCliente, "texto30")
-            DL.Texto53 = traducirTexto(documentoCliente, "texto31")
-            DL.Texto45 = traducirTexto(documentoCliente, "Textotexto41")
-            DL.Texto44 = traducirTexto(documentoCliente, "Textotexto42")
-            DL.Texto47 = traducirTexto(documentoCliente, "Textotexto43")
-            DL.Texto46 = traducirTexto(documentoCliente, "Textotexto42")
-            DL.Texto37 = traducirTexto(documentoCliente, "texto13")
-            DL.Texto38 = traducirTexto(documentoCliente, "texto08")
-            DL.Texto39 = traducirTexto(documentoCliente, "Textotexto44")
-            DL.Texto40 = traducirTexto(documentoCliente, "Textotexto45")
-            DL.Texto43 = traducirTexto(documentoCliente, "Textotexto46")
-            DL.Texto41 = traducirTexto(documentoCliente, "texto11")
-            DL.Texto42 = traducirTexto(documentoCliente, "Textotexto40")
-            DL.Texto50 = traducirTexto(documentoCliente, "Textotexto45")
+            DL.Texto29 = traducirTexto(bdConexion, "texto27")
+            DL.Texto31 = traducirTexto(bdConexion, "texto29")
+            DL.Texto52 = traducirTexto(bdConexion, "texto30")
+            DL.Texto53 = traducirTexto(bdConexion, "texto31")
+            DL.Texto45 = traducirTexto(bdConexion, "Textotexto41")
+            DL.Texto44 = traducirTexto(bdConexion, "Textotexto42")
+            DL.Texto47 = traducirTexto(bdConexion, "Textotexto43")
+            DL.Texto46 = traducirTexto(bdConexion, "Textotexto42")
+            DL.Texto37 = traducirTexto(bdConexion, "texto13")
+            DL.Texto38 = traducirTexto(bdConexion, "texto08")
+            DL.Texto39 = traducirTexto(bdConexion, "Textotexto44")
+            DL.Texto40 = traducirTexto(bdConexion, "Textotexto45")
+            DL.Texto43 = traducirTexto(bdConexion, "Textotexto46")
+            DL.Texto41 = traducirTexto(bdConexion, "texto11")
+            DL.Texto42 = traducirTexto(bdConexion, "Textotexto40")
+            DL.Texto50 = traducirTexto(bdConexion, "Textotexto45")
         Next
 
         ' The results are published only at the end, so an exception earlier leaves the previous

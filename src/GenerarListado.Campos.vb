@@ -4,7 +4,7 @@
 ''' two decimals.
 ''' </summary>
 Partial Public Class GenerarListado
-    Dim DatosConexion, miconexion, coneccionParts, clienteFactura, documentoCliente, gestorBD, CDClienteVenta, gDocumento, datosCliente As ConexionBD.ConexionBD
+    Dim DatosConexion, miconexion, gestorBD As ConexionBD.ConexionBD
 
     Const NOMBRETABLA_LINEASTICKET As String = "DOC"
     Const NOMBRETABLA_CABECERACAJA As String = "CabeceraCaja"

@@ -78,8 +78,7 @@ Partial Public Class GenerarListado
     Public Sub New(_bd As ConexionBD.ConexionBD)
         bdConexion = _bd
         bd = _bd : cn = _bd : conexion = _bd : con = _bd
-        DatosConexion = _bd : miconexion = _bd : coneccionParts = _bd : clienteFactura = _bd : documentoCliente = _bd : gestorBD = _bd
-        CDClienteVenta = _bd : gDocumento = _bd : datosCliente = _bd
+        DatosConexion = _bd : miconexion = _bd : gestorBD = _bd
         ' Either text anywhere in the lower-cased connection string turns on the recogida mode.
         ' That mode skips the data-protection and Ticketbai checks below, so the notice stays off
         ' and TicketbaiActivado stays False.
