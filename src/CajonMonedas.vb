@@ -52,7 +52,7 @@ Public Class CajonMonedas
     Public Sub AbrirSinImpresora(dato_puerto As String, dato_comando As String)
         Dim serie As SerialPort = Nothing
         Try
-            serie = Configur.Configuracion.Ports.OpenSerialPort(dato_puerto)
+            serie = My.Computer.Ports.OpenSerialPort(dato_puerto)
             ' The command must be a number from 0 to 255. Anything else fails CByte and shows the
             ' general message.
             Dim senal() As Byte = New Byte() {CByte(dato_comando)}
