@@ -35,10 +35,10 @@ Partial Public Class GenerarListado
             numeroVentasTickectBaiDatosVehiculoPresupuestoTaller = ""
             numeroVentasMultiPedido = ""
         End If
-        Dim servidorFicherosTicketBai As Boolean = False
+        Dim usarDireccionesEnvio As Boolean = False
         ' Only quotes ask for shipping data. For invoices this stays False.
         If esPresupuesto = True Then
-            servidorFicherosTicketBai = UsarDatosEnvio()
+            usarDireccionesEnvio = UsarDatosEnvio()
         End If
 
         ' The comparison ignores case, so "eur" also gives "Caja". The value goes to Texto36 on
@@ -303,7 +303,7 @@ Partial Public Class GenerarListado
                         datos.Texto8 = IIf(IsDBNull(rs("")), "", rs(""))
                         datos.Texto9 = IIf(IsDBNull(rs("")), "", rs(""))
                         datos.Texto11 = IIf(IsDBNull(rs("")), "", rs(""))
-                        If esPresupuesto And servidorFicherosTicketBai Then
+                        If esPresupuesto And usarDireccionesEnvio Then
                             datos.Texto10 = IIf(IsDBNull(rs("")), "", rs(""))
                             datos.Texto12 = IIf(IsDBNull(rs("")), "", rs(""))
                             datos.Texto13 = IIf(IsDBNull(rs("")), "", rs(""))
@@ -489,7 +489,7 @@ Partial Public Class GenerarListado
             ' listado(0) is read only when the first query returned a row. If it returned nothing,
             ' the total is 0.
             total = If(listado.Count > 0, listado(0).Numerico11, 0)
-            Dim noMostrarIdioma As Boolean = False
+            Dim mostrarAbonos As Boolean = False
             sql = "Select numero, numerovendedor From ventas where numero=" + NumeroVentaImprimir.ToString
             If conexion.idCliente > -1 Then
 
@@ -509,14 +509,14 @@ Partial Public Class GenerarListado
                 ' as sent and suppresses the observations block below. With no sale row, neither
                 ' happens.
                 If rs("numerovendedor") = 0 Then
-                    noMostrarIdioma = True
+                    mostrarAbonos = True
                 Else
                     datoEnviadoMultiempresa = True
                 End If
 
             End If
 
-            If noMostrarIdioma Then
+            If mostrarAbonos Then
 
                 Dim panular As Boolean = True
 

@@ -52,7 +52,7 @@ Partial Public Class GenerarListado
             textoCompaniaLogo = ""
         End If
 
-        esFacturaRectificativa = GrupoConsultasLineasVentas(tablaVentas, NumeroVentaImprimir)
+        esFacturaRectificativa = ComprobarFacturaRectificativa(tablaVentas, NumeroVentaImprimir)
 
         Dim sql As String
         sql = "SELECT " & prefijo & ".codigoArticulo as codigoArticulo , " & prefijo &

@@ -399,9 +399,7 @@ Partial Public Class GenerarListado
                 'imagen
                 Dim CentroQRY As Single = 30
                 Const Resolucion As Integer = 3
-                Dim textoqr2qr As String
-                textoqr2qr = textoQR2
-                If textoqr2qr.Length > 0 Then
+                If textoQR2.Length > 0 Then
                     Dim colorBlanco As Integer = Color.FromArgb(255, 255, 255, 255).ToArgb()
                     Dim colorNegro As Integer = Color.FromArgb(255, 0, 0, 0).ToArgb()
                     Dim qr As New QRCodeEncoder
@@ -417,7 +415,7 @@ Partial Public Class GenerarListado
                     ' Any encoding or save failure is swallowed. Texto33 then stays unset, so no
                     ' QR image path reaches the rows.
                     Try
-                        Dim img As Image = qr.Encode(textoqr2qr, System.Text.Encoding.UTF8)
+                        Dim img As Image = qr.Encode(textoQR2, System.Text.Encoding.UTF8)
                         CentroQRY = img.Height
 
                         ' A single fixed file under the startup folder is overwritten on every

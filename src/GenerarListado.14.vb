@@ -66,7 +66,7 @@ Partial Public Class GenerarListado
 
         Dim Tamano As Integer = 255
         Dim i As Integer = 0
-        Dim ChacalcadaOriginal As Integer = 0
+        Dim numFilas As Integer = 0
 
         If CadenaLarga.Length > 0 Then
             If Len(CadenaLarga) > 0 Then
@@ -74,12 +74,12 @@ Partial Public Class GenerarListado
                 If Len(CadenaLarga) Mod Tamano <> 0 Then
                     ' The row count rounds up to whole 255-character lines. For example, 600
                     ' characters gives 600 \ 255 + 1 = 3 rows, and 510 characters gives exactly 2.
-                    ChacalcadaOriginal = Val((Len(CadenaLarga) \ Tamano) + 1)
+                    numFilas = Val((Len(CadenaLarga) \ Tamano) + 1)
                 Else
-                    ChacalcadaOriginal = Val((Len(CadenaLarga) / Tamano))
+                    numFilas = Val((Len(CadenaLarga) / Tamano))
                 End If
 
-                For i = 0 To ChacalcadaOriginal - 1
+                For i = 0 To numFilas - 1
                     ' Mid is 1-based, which is why the offset has 1 added. Trim also drops spaces
                     ' at each cut, so joining the rows again can lose spaces where a line was
                     ' split.
@@ -134,18 +134,18 @@ Partial Public Class GenerarListado
 
         Dim Tamano As Integer = 255
         Dim i As Integer = 0
-        Dim ChacalcadaOriginal As Integer = 0
+        Dim numFilas As Integer = 0
 
         If CadenaLarga.Length > 0 Then
             If Len(CadenaLarga) > 0 Then
 
                 If Len(CadenaLarga) Mod Tamano <> 0 Then
-                    ChacalcadaOriginal = Val((Len(CadenaLarga) \ Tamano) + 1)
+                    numFilas = Val((Len(CadenaLarga) \ Tamano) + 1)
                 Else
-                    ChacalcadaOriginal = Val((Len(CadenaLarga) / Tamano))
+                    numFilas = Val((Len(CadenaLarga) / Tamano))
                 End If
 
-                For i = 0 To ChacalcadaOriginal - 1
+                For i = 0 To numFilas - 1
                     Dim Cadena As String = Trim(Mid(CadenaLarga, (Tamano * i) + 1, Tamano))
 
                     Dim drDatosReportHijo As DatosListados = New DatosListados
@@ -190,18 +190,18 @@ Partial Public Class GenerarListado
 
         Dim Tamano As Integer = 255
         Dim i As Integer = 0
-        Dim ChacalcadaOriginal As Integer = 0
+        Dim numFilas As Integer = 0
 
         If CadenaLarga.Length > 0 Then
             If Len(CadenaLarga) > 0 Then
 
                 If Len(CadenaLarga) Mod Tamano <> 0 Then
-                    ChacalcadaOriginal = Val((Len(CadenaLarga) \ Tamano) + 1)
+                    numFilas = Val((Len(CadenaLarga) \ Tamano) + 1)
                 Else
-                    ChacalcadaOriginal = Val((Len(CadenaLarga) / Tamano))
+                    numFilas = Val((Len(CadenaLarga) / Tamano))
                 End If
 
-                For i = 0 To ChacalcadaOriginal - 1
+                For i = 0 To numFilas - 1
                     Dim Cadena As String = Trim(Mid(CadenaLarga, (Tamano * i) + 1, Tamano))
 
                     Dim drDatosReportHijo As DatosListados = New DatosListados
@@ -229,18 +229,18 @@ Partial Public Class GenerarListado
         End If
         Dim Tamano As Integer = 255
         Dim i As Integer = 0
-        Dim ChacalcadaOriginal As Integer = 0
+        Dim numFilas As Integer = 0
 
         If CadenaLarga.Length > 0 Then
             If Len(CadenaLarga) > 0 Then
 
                 If Len(CadenaLarga) Mod Tamano <> 0 Then
-                    ChacalcadaOriginal = Val((Len(CadenaLarga) \ Tamano) + 1)
+                    numFilas = Val((Len(CadenaLarga) \ Tamano) + 1)
                 Else
-                    ChacalcadaOriginal = Val((Len(CadenaLarga) / Tamano))
+                    numFilas = Val((Len(CadenaLarga) / Tamano))
                 End If
 
-                For i = 0 To ChacalcadaOriginal - 1
+                For i = 0 To numFilas - 1
                     Dim Cadena As String = Trim(Mid(CadenaLarga, (Tamano * i) + 1, Tamano))
 
                     Dim drDatosReportHijo As DatosListados = New DatosListados

@@ -7,7 +7,7 @@ Partial Public Class GenerarListado
     ''' </summary>
     Public Sub CrearListadoAlbaranTalleres()
 
-        Dim textoMatricula As String = NTW
+        Dim textoLOPD As String = NTW
         Dim tieneComision As Boolean = False
         Dim tieneGastosTransporte As Boolean = False
         Dim listaPlantillas As New List(Of DatosListados)
@@ -116,10 +116,10 @@ Partial Public Class GenerarListado
         If bdConexion.idCliente = 1 Then
             If tieneComision Then
                 rutaImagen = Application.StartupPath & My.Resources.RecursoLang.LOPDTalleres
-                textoMatricula = My.Resources.RecursoLang.LOPDTextoTalleres
+                textoLOPD = My.Resources.RecursoLang.LOPDTextoTalleres
             ElseIf tieneGastosTransporte Then
                 rutaImagen = Application.StartupPath & My.Resources.RecursoLang.LOPDTalleres2
-                textoMatricula = My.Resources.RecursoLang.LOPDTextoTalleres2
+                textoLOPD = My.Resources.RecursoLang.LOPDTextoTalleres2
             Else
                 rutaImagen = Application.StartupPath & My.Resources.RecursoLang.PieAlbaranTaller
             End If
@@ -308,7 +308,7 @@ Partial Public Class GenerarListado
                 linea.Texto16 = tipoModelo
                 ' None of these strings may be Nothing, because .Length is read to choose the
                 ' branch.
-                linea.Texto1 = IIf(textoMatricula.Length = 0, "", textoMatricula)
+                linea.Texto1 = IIf(textoLOPD.Length = 0, "", textoLOPD)
                 linea.Texto2 = IIf(cif.Length = 0, "", cif)
                 linea.Texto7 = IIf(cif2.Length = 0, "", cif2)
                 linea.Texto3 = IIf(NombreDelTaller.Length = 0, "", NombreDelTaller)

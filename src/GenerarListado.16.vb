@@ -34,9 +34,9 @@ Partial Public Class GenerarListado
         Dim direccionUsar As String = tradHT(53821)
 
 
-        Dim usaDatosVendedor As Boolean = False
+        Dim usarDireccionesEnvio As Boolean = False
 
-        usaDatosVendedor = UsarDatosEnvio()
+        usarDireccionesEnvio = UsarDatosEnvio()
 
 
         Dim RazonEncabezadoFac As String = "Detalle de Ventas"
@@ -260,7 +260,7 @@ Partial Public Class GenerarListado
                     registro.Texto11 = IIf(IsDBNull(dr1(tradHT(24742))), "", dr1(tradHT(24742)))
                     ' The seller's columns or the client's columns fill the same report fields,
                     ' depending on UsarDatosEnvio.
-                    If usaDatosVendedor Then
+                    If usarDireccionesEnvio Then
                         registro.Texto10 = IIf(IsDBNull(dr1(tradHT(108023))), "", dr1(tradHT(108023)))
                         registro.Texto12 = IIf(IsDBNull(dr1(tradHT(108050))), "", dr1(tradHT(108050)))
                         registro.Texto13 = IIf(IsDBNull(dr1(tradHT(108067))), "", dr1(tradHT(108067)))

@@ -441,11 +441,11 @@ Partial Public Class GenerarListado
             ' If encoding or saving fails, Texto33 stays unset and the report prints without a QR
             ' image. The rest of the data is kept.
             Try
-                Dim uri As Image = encoder.Encode(qrdata, System.Text.Encoding.UTF8)
-                posicionQR = uri.Height
+                Dim imagenQR As Image = encoder.Encode(qrdata, System.Text.Encoding.UTF8)
+                posicionQR = imagenQR.Height
                 ' A single fixed file under the startup path is overwritten on every print.
-                uri.Save(Application.StartupPath & traducirTexto(8, 126683), System.Drawing.Imaging.ImageFormat.Png)
-                uri.Dispose()
+                imagenQR.Save(Application.StartupPath & traducirTexto(8, 126683), System.Drawing.Imaging.ImageFormat.Png)
+                imagenQR.Dispose()
                 For Each item As DatosListados In lista
                     item.Texto33 = Application.StartupPath & traducirTexto(8, 126683)
                 Next

@@ -16,15 +16,15 @@ Partial Public Class GenerarListado
     Private conexion As ConexionBD.ConexionBD
 
     Private Function RellenarConCerosCupon(codigo As String) As String
-        Dim SalidaConVerificador As String
-        SalidaConVerificador = codigo
+        Dim codigoRelleno As String
+        codigoRelleno = codigo
         Dim i As Integer
         ' Pads on the left to at least three characters, e.g. "7" becomes "007" and "" becomes
         ' "000"; codes of three or more characters are returned unchanged.
         For i = Len(codigo) To 2
-            SalidaConVerificador = "0" & SalidaConVerificador
+            codigoRelleno = "0" & codigoRelleno
         Next
-        RellenarConCerosCupon = SalidaConVerificador
+        RellenarConCerosCupon = codigoRelleno
     End Function
 
 

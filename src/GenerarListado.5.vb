@@ -162,7 +162,7 @@ Partial Public Class GenerarListado
                 baseImpNP = Math.Round(baseImpNP - t("Iva2"), aDecimales, MidpointRounding.AwayFromZero)
             End If
             ' A null insurer code is passed as -1.
-            Dim t_CodigoAseguradora As String = obtnerNombreAseguradora(IIf(IsDBNull(t("Codigo_Aseguradora")), -1, t("Codigo_Aseguradora")))
+            Dim t_NombreAseguradora As String = obtnerNombreAseguradora(IIf(IsDBNull(t("Codigo_Aseguradora")), -1, t("Codigo_Aseguradora")))
             Dim t_Pagado_propietario As Boolean = IIf(IsDBNull(t("Pagado_Propietario")), False, t("Pagado_Propietario"))
             Dim t_PagadoPropietario As String = IIf(t_Pagado_propietario = ImpresionPresupuestoPdf.FormasPagoPagado.Pagado, "PAGADO", "PENDIENTE")
             Dim t_Pagado_Original As Boolean = IIf(IsDBNull(t("Pagado_Original")), False, t("Pagado_Original"))
@@ -187,7 +187,7 @@ Partial Public Class GenerarListado
 
                 fila.Fecha1 = t("Fecha_Albaran")
                 fila.Texto20 = t_Formapago
-                fila.Texto6 = t_CodigoAseguradora
+                fila.Texto6 = t_NombreAseguradora
                 fila.Memo3 = IIf(IsDBNull(t("Comentario")), "", t("Comentario"))
                 fila.Memo2 = IIf(IsDBNull(t("Comentario_Ubicacion")), "", t("Comentario_Ubicacion"))
                 fila.Texto7 = IIf(IsDBNull(t("Vehiculo")), "", t("Vehiculo"))

@@ -33,7 +33,7 @@ Partial Public Class GenerarListado
         Dim FechaInicial As Date = Date.Now
         Dim textoContadoPagare As String = ""
         Dim textoVencimiento As String = ""
-        Dim albaranfacturado As Boolean = False
+        Dim usarDireccionesEnvio As Boolean = False
 
 
         ' Quotes read the current sales tables and invoices read the order history tables.
@@ -50,7 +50,7 @@ Partial Public Class GenerarListado
         If TicketVenta = False Then
 
             If esPresupuesto Then
-                albaranfacturado = UsarDatosEnvio()
+                usarDireccionesEnvio = UsarDatosEnvio()
             End If
 
         End If
@@ -199,7 +199,7 @@ Partial Public Class GenerarListado
             End If
         End If
 
-        Dim NumDoscientosAceptablesStr As Double = 0
+        Dim totalObservaciones As Double = 0
         ' NumeroDoc is selected only for quotes, and FechaVto and TicketbaiQR only for invoices.
         ' Every later read of these columns is guarded by esPresupuesto. The LEFT JOIN keeps the
         ' sale when no payment method matches, which is why the F columns are checked for DBNull.
@@ -243,7 +243,7 @@ Partial Public Class GenerarListado
         ' data or header texts.
         If consultasql.Read = True Then
 
-            NumDoscientosAceptablesStr = consultasql!TotalObservaciones
+            totalObservaciones = consultasql!TotalObservaciones
             If IsDBNull(consultasql!PorcentajeDto) = False Then
 
                 If consultasql!PorcentajeDto <> 0 Then
@@ -326,7 +326,7 @@ Partial Public Class GenerarListado
 
                         ' NumeroDoc is read here only because this branch requires esPresupuesto,
                         ' the only case in which the query selected it.
-                        If esPresupuesto And albaranfacturado Then
+                        If esPresupuesto And usarDireccionesEnvio Then
                             productos.Texto10 = IIf(IsDBNull(consultasql!NombreFPago) = True, "", consultasql!NombreFPago)
                             productos.Texto12 = IIf(IsDBNull(consultasql!NumeroDoc) = True, "", consultasql!NumeroDoc)
                             productos.Texto13 = IIf(IsDBNull(consultasql!NumeroDocOriginal) = True, "", consultasql!NumeroDocOriginal)

@@ -55,7 +55,7 @@ Partial Public Class GenerarListado
             cadenaMoneda = BaseDatosECI.nombreTablaArticulos + ".Moneda != ''"
         End If
 
-        conEnlace = EstablecerConexion(campoNumero_E, NumeroVentaImprimir)
+        conEnlace = ComprobarEnlace(campoNumero_E, NumeroVentaImprimir)
 
         ' Impuestos is Importe * IvaP / 100, cast to money. Importe 100 at IvaP 21 gives 21.00.
         ' Lines are matched by the sale number in campoNumero_FL.

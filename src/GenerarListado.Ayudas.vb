@@ -46,7 +46,7 @@ Partial Public Class GenerarListado
     End Function
 
     ''' <summary>Whether the lines of the boleta are linked to an invoice.</summary>
-    Private Function EstablecerConexion(campo As String, numVenta As Long) As Boolean
+    Private Function ComprobarEnlace(campo As String, numVenta As Long) As Boolean
         Return Indicador("SELECT COUNT(*) FROM " & BaseDatosECI.nombreTabla & " WHERE Numero_FL = @p0 AND Numero_Factura <> 0", numVenta)
     End Function
 
@@ -66,7 +66,7 @@ Partial Public Class GenerarListado
     End Function
 
     ''' <summary>Whether the document rectifies an earlier invoice.</summary>
-    Private Function GrupoConsultasLineasVentas(tabla As String, numero As Long) As Boolean
+    Private Function ComprobarFacturaRectificativa(tabla As String, numero As Long) As Boolean
         Return Indicador("SELECT numeroFacturaRectificada FROM " & tabla & " WHERE numeroDocumento = @p0", numero)
     End Function
 

@@ -7,7 +7,7 @@ Public Class frmAltaImpresoras
     Dim strProcedencia As String = ""
     Dim nomHTML As String = Traducir(5073)
     Dim bd As ConexionBD.ConexionBD
-    Dim redimensionado As Redimensionar.Colorear
+    Dim coloreador As Redimensionar.Colorear
     Shared _instancia As frmAltaImpresoras
     Dim nombrecampo As String = ""
     Dim impresora As String = ""
@@ -83,8 +83,8 @@ Public Class frmAltaImpresoras
         Dim nuevoTamaño As Redimensionar.Redimensionar = New Redimensionar.Redimensionar()
         nuevoTamaño.CambiarTamaño(Me, Me.Width, Me.Height, Screen.PrimaryScreen.WorkingArea.Width, Screen.PrimaryScreen.WorkingArea.Height)
 
-        redimensionado = New Redimensionar.Colorear(bd.conexion, strDisco, strProcedencia)
-        redimensionado.ColorearFormulario(Me)
+        coloreador = New Redimensionar.Colorear(bd.conexion, strDisco, strProcedencia)
+        coloreador.ColorearFormulario(Me)
 
         ' The first matching test wins. If none match, nomHTML keeps the value it was given at
         ' declaration.
@@ -219,12 +219,10 @@ Public Class frmAltaImpresoras
                     Dim query As String = ""
                     Dim indexfila, indexcolumna As Integer
                     Dim i As Integer = 0
-                    Dim disco As String
                     Dim impresora As String
                     indexfila = e.RowIndex
                     indexcolumna = grid_impresora_zona.CurrentCell.ColumnIndex
-                    disco = grid_impresora_zona.Rows(indexfila).Cells(0).Value.ToString
-                    impresora = disco
+                    impresora = grid_impresora_zona.Rows(indexfila).Cells(0).Value.ToString
                     nombrecampo = grid_impresora_zona.Columns(e.ColumnIndex).Name
                     ' An empty cell means this role has no printer yet, so the click assigns it;
                     ' clicking a filled cell only removes the local assignment for this terminal
@@ -252,7 +250,7 @@ Public Class frmAltaImpresoras
                         ' so the local table keeps at most one printer per role.
                         bd.Delete_BD_Local(Traducir(2084), Traducir(3500) + terminal + Traducir(3525) + nombrecampo + Traducir(2966))
                         query = ""
-                        query = query + Traducir(3554) & disco & Traducir(209)
+                        query = query + Traducir(3554) & impresora & Traducir(209)
                         query = query + Traducir(3575) + terminal + Traducir(209)
                         query = query + Traducir(3594) & nombrecampo & Traducir(209)
                         query = query + Traducir(3605) & 0 & Traducir(209)

@@ -78,10 +78,10 @@ Partial Public Class frm_DiseñoTicket
             mNombrePrograma = ""
         End If
 
-        Dim refactor As New Redimensionar.Redimensionar
+        Dim redimension As New Redimensionar.Redimensionar
         ' Scales from the designer size to the primary screen's working area, which leaves out the
         ' taskbar.
-        refactor.CambiarTamaño(Me, Me.Width, Me.Height, Screen.PrimaryScreen.WorkingArea.Width, Screen.PrimaryScreen.WorkingArea.Height)
+        redimension.CambiarTamaño(Me, Me.Width, Me.Height, Screen.PrimaryScreen.WorkingArea.Width, Screen.PrimaryScreen.WorkingArea.Height)
 
         mColorear = New Redimensionar.Colorear(mBD.conexion, mUtilidades.disco_num, mUtilidades.proc)
         mColorear.ColorearFormulario(Me)
