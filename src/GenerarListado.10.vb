@@ -640,7 +640,7 @@ Partial Public Class GenerarListado
                         'Numeric son numeros, AlphaNumeric son caracteres alfanumericos
                         codificador.QRCodeEncodeMode = QRCodeEncoder.ENCODE_MODE.BYTE
                         'Seteamos el factor de escalacion del mapa, es decir el tamano del QR
-                        codificador.QRCodeScale = Integer.Parse(3)
+                        codificador.QRCodeScale = 3
                         'Seteamos la version de QR que se va a usar, osea el nivel de detalle como
                         'son videos, fotos, etc
                         codificador.QRCodeVersion = 0

@@ -407,7 +407,7 @@ Partial Public Class GenerarListado
                     ' encoder choose the symbol size, and the scale of 3 sets the pixels per
                     ' module.
                     qr.QRCodeEncodeMode = QRCodeEncoder.ENCODE_MODE.BYTE
-                    qr.QRCodeScale = Integer.Parse(Resolucion)
+                    qr.QRCodeScale = Resolucion
                     qr.QRCodeVersion = 0
                     qr.QRCodeBackgroundColor = Color.FromArgb(colorBlanco)
                     qr.QRCodeForegroundColor = Color.FromArgb(colorNegro)

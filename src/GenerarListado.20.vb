@@ -434,7 +434,7 @@ Partial Public Class GenerarListado
             encoder.QRCodeEncodeMode = QRCodeEncoder.ENCODE_MODE.[BYTE]
             ' Scale 3 makes each module 3 pixels wide. Version 0 lets the encoder choose the size
             ' from the data length.
-            encoder.QRCodeScale = Integer.Parse(3)
+            encoder.QRCodeScale = 3
             encoder.QRCodeVersion = 0
             encoder.QRCodeBackgroundColor = Color.FromArgb(BackgroundColor)
             encoder.QRCodeForegroundColor = Color.FromArgb(ForegroundColor)

@@ -650,7 +650,7 @@ Partial Public Class GenerarListado
                             ' Byte mode with UTF-8 lets text with accented characters be encoded.
                             ' A scale of 3 sets the pixel size of each module.
                             qrCodeEncoder.QRCodeEncodeMode = QRCodeEncoder.ENCODE_MODE.BYTE
-                            qrCodeEncoder.QRCodeScale = Int32.Parse(3)
+                            qrCodeEncoder.QRCodeScale = 3
                             qrCodeEncoder.QRCodeVersion = 0
                             qrCodeEncoder.QRCodeBackgroundColor = Color.FromArgb(background)
                             qrCodeEncoder.QRCodeForegroundColor = Color.FromArgb(foreground)

@@ -524,7 +524,7 @@ Partial Public Class GenerarListado
                         Dim colorTexto As Integer = Color.FromArgb(255, 0, 0, 0).ToArgb
                         Dim enc As New QRCodeEncoder
                         enc.QRCodeEncodeMode = QRCodeEncoder.ENCODE_MODE.BYTE
-                        enc.QRCodeScale = Integer.Parse(3)
+                        enc.QRCodeScale = 3
                         enc.QRCodeVersion = 0
 
                         enc.QRCodeBackgroundColor = Color.FromArgb(colorFondo)
