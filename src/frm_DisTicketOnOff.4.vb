@@ -54,7 +54,7 @@ Partial Public Class frm_DisTicketOnOff
             msjCentrarLineas2 = IIf(IsDBNull(rDRG(CFG_Tickets.CentrarDesglose)) = True, "", rDRG(CFG_Tickets.CentrarDesglose))
         End If
         lblNumCaracteres.Text = CStr(numCaracteres)
-        If numCaracteres < 32 Then
+        If numCaracteres < VAL_32 Then
             ' The handler runs only when the option was actually on, so it is not triggered when
             ' nothing changes.
             If btnOnOffPUnitario.Valor = True Then
@@ -70,7 +70,7 @@ Partial Public Class frm_DisTicketOnOff
         Else
             resGeneral = True
         End If
-        btnOnOffPUnitario.Valor = resGeneral AndAlso numCaracteres >= 32
+        btnOnOffPUnitario.Valor = resGeneral AndAlso numCaracteres >= VAL_32
     End Sub
 
 End Class

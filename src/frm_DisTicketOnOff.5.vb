@@ -170,7 +170,7 @@ Partial Public Class frm_DisTicketOnOff
 
             ' ********************************************** Fin Factura A4 *********************************************** '
 
-            If (CaracteresPorLinea >= 32) Then btnOnOffPUnitario.Valor = IIf(IsDBNull(dr("MostrarPUnit")), True, dr("MostrarPUnit")) Else btnOnOffPUnitario.Valor = False
+            If (CaracteresPorLinea >= VAL_32) Then btnOnOffPUnitario.Valor = IIf(IsDBNull(dr("MostrarPUnit")), True, dr("MostrarPUnit")) Else btnOnOffPUnitario.Valor = False
 
             ' When the unit price column is hidden, the description stretches up to the total
             ' column, keeping a 10 px gap. For example, with the total at Left 300 and the

@@ -154,7 +154,7 @@ Partial Public Class frm_DisTicketOnOff
         If nombreImpresora.Length > 0 Then
             c_imp.ImprimirCaracteresImpresora(nombreImpresora, ipImpresora, puertoImpresora, Me.lblTipoLetra.Text, Me.SelectorTamCuerpo.Value.ToString)
         Else
-            Dim frm As New frmAvisoImpresora(CONTA, IMPRESORAPOR_DEFECTO)
+            Dim frm As New frmAvisoImpresora(CONTA, ut)
             frm.Show()
         End If
     End Sub
@@ -164,7 +164,7 @@ Partial Public Class frm_DisTicketOnOff
         ' recalculated.
         numCaracteres += 1
         'Se añade comprobación para tamaño fuente mínimo, sobretodo porque si el ancho de ticket de PV es suficientemente ancho, puede llegar a desfigurarse
-        If numCaracteres >= 32 Then
+        If numCaracteres >= VAL_32 Then
 
         Else
             If Me.btnOnOffPUnitario.Valor = True Then
@@ -182,7 +182,7 @@ Partial Public Class frm_DisTicketOnOff
             Me.lblNumCaracteres.Text = numCaracteres
         End If
         'Se añade comprobación para tamaño fuente mínimo, sobretodo porque si el ancho de ticket de PV es suficientemente ancho, puede llegar a desfigurarse
-        If numCaracteres >= 32 Then
+        If numCaracteres >= VAL_32 Then
 
         Else
             If Me.btnOnOffPUnitario.Valor = True Then
@@ -293,9 +293,9 @@ Partial Public Class frm_DisTicketOnOff
         dr(p_VISUALIZARPVPUNITARIO) = Me.btnOnOffPUnitario.Valor
         dr(p_VISUALIZARTOTALEMLETRAS) = Me.btnOnOffTotalLetras.Valor
         dr(p_CAMPAFORMAPAGO) = Me.txtFormaPago.Text
-        dr(p_CAMPAIGICIONCAMPANA) = Me.txtImpuestosIncluidos.Text
-        dr(p_VISUALIZARIMPUESTOSINCLUIDOS) = Me.txtGracias.Text
-        dr(p_VISUALIZARGRACIAS) = Me.lbl_txtComentarioFinal.Text
+        dr(p_IMPUESTOSINCLUIDOS) = Me.txtImpuestosIncluidos.Text
+        dr(p_GRACIAS) = Me.txtGracias.Text
+        dr(p_COMENTARIOFINAL) = Me.lbl_txtComentarioFinal.Text
 
         dr(p_VISUALIZARUDS) = Me.txtUds.Text
         dr(p_VISUALIZARDESCRIPCION) = Me.txtDescripcion.Text
@@ -313,7 +313,7 @@ Partial Public Class frm_DisTicketOnOff
         dr(p_VISUALIZARNUMEROLINEAS) = lblNumLineas.Text
 
 
-        dr(p_VUSARMODELOIVACLIENTEALB) = fuentePrecioUnitario
+        dr(p_NEGRITA) = fuentePrecioUnitario
         dr(p_VISUALIZARDESGLOSEIVACOMPLETO) = Me.btnOnOffDesglose.Valor
         dr(p_VISUALIZARSUBTOTALIVA) = Me.btnSubTotal.Valor
 
@@ -349,17 +349,17 @@ Partial Public Class frm_DisTicketOnOff
         ' The row is always deleted first, so switching on never leaves a duplicate and switching
         ' off removes it.
         If BtnOnOffProteccionDeDatos.Valor = True Then
-            CONTA.Delete_BD_Local(BORRAR_CONFIGURACION_LOCAL_PV, WHERE & p_BASE_DATOS & IGUAL & NUMERO_CODPV_PROTEGIDA & punto_coma)
+            CONTA.Delete_BD_Local(BORRAR_CONFIGURACION_LOCAL_PV, WHERE & p_CLAVE & IGUAL & NUMERO_CODPV_PROTEGIDA & punto_coma)
             CONTA.Insert_BD_Local(CONFIGURACION_LOCAL_PV, INSERT_PARAMETROS_VALORES_PREEDITADOS, "")
         Else
-            CONTA.Delete_BD_Local(BORRAR_CONFIGURACION_LOCAL_PV, WHERE & p_BASE_DATOS & IGUAL & NUMERO_CODPV_PROTEGIDA & punto_coma)
+            CONTA.Delete_BD_Local(BORRAR_CONFIGURACION_LOCAL_PV, WHERE & p_CLAVE & IGUAL & NUMERO_CODPV_PROTEGIDA & punto_coma)
         End If
 
         If BtnOnOffCodQR.Valor = True Then
-            CONTA.Delete_BD_Local(BORRAR_CONFIGURACION_LOCAL_PV, WHERE & p_BASE_DATOS & IGUAL & VISUALIZAR_QR & punto_coma)
+            CONTA.Delete_BD_Local(BORRAR_CONFIGURACION_LOCAL_PV, WHERE & p_CLAVE & IGUAL & VISUALIZAR_QR & punto_coma)
             CONTA.Insert_BD_Local(CONFIGURACION_LOCAL_PV, INSERT_PARAMETROS_VISUALIZAR_QR, "")
         Else
-            CONTA.Delete_BD_Local(BORRAR_CONFIGURACION_LOCAL_PV, WHERE & p_BASE_DATOS & IGUAL & VISUALIZAR_QR & punto_coma)
+            CONTA.Delete_BD_Local(BORRAR_CONFIGURACION_LOCAL_PV, WHERE & p_CLAVE & IGUAL & VISUALIZAR_QR & punto_coma)
         End If
 
     End Sub
@@ -374,7 +374,7 @@ Partial Public Class frm_DisTicketOnOff
 
         ' An existing barcode row is updated; otherwise one is inserted.
         If lect.Read = True Then
-            CONTA.Update_BD_Local(CONFIGURACION_LOCAL_PV, SET_CODIGO_BARRAS & IIf(btnOnOffCodBarras.Valor, VALOR_SI, VALOR_NO) & comillas, WHERE & p_BASE_DATOS & IGUAL & valor_CodigoBarras & punto_coma)
+            CONTA.Update_BD_Local(CONFIGURACION_LOCAL_PV, SET_CODIGO_BARRAS & IIf(btnOnOffCodBarras.Valor, VALOR_SI, VALOR_NO) & comillas, WHERE & p_CLAVE & IGUAL & valor_CodigoBarras & punto_coma)
         Else
             CONTA.GrabacionBD(CONSULTA_INSERTAR_LINEAS_CODIGO_BARRAS & IIf(btnOnOffCodBarras.Valor, VALOR_SI, VALOR_NO) & "')")
         End If

@@ -39,9 +39,9 @@ Partial Public Class frm_DisTicketOnOff
     Private Const p_VISUALIZARPVPUNITARIO As String = "VerPrecioUnitario"
     Private Const p_VISUALIZARTOTALEMLETRAS As String = "VerTotalEnLetras"
     Private Const p_CAMPAFORMAPAGO As String = "FormaPago"
-    Private Const p_CAMPAIGICIONCAMPANA As String = "ImpuestosIncluidos"
-    Private Const p_VISUALIZARIMPUESTOSINCLUIDOS As String = "Gracias"
-    Private Const p_VISUALIZARGRACIAS As String = "ComentarioFinal"
+    Private Const p_IMPUESTOSINCLUIDOS As String = "ImpuestosIncluidos"
+    Private Const p_GRACIAS As String = "Gracias"
+    Private Const p_COMENTARIOFINAL As String = "ComentarioFinal"
     Private Const p_VISUALIZARUDS As String = "Uds"
     Private Const p_VISUALIZARDESCRIPCION As String = "Descripcion"
     Private Const p_VISUALIZARPUNIT As String = "PUnit"
@@ -53,7 +53,7 @@ Partial Public Class frm_DisTicketOnOff
     Private Const p_VISUALIZARBASE As String = "Base"
     Private Const p_VISUALIZARCUOTA As String = "Cuota"
     Private Const p_VISUALIZARNUMEROLINEAS As String = "NumeroLineas"
-    Private Const p_VUSARMODELOIVACLIENTEALB As String = "Negrita"
+    Private Const p_NEGRITA As String = "Negrita"
     Private Const p_VISUALIZARDESGLOSEIVACOMPLETO As String = "VerDesglose"
     Private Const p_VISUALIZARSUBTOTALIVA As String = "VerSubTotal"
     Private Const p_VISUALIZARCODIGOBARRAS As String = "VerCodigoBarrasDescripcion"
@@ -67,7 +67,7 @@ Partial Public Class frm_DisTicketOnOff
     Private Const CONFIGURACION_LOCAL_PV As String = "ConfiguracionPV"
     Private Const BORRAR_CONFIGURACION_LOCAL_PV As String = "ConfiguracionPV"
     Private Const WHERE As String = "WHERE "
-    Private Const p_BASE_DATOS As String = "Clave"
+    Private Const p_CLAVE As String = "Clave"
     Private Const IGUAL As String = " = "
     Private Const punto_coma As String = ";"
     Private Const comillas As String = "'"
@@ -134,13 +134,6 @@ Partial Public Class frm_DisTicketOnOff
     Private ReadOnly Property CaracteresPorLinea As Integer
         Get
             Return numCaracteres
-        End Get
-    End Property
-
-    ''' <summary>The terminal, for the printer notice.</summary>
-    Private ReadOnly Property IMPRESORAPOR_DEFECTO As Utilidades.Utilidades1
-        Get
-            Return ut
         End Get
     End Property
 
