@@ -6,8 +6,6 @@ Partial Public Class frm_ConfCajetin
 
     ''' <summary>The printer of the drawer, Cajetin.Tamaño.</summary>
     Private ZTamano As String = ""
-    Private Const EmpresaClinica As String = StringsConfig.CONFIG
-    Private Const ChkCadena As String = StringsConfig.empresas
     Private Const EmpresaObbera As String = "OBBERA"
     Private Const EmpresaOpticaLorvinor As String = "LORVINOR"
 

@@ -27,7 +27,7 @@ Partial Public Class frm_ConfCajetin
     Public Sub New()
         MyBase.New()
         bd = ConexionBD.ConexionBD.AbrirConexion
-        ut = New Utilidades1(bd.conexion, EmpresaClinica, ChkCadena, "LlaveUtilSQL", Application.StartupPath)
+        ut = New Utilidades1(bd.conexion, StringsConfig.CONFIG, StringsConfig.empresas, StringsConfig.registry, Application.StartupPath)
         DiscoSistema = ut.disco_num & ut.proc
         lanzarPrincipal()
     End Sub
