@@ -585,8 +585,7 @@ Partial Public Class GenerarListado
 #Region "Observaciones"
 
         ' A cash or work text takes precedence over the "sin pagare" remark. That remark appears
-        ' only when TotalObservaciones is non-zero, and it again relies on listados having at
-        ' least one row.
+        ' only when the invoice has a line and TotalObservaciones is non-zero.
         If pagareEncontrado = False Then
             If textoContadoPagare.Length > 0 Then
                 Dim pagare As DatosListados = New DatosListados
