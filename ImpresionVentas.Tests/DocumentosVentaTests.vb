@@ -168,6 +168,11 @@ Public Class DocumentosVentaTests
                        "Numerico1=18; Numerico2=20; Numerico3=1; Numerico4=2;"}
             Assert.Contains(v, texto)
         Next
+        ' With a client set, the sale's rows of that client are read.
+        Sql("UPDATE ListadosImpresion SET idcliente = 3 WHERE NumeroVenta = 600")
+        taller.idCliente = 3
+        m = New MostrarReport(taller, "ventas", 600, pdf, "")
+        Assert.Contains("Texto19=Cambio de aceite", File.ReadAllText(pdf))
         taller.conexion.Close()
     End Sub
 
