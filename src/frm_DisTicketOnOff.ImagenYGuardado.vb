@@ -109,10 +109,8 @@ Partial Public Class frm_DisTicketOnOff
                 ' A null position loads as 0.
                 Me.lblPosImagen.Text = IIf(IsDBNull(resultado(p_POSICION)), 0, resultado(p_POSICION))
             End If
-            resultado.Close()
-        Else
-            resultado.Close()
         End If
+        resultado.Close()
 
         Me.btnOnOffImagen_CambiaValor()
         cargandoDiseno = False
