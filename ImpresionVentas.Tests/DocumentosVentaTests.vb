@@ -150,6 +150,15 @@ Public Class DocumentosVentaTests
         For Each v In {"Texto10=3;", "Texto12=Calle;", "Texto13=Ana Ruiz;", "Texto15=Soria;"}
             Assert.Contains(v, factura)
         Next
+
+        ' With a client set, the invoice query filters both joined tables by that client.
+        Sql("UPDATE Boletas SET id_Cliente = 4, id_Tienda = 2", "UPDATE FacturasClientes SET id_Cliente = 4, id_Tienda = 2")
+        Dim cliente = ConexionBD.ConexionBD.AbrirConexion()
+        cliente.idCliente = 4
+        cliente.tienda = 2
+        m = New MostrarReport(cliente, "boleta", 41, pdf, "")
+        Assert.Contains("Texto13=Ana Ruiz;", File.ReadAllText(pdf))
+        cliente.conexion.Close()
     End Sub
 
     <Fact>

@@ -153,9 +153,9 @@ Partial Public Class GenerarListado
             & " ON " + BaseDatosECI.nombreTabla + ".Numero_Factura = " + BaseDatosECI.nombreTablaFacturasCli + ".Numero_FF" _
             & " where " + campoNumero_FL + " = " & NumeroVentaImprimir
         If bdConexion.idCliente > -1 Then
-            consulta += " and id_Cliente = " + CStr(bdConexion.idCliente) + " and " + BaseDatosECI.nombreTablaFacturasCli + ".id_Cliente = " + CStr(bdConexion.idCliente)
+            consulta += " and " + BaseDatosECI.nombreTabla + ".id_Cliente = " + CStr(bdConexion.idCliente) + " and " + BaseDatosECI.nombreTablaFacturasCli + ".id_Cliente = " + CStr(bdConexion.idCliente)
             If bdConexion.tienda > -1 Then
-                consulta += " and id_Tienda = " + CStr(bdConexion.tienda) + " and " + BaseDatosECI.nombreTablaFacturasCli + ".id_Tienda = " + CStr(bdConexion.tienda)
+                consulta += " and " + BaseDatosECI.nombreTabla + ".id_Tienda = " + CStr(bdConexion.tienda) + " and " + BaseDatosECI.nombreTablaFacturasCli + ".id_Tienda = " + CStr(bdConexion.tienda)
             End If
         End If
 
