@@ -80,6 +80,26 @@ Public Class InformesTallerYDistribucionTests
     End Sub
 
     <Fact>
+    Sub OrdenTrabajo_VentaDeUnClienteConFacturaLineasYNotas()
+        Sql("DELETE FROM Ventas1", "DELETE FROM LineasLC1", "DELETE FROM cdgCli",
+            "INSERT INTO Ventas1 (NumVenta, CodCliente, Tienda, CodGestion, NomArt, NumSerieLc, Fecha, precio, Total, BaseImpo, TotalImpuesto1, " &
+            "TotalImpuesto2, DocAsociado, Matricula, Seccion, UnidadEntrada, Empleado) VALUES " &
+            "(810, 7, 2, 'LC-1', 'Revisión', '0', '2026-12-06', 40, 48.4, 40, 0, 8.4, 'F-12', '1234-ABC', 2, 'HORAS', 3)",
+            "INSERT INTO LineasLC1 (NumVenta, NumLinea, Cantidad, precio, Total, Estado, CodCliente, Tienda, Fecha, Campos, TotalImpuesto2, descripcion) " &
+            "VALUES (810, 1, 1, 40, 48.4, 0, 7, 2, '2026-12-06', 'Frenos', 8.4, 'pastillas')",
+            "INSERT INTO cdgCli (CodCliente, Tienda, CobPortes, ImportePortesFijo, IdVehiculo) VALUES (7, 2, 0, 0, 0)")
+        Dim cliente = ConexionBD.ConexionBD.AbrirConexion()
+        cliente.idCliente = 7
+        cliente.tienda = 2
+        Dim l As New GenerarListado(cliente) With {.NumeroVentaImprimir = 810, .esPresupuesto = False}
+        l.CrearListadoOrdenTrabajo()
+        Assert.Equal("Factura: F-12  1234-ABC<br>0", Assert.Single(l.listaResultado).Texto30)
+        Assert.Equal(48.4, Assert.Single(l.listaSubInforme).Numerico4)
+        Assert.Contains(l.listaObservaciones, Function(o) If(o.Texto1, "").Contains($"Frenos<br> Por: {8.4} pastillas"))
+        cliente.conexion.Close()
+    End Sub
+
+    <Fact>
     Sub Vale_ListaLosProductosDeLaVentaEnPdf()
         Sql("INSERT INTO LineasVentas (Venta, CodigoArticulo, Cantidad) VALUES (700, 'ART-V', 3)")
         Dim pdf = Path.Combine(Path.GetTempPath(), "vale700.pdf")

@@ -287,10 +287,12 @@ CREATE TABLE IF NOT EXISTS Ventas1 (
   NumSerieLc VARCHAR(40), Vehiculo VARCHAR(60), Fecha DATETIME, Hora VARCHAR(10), TipoVenta INT,
   precio DOUBLE, Total DOUBLE, BaseImpo DOUBLE, TotalImpuesto1 DOUBLE, TotalImpuesto2 DOUBLE,
   Irpf DOUBLE NOT NULL DEFAULT 0, Tipoiva DOUBLE, TipoIva2 DOUBLE, TipoIrpf DOUBLE, DocAsociado VARCHAR(40),
-  Seccion INT, UnidadEntrada VARCHAR(20), Empleado INT
+  Seccion INT, UnidadEntrada VARCHAR(20), Empleado INT, Matricula VARCHAR(20)
 );
+-- LineasLC1's notes (a sale's order lines) read Fecha, Campos, TotalImpuesto2 and descripcion.
 CREATE TABLE IF NOT EXISTS LineasPres1 (
-  NumVenta INT, NumLinea INT, Cantidad DOUBLE, precio DOUBLE, Total DOUBLE, Estado BOOLEAN
+  NumVenta INT, NumLinea INT, Cantidad DOUBLE, precio DOUBLE, Total DOUBLE, Estado BOOLEAN, CodCliente INT,
+  Tienda INT, Fecha DATETIME, Campos VARCHAR(100), TotalImpuesto2 DOUBLE, descripcion VARCHAR(100)
 );
 CREATE TABLE IF NOT EXISTS LineasLC1 LIKE LineasPres1;
 CREATE TABLE IF NOT EXISTS Empleados (cod_Empleados INT, nombre VARCHAR(60), apellido1 VARCHAR(60), activo INT);

@@ -69,7 +69,7 @@ Partial Public Class GenerarListado
                                                                   NumeroW & "TipoIva2" & NumeroW & ", " &
                                                                   NumeroW & "TipoIrpf" & NumeroW & ", "
         If Not esPresupuesto Then
-            sqlPresupuesto = sqlPresupuesto & NumeroW & "NumVenta" & NumeroW & ", "
+            sqlPresupuesto = sqlPresupuesto & NumeroW & "NumVenta" & NumeroW & ", " & NumeroW & "Matricula" & NumeroW & ", "
         End If
         sqlPresupuesto = sqlPresupuesto &  NumeroW & "DocAsociado" & NumeroW & ", " &
                                                                   NumeroW & "Seccion" & NumeroW & ", " &
@@ -349,9 +349,9 @@ Partial Public Class GenerarListado
         End If
 
         If bdConexion.idCliente > -1 Then
-            r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & bdConexion.idCliente
+            r_sqlL &= " AND " & NumeroW & "CodCliente" & NumeroW & " = " & bdConexion.idCliente
             If bdConexion.tienda > -1 Then
-                r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda
+                r_sqlL &= " AND " & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda
             End If
         End If
 
@@ -376,7 +376,7 @@ Partial Public Class GenerarListado
             Dim sAT As Double = If(dlst.Count > 0, dlst(0).Numerico11, 0)
             Dim encAs As Boolean = False
             'consulta lc
-            r_sqlL = " SELECT " & NumeroBD & "LPXV.* FROM " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & " where " & NumeroBD & "LPXV.NumVenta= " & NumeroVentaImprimir
+            r_sqlL = " SELECT " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & ".* FROM " & NumeroBD & "Ventas" & Configuracion.NumEmpresa & " as " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & " where " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & ".NumVenta= " & NumeroVentaImprimir
             If bdConexion.idCliente > -1 Then
                 r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & bdConexion.idCliente
                 If bdConexion.tienda > -1 Then
@@ -408,9 +408,9 @@ Partial Public Class GenerarListado
                 End If
                 r_sqlL = " SELECT " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & ".* FROM " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & " where " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "NumVenta= " & NumeroVentaImprimir & " and " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "Estado" & NumeroW & " = " & verLC
                 If bdConexion.idCliente > -1 Then
-                    r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & bdConexion.idCliente
+                    r_sqlL &= " AND " & NumeroW & "CodCliente" & NumeroW & " = " & bdConexion.idCliente
                     If bdConexion.tienda > -1 Then
-                        r_sqlL &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda & " AND " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda
+                        r_sqlL &= " AND " & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda & " AND " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda
                     End If
                 End If
                 r_sqlL &= " ORDER BY " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "NumVenta" & NumeroW & ", " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "NumLinea" & NumeroW
