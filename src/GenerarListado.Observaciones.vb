@@ -45,12 +45,12 @@ Partial Public Class GenerarListado
         ' An idCliente or tienda of -1 means that filter is not applied.
         If bdConexion.idCliente > -1 Then
 
-            consulta = consulta & " AND (idCliente = " & bdConexion.idCliente
+            consulta = consulta & " AND (idCliente = " & bdConexion.idCliente & ")"
 
             ' The shop filter is only added inside the customer filter, so a shop without a
             ' customer does not filter anything.
             If bdConexion.tienda > -1 Then
-                consulta = consulta & " AND (tienda = " & bdConexion.tienda
+                consulta = consulta & " AND (tienda = " & bdConexion.tienda & ")"
             End If
         End If
 
@@ -117,10 +117,10 @@ Partial Public Class GenerarListado
             consulta = "" & NumeroVentaImprimir & ""
         End If
         If bdConexion.idCliente > -1 Then
-            consulta = consulta & " AND (idCliente = " & bdConexion.idCliente
+            consulta = consulta & " AND (idCliente = " & bdConexion.idCliente & ")"
 
             If bdConexion.tienda > -1 Then
-                consulta = consulta & " AND (tienda = " & bdConexion.tienda
+                consulta = consulta & " AND (tienda = " & bdConexion.tienda & ")"
             End If
         End If
 
@@ -173,10 +173,10 @@ Partial Public Class GenerarListado
         Dim consulta As String = "" & NumeroVentaImprimir & ""
 
         If bdConexion.idCliente > -1 Then
-            consulta = consulta & " AND (idCliente = " & bdConexion.idCliente
+            consulta = consulta & " AND (idCliente = " & bdConexion.idCliente & ")"
 
             If bdConexion.tienda > -1 Then
-                consulta = consulta & " AND (tienda = " & bdConexion.tienda
+                consulta = consulta & " AND (tienda = " & bdConexion.tienda & ")"
             End If
         End If
 
