@@ -140,6 +140,11 @@ Public Class DisenoTicketTests
         Assert.Equal("BICIS SOL", Control(Of TextBox)(f, "ct_datos_2").Text)
         Assert.Equal("Gracias por su visita", Control(Of TextBox)(f, "ct_datos_3").Text)
         Assert.Equal("28", Control(Of Label)(f, "lblNumLineas").Text)
+        ' A line 16 over 250 characters goes on in rows that no other line holds.
+        Control(Of TextBox)(f, "ct_datos_16").Text = New String("x"c, 600)
+        Pulsar(f, "cmdGuardarDiseño")
+        Dim filas = Bd().ConsultaBD_DataTable("SELECT NumLinea FROM tbDiseñoTicket").Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))).ToList()
+        Assert.Equal(filas.Distinct().Count(), filas.Count)
         Invocar(f, "cmd_Salir_Click", f, EventArgs.Empty)
     End Sub
 

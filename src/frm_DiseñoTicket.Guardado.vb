@@ -126,17 +126,17 @@ Partial Public Class frm_DiseñoTicket
         Else
             Dim contadorLinea As Integer = 16
             Dim contadorCaracteres As Integer = 0
-            ' Over 250 characters the text is split into 250-character rows starting at row 16.
-            ' Row 18 is skipped. For example, 600 characters go to rows 16 (1-250), 17 (251-500)
-            ' and 19 (501-600).
+            ' Over 250 characters the text is split into 250-character rows: row 16, then from row
+            ' 21 on, past the rows 17 to 20 that the loop above wrote. For example, 600 characters
+            ' go to rows 16 (1-250), 21 (251-500) and 22 (501-600).
             While contadorCaracteres < ct_datos_16.TextLength
                 Linea = "INSERT INTO tbDiseñoTicket(NumLinea,CamposTickets) values(" & contadorLinea & ","
                 Linea = Linea & "'" & Mid(ct_datos_16.Text, contadorCaracteres + 1, 250).Replace("'", "''") & "')"
                 conBD.Insert_BD_Local("tbDiseñoTicket", Linea, "")
                 contadorLinea += 1
 
-                If contadorLinea = 18 Then
-                    contadorLinea += 1
+                If contadorLinea = 17 Then
+                    contadorLinea = 21
                 End If
                 contadorCaracteres += 250
             End While
