@@ -80,6 +80,12 @@ Public Class CajonYRegaloTests
             h.Show()
             Assert.Equal(Color.Yellow, Control(Of Panel)(h, "Panel8").BackColor)
         End Using
+        ' A port stored with the drawer-without-printer marker shows the port alone.
+        Sql("UPDATE Cajetin SET Puerto = 'CajonSinImpCOM3', Comando = '7'")
+        Using k As New frm_ConfCajetin(Bd(), ut)
+            k.Show()
+            Assert.Equal("COM3", Control(Of TextBox)(k, "txtPuerto").Text)
+        End Using
     End Sub
 
     <Fact>

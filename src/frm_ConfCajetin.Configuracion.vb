@@ -47,11 +47,11 @@ Partial Public Class frm_ConfCajetin
                 Case "USB"
                     Me.opt_USB.Checked = True
             End Select
-            ' A value containing CajonSinImp matches none of the cases above; its first character
-            ' is dropped before it is shown in txtPuerto.
+            ' A value containing CajonSinImp matches none of the cases above; the marker is taken
+            ' out before the port is shown in txtPuerto.
             If Puerto.Contains("CajonSinImp") Then
                 Me.opt_CajonSinImp.Checked = True
-                Me.txtPuerto.Text = RsCaj("Puerto").ToString.Substring(1)
+                Me.txtPuerto.Text = RsCaj("Puerto").ToString.Replace("CajonSinImp", "")
                 Me.txtComando.Text = RsCaj("Comando")
                 Panel_SinImp.BackColor = ColorSeleccion
             ElseIf Puerto = "COM1" Or Puerto = "COM2" Or Puerto = "COM3" Or Puerto = "COM4" Then
