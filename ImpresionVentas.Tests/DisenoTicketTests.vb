@@ -82,6 +82,22 @@ Public Class DisenoTicketTests
     End Sub
 
     <Fact>
+    Sub DisTicket_UnaLineaVaciadaSeApagaTrasApagarOtra()
+        Sql("DELETE FROM ParametrosPV")
+        Dim f As New frm_DisTicketOnOff(Bd(), ut)
+        f.Show()
+        Dim nombre = Control(Of btnOnOff)(f, "btnOnOffNombre")
+        Dim direccion = Control(Of btnOnOff)(f, "btnOnOffDireccion")
+        Invocar(nombre, "lblValor_Click", nombre, EventArgs.Empty)
+        Control(Of TextBox)(f, "txtEditar").Text = ""
+        Invocar(direccion, "lblValor_Click", direccion, EventArgs.Empty)
+        Invocar(direccion, "lblValor_Click", direccion, EventArgs.Empty)
+        Invocar(nombre, "lblValor_Click", nombre, EventArgs.Empty)
+        Assert.False(nombre.Valor)
+        f.Close()
+    End Sub
+
+    <Fact>
     Sub DisTicket_SinImpresoraLaPruebaDeCaracteresAvisa()
         Sql("DELETE FROM Impresoras")
         Dim f As New frm_DisTicketOnOff(Bd(), New Utilidades.Utilidades1(Bd().conexion, "OTRO", "PC", "", ""))

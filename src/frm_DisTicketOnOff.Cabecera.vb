@@ -288,8 +288,9 @@ Partial Public Class frm_DisTicketOnOff
                 bCentrado = True
             End If
             ' The edited text replaces the whole entry, so the centring marker is put back at the
-            ' end when it was present.
-            ListaCabecera.Items.Item(txtEditar.Tag) = txtEditar.Text & IIf(bCentrado = True, strCentrado, "")
+            ' end when it was present. An emptied line keeps a single space, as InsertarLinea does,
+            ' so it still counts as used.
+            ListaCabecera.Items.Item(txtEditar.Tag) = IIf(Len(txtEditar.Text) = 0, " ", txtEditar.Text) & IIf(bCentrado = True, strCentrado, "")
         End If
 
         VuelcaListadoEnControles()
