@@ -22,8 +22,8 @@ Public Class frmConfiguraPapel
             Me.comboPaperSize.Items.Add(item)
         Next
 
-        ' PaperSize takes hundredths of an inch, so this is 1 inch wide and 2 inches tall.
-        Dim item2 As Printing.PaperSize = New Printing.PaperSize("70 mm", 100, 200)
+        ' PaperSize takes hundredths of an inch, so this is 70 mm (2.76 inches) wide and 2 inches tall.
+        Dim item2 As Printing.PaperSize = New Printing.PaperSize("70 mm", 276, 200)
         Me.comboPaperSize.Items.Add(item2)
 
         'Fill PaperSource combobox
