@@ -195,7 +195,7 @@ Partial Public Class GenerarListado
                 fila.Texto23 = t_PagadoPropietario
                 fila.Texto18 = t_PagadoPropietarioOriginal
                 fila.Texto19 = t_PagadoVencimiento
-                fila.Texto21 = t_PagadoVencimiento2
+                fila.Texto29 = t_PagadoVencimiento2
                 If Not IsDBNull(t("Telf_Movil1")) AndAlso t("Telf_Movil1") > 0 Then
                     fila.Texto8 = IIf(IsDBNull(t("Texto17")), "", t("Texto17"))
                     fila.Texto9 = IIf(IsDBNull(t("Texto18")), "", t("Texto18"))
