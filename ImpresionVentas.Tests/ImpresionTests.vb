@@ -91,7 +91,7 @@ Public Class ImpresionTests
             Assert.Contains("Hola", TextoImpreso(Sub() CType(f.Controls.Find("Button1", True)(0), Button).PerformClick()))
             ' The extra entry prints on paper 70 mm wide.
             papeles.SelectedIndex = papeles.Items.Count - 1
-            Assert.Contains("%%DocumentMedia: 70x", Text.Encoding.ASCII.GetString(Impreso(Sub() CType(f.Controls.Find("Button1", True)(0), Button).PerformClick(), 100)))
+            Assert.Contains("%%DocumentMedia: 70x", Text.Encoding.ASCII.GetString(Impreso(Sub() Pulsar(f, "Button1"), 100)))
             Assert.Equal(New Byte() {29, 86, 1, 0, 0}, Impreso(Sub() f.CortarTicket("TPV", "29|86|1", ""), 5))
         End Using
     End Sub

@@ -408,9 +408,9 @@ Partial Public Class GenerarListado
                 End If
                 r_sqlL = " SELECT " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & ".* FROM " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & " where " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "NumVenta= " & NumeroVentaImprimir & " and " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "Estado" & NumeroW & " = " & verLC
                 If bdConexion.idCliente > -1 Then
-                    r_sqlL &= " AND " & NumeroW & "CodCliente" & NumeroW & " = " & bdConexion.idCliente
+                    r_sqlL &= " AND " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & bdConexion.idCliente
                     If bdConexion.tienda > -1 Then
-                        r_sqlL &= " AND " & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda & " AND " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda
+                        r_sqlL &= " AND " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "Tienda" & NumeroW & " = " & bdConexion.tienda
                     End If
                 End If
                 r_sqlL &= " ORDER BY " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "NumVenta" & NumeroW & ", " & NumeroBD & "LineasLC" & Configuracion.NumEmpresa & "." & NumeroW & "NumLinea" & NumeroW
