@@ -61,17 +61,20 @@ Public Class InformesTallerYDistribucionTests
     <Fact>
     Sub Talleres_OrdenDeTrabajoConLineasTotalesYPie()
         Sql("DELETE FROM Ventas1", "DELETE FROM LineasPres1", "DELETE FROM cdgCli",
-            "INSERT INTO Ventas1 (NumVenta, CodGestion, NomArt, Fecha, precio, Total, BaseImpo, TotalImpuesto1, TotalImpuesto2, Seccion, " &
-            "UnidadEntrada, Empleado) VALUES (800, 'MO-1', 'Mano de obra', '2026-12-05', 40, 48.4, 40, 0, 8.4, 2, 'HORAS', 3), " &
-            "(800, 'REC-7', 'Filtro de aceite', '2026-12-05', 12.5, 30.25, 25, 0, 5.25, 2, 'UDS', 3)",
+            "INSERT INTO Ventas1 (NumVenta, CodCliente, CodGestion, NomArt, Fecha, precio, Total, BaseImpo, TotalImpuesto1, TotalImpuesto2, Seccion, " &
+            "UnidadEntrada, Empleado) VALUES (800, 7, 'MO-1', 'Mano de obra', '2026-12-05', 40, 48.4, 40, 0, 8.4, 2, 'HORAS', 3), " &
+            "(800, 7, 'REC-7', 'Filtro de aceite', '2026-12-05', 12.5, 30.25, 25, 0, 5.25, 2, 'UDS', 3)",
             "INSERT INTO LineasPres1 (NumVenta, NumLinea, Cantidad, precio, Total) VALUES (800, 2, 2, 12.5, 30.25), (800, 1, 1, 40, 48.4)",
-            "INSERT INTO cdgCli (CodCliente, CobPortes, ImportePortesFijo, IdVehiculo) VALUES (7, 0, 0, 0)",
+            "INSERT INTO cdgCli (CodCliente, CobPortes, ImportePortesFijo, IdVehiculo, NumBastidor, Km) VALUES (5, 0, 0, 1, 'VIN-5', '900'), " &
+            "(7, 0, 0, 1, 'VIN-7', '1200')",
             "INSERT INTO Empresa (EMP_OBSERVACIONES) VALUES ('Garantía de 3 meses')")
         Dim m As New MostrarReportTalleres(Bd(), "PR", 800, "", "A4", 2)
         Dim f = TomarGrafico()
         Assert.Equal("ImpresionVentas.RepOrdenTrabajo_A4.rdlc", f.ReportViewer1.LocalReport.ReportEmbeddedResource)
         Assert.Equal({48.4, 30.25}, f.tabla.Select(Function(d) d.Numerico3))
         Assert.Equal(127.05, f.tabla(1).Numerico9, 6)
+        ' The header is the sale's own customer, and its labels leave the header values in place.
+        Assert.Equal({"VIN-7", "1200", "SIN DEFINIR"}, {f.tabla(1).Texto8, f.tabla(1).Texto45, f.tabla(1).Texto36})
         Assert.Equal({1.0, 2.0}, f.desgloseImpuestos.Select(Function(d) d.Numerico1))
         Assert.Equal("Garantía de 3 meses", f.Observaciones(0).Texto1)
         Assert.Equal("GRACIAS POR SU VISITA", f.Observaciones(1).Texto2)

@@ -175,7 +175,7 @@ Partial Public Class GenerarListado
         sqlPresupuesto = sqlPresupuesto & NumeroW & "DocAsociado" & NumeroW & ", " &
                                              NumeroW & "Seccion" & NumeroW & ", " &
                                              NumeroW & "UnidadEntrada" & NumeroW & ", " &
-                                             NumeroW & "Empleado" & NumeroW & " FROM " & NumeroBD & "Ventas" & Configuracion.NumEmpresa & " as " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & ", " & NumeroBD & "cdgCli WHERE " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "NumVenta" & NumeroW & " = " & NumeroVentaImprimir
+                                             NumeroW & "Empleado" & NumeroW & " FROM " & NumeroBD & "Ventas" & Configuracion.NumEmpresa & " as " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & ", " & NumeroBD & "cdgCli WHERE " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "NumVenta" & NumeroW & " = " & NumeroVentaImprimir & " AND " & NumeroBD & "cdgCli.CodCliente = " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW
         If bdConexion.idCliente > -1 Then
             sqlPresupuesto &= " AND " & NumeroBD & "LPXV" & Configuracion.NumEmpresa & "." & NumeroW & "CodCliente" & NumeroW & " = " & bdConexion.idCliente & " AND " & NumeroBD & "cdgCli.CodCliente = " & bdConexion.idCliente
             If bdConexion.tienda > -1 Then
@@ -440,23 +440,23 @@ Partial Public Class GenerarListado
             End If
         End If
 
-        ' This loop runs after all header values are filled. Its labels replace whatever was set
-        ' earlier in Texto20 to Texto24, Texto32 to Texto34, Texto36 and Texto45, including the
-        ' country code, the freight marker, PrefactAux, Km and "SIN DEFINIR".
+        ' This loop runs after all header values are filled. Its labels go in fields that hold no
+        ' header value, so the country code, the freight marker, PrefactAux, Km and "SIN DEFINIR"
+        ' stay in Texto20 to Texto24, Texto32 to Texto34, Texto36 and Texto45.
         For Each cp As DatosListados In dlst
-            cp.Texto20 = traducirTexto(bdConexion, "")
-            cp.Texto21 = traducirTexto(bdConexion, "Gearbox")
-            cp.Texto22 = traducirTexto(bdConexion, "Fabricante")
-            cp.Texto23 = traducirTexto(bdConexion, "Motor")
-            cp.Texto24 = traducirTexto(bdConexion, "Modelo")
+            cp.Texto49 = traducirTexto(bdConexion, "")
+            cp.Texto50 = traducirTexto(bdConexion, "Gearbox")
+            cp.Texto51 = traducirTexto(bdConexion, "Fabricante")
+            cp.Texto52 = traducirTexto(bdConexion, "Motor")
+            cp.Texto53 = traducirTexto(bdConexion, "Modelo")
             cp.Texto28 = traducirTexto(bdConexion, "Unidades de Entrada")
             cp.Texto29 = traducirTexto(bdConexion, "Seccion")
             cp.Texto44 = traducirTexto(bdConexion, "Telefono")
-            cp.Texto32 = traducirTexto(bdConexion, "DNI")
-            cp.Texto33 = traducirTexto(bdConexion, "SS")
-            cp.Texto34 = traducirTexto(bdConexion, "Prefactura: ")
-            cp.Texto45 = traducirTexto(bdConexion, "Km")
-            cp.Texto36 = traducirTexto(bdConexion, "Estado")
+            cp.Texto54 = traducirTexto(bdConexion, "DNI")
+            cp.Texto55 = traducirTexto(bdConexion, "SS")
+            cp.Texto56 = traducirTexto(bdConexion, "Prefactura: ")
+            cp.Texto57 = traducirTexto(bdConexion, "Km")
+            cp.Texto58 = traducirTexto(bdConexion, "Estado")
             cp.Texto37 = traducirTexto(bdConexion, "Cliente")
             cp.Texto38 = traducirTexto(bdConexion, ": ")
             cp.Texto39 = traducirTexto(bdConexion, "Presupuesto")
