@@ -139,12 +139,16 @@ Public Class DocumentosVentaTests
             Assert.Contains(v, filas.Single(Function(f) f.Contains("Texto19=Mesa pino;")))
         Next
         Assert.Contains("1 Mesa Uds:-1", filas.Last())
+        ' A first line whose Numero_E is "SI" takes the rows that are not exempt.
+        Sql("UPDATE Boletas SET Numero_E = 'SI' WHERE Numero_FL = 40")
+        m = New MostrarReport(Bd(), "boleta", 40, pdf, "")
+        Assert.Contains("Silla Uds:-3", File.ReadAllText(pdf))
 
-        ' An invoiced boleta reads the company and shipping columns of its invoice query.
+        ' An invoiced boleta, here with no deposit, reads the company and shipping columns of its invoice query.
         Sql("INSERT INTO FacturasClientes VALUES (9, 9, '2026-12-08', NULL, NULL)",
             "INSERT INTO Boletas (Numero_E, Numero_FL, id_Articulo, Unidades, Importe, IvaP, Recargo, Numero_Factura, Importe_A_Cuenta_A, " &
             "Cambio, Observaciones_L, Observaciones, idEmpresa, nombre_Via_Envio, Nombre_Envio, Numero_Envio, poblacion_Envio, Notas) VALUES " &
-            "('B-9', 41, 1, 1, 20, 21, 0, 9, 0, 0, 0, 0, 3, 'Calle', 'Ana Ruiz', '12', 'Soria', 'Por la tarde')")
+            "('B-9', 41, 1, 1, 20, 21, 0, 9, NULL, 0, 0, 0, 3, 'Calle', 'Ana Ruiz', '12', 'Soria', 'Por la tarde')")
         m = New MostrarReport(Bd(), "boleta", 41, pdf, "")
         Dim factura = File.ReadAllText(pdf)
         For Each v In {"Texto10=3;", "Texto12=Calle;", "Texto13=Ana Ruiz;", "Texto15=Soria;"}

@@ -181,8 +181,8 @@ Partial Public Class GenerarListado
             ' rounded. For example, 120.125 - 20 with NumeroDecimales = 2 rounds away from zero to
             ' 100.13.
             If conEnlace Then
-                importeTotal = importeTotal - readerEmp.Item("Importe_A_Cuenta_A")
-                facturaTotal = Math.Round(facturaTotal - readerEmp.Item("Importe_A_Cuenta_A"), NumeroDecimales, MidpointRounding.AwayFromZero)
+                importeTotal = importeTotal - IIf(IsDBNull(readerEmp.Item("Importe_A_Cuenta_A")), 0, readerEmp.Item("Importe_A_Cuenta_A"))
+                facturaTotal = Math.Round(facturaTotal - IIf(IsDBNull(readerEmp.Item("Importe_A_Cuenta_A")), 0, readerEmp.Item("Importe_A_Cuenta_A")), NumeroDecimales, MidpointRounding.AwayFromZero)
             End If
             For Each DL As DatosListados In listaSalida
                 DL.Texto31 = IIf(conEnlace, "", "Importe pagado")
@@ -190,8 +190,8 @@ Partial Public Class GenerarListado
                 DL.Numerico7 = importeTotal
                 DL.Numerico8 = importeRecargo
                 DL.Numerico9 = facturaTotal
-                DL.Numerico10 = readerEmp.Item("Importe_A_Cuenta_A")
-                DL.Numerico11 = readerEmp.Item("Cambio")
+                DL.Numerico10 = IIf(IsDBNull(readerEmp.Item("Importe_A_Cuenta_A")), 0, readerEmp.Item("Importe_A_Cuenta_A"))
+                DL.Numerico11 = IIf(IsDBNull(readerEmp.Item("Cambio")), 0, readerEmp.Item("Cambio"))
                 DL.Texto21 = texto24
                 DL.Numerico20 = vencimientoFac
                 DL.Fecha1 = readerEmp.Item("Fecha_Factura")
@@ -418,7 +418,7 @@ Partial Public Class GenerarListado
             If contado Then
                 Dim impuestosExentos As Boolean = True
 
-                If campoNumero_E = "SI" Then
+                If readerEmp.Item(NombreCampoNumero_E).ToString = "SI" Then
                     impuestosExentos = False
                 Else
                     impuestosExentos = True
