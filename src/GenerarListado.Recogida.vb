@@ -193,8 +193,8 @@ Partial Public Class GenerarListado
                 fila.Texto7 = IIf(IsDBNull(t("Vehiculo")), "", t("Vehiculo"))
                 fila.Texto5 = IIf(IsDBNull(t("Matricula")), "", t("Matricula"))
                 fila.Texto23 = t_PagadoPropietario
-                fila.Texto18 = t_PagadoPropietarioOriginal
-                fila.Texto19 = t_PagadoVencimiento
+                fila.Texto66 = t_PagadoPropietarioOriginal
+                fila.Texto67 = t_PagadoVencimiento
                 fila.Texto29 = t_PagadoVencimiento2
                 If Not IsDBNull(t("Telf_Movil1")) AndAlso t("Telf_Movil1") > 0 Then
                     fila.Texto8 = IIf(IsDBNull(t("Texto17")), "", t("Texto17"))
