@@ -124,6 +124,17 @@ Public Class DisenoTicketTests
     End Sub
 
     <Fact>
+    Sub DisenoTicket_ImpresoraSinCaracteresNiCodigoDeBarrasAbre()
+        Sql("UPDATE Impresora SET Caracteres = NULL, CodBarras = NULL")
+        Dim f = frm_DiseñoTicket.Instance(Bd(), ut)
+        f.Show()
+        Assert.Equal("Caracteres", Control(Of TextBox)(f, "txtCaracteres").Text)
+        Assert.False(Control(Of CheckBox)(f, "chkCodBarras").Checked)
+        Assert.Equal("30", Control(Of Label)(f, "lblNumLineas").Text)
+        Invocar(f, "cmd_Salir_Click", f, EventArgs.Empty)
+    End Sub
+
+    <Fact>
     Sub DisenoTicket_CampoEnLineaGuardarReabrirYPrueba()
         Dim f = frm_DiseñoTicket.Instance(Bd(), ut)
         f.Show()

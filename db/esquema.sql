@@ -339,7 +339,7 @@ CREATE TABLE IF NOT EXISTS ColoresPantalla (
 -- Ticket designers (frm_DiseñoTicket, frm_DisTicketOnOff, frmProteccionDatos).
 CREATE TABLE IF NOT EXISTS Impresora (
   Impresora VARCHAR(100), NumLineasMaxTicket INT, Caracteres INT, Tamano VARCHAR(20),
-  Logotipo VARCHAR(100), LogotipoTicket VARCHAR(100), CodBarras VARCHAR(1) NOT NULL DEFAULT 'N'
+  Logotipo VARCHAR(100), LogotipoTicket VARCHAR(100), CodBarras VARCHAR(1) DEFAULT 'N'
 );
 -- frm_DiseñoTicket opens with the lines that its Guardar writes to tbDiseñoTicket.
 DROP TABLE IF EXISTS LineasImpresora;

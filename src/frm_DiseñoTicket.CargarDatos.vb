@@ -103,7 +103,7 @@ Partial Public Class frm_DiseñoTicket
         datos = BD.ConsultaBD_DataTableReader(consulta)
         If datos.Read Then
             ' Only the exact value "S" turns the barcode option on.
-            Return IIf(datos.Item("CodBarras") = "S", True, False)
+            Return IIf(datos.Item("CodBarras").ToString = "S", True, False)
         Else
             Return False
         End If
@@ -115,8 +115,9 @@ Partial Public Class frm_DiseñoTicket
         If datosTiket.Read Then
             txtCaracteres.Text = IIf(IsDBNull(datosTiket.Item("Caracteres")), "Caracteres", datosTiket.Item("Caracteres"))
             anchuraTicket = IIf(IsDBNull(datosTiket.Item("Tamano")), "", datosTiket.Item("Tamano"))
-            ' The character width of the ticket decides how many lines are offered.
-            EstablecerLongitudMaxima(CInt(txtCaracteres.Text))
+            ' The character width of the ticket decides how many lines are offered. The placeholder
+            ' word shown for a null width is no number, and sets no limit.
+            EstablecerLongitudMaxima(CInt(Val(txtCaracteres.Text)))
             parametroImpresion1 = IIf(IsDBNull(datosTiket.Item("Logotipo")), "", datosTiket.Item("Logotipo"))
             parametroImpresion2 = IIf(IsDBNull(datosTiket.Item("LogotipoTicket")), "", datosTiket.Item("LogotipoTicket"))
             ' A ticket size containing "caj" in any letter case hides the barcode option.
