@@ -177,12 +177,14 @@ Partial Public Class GenerarListado
                     vencimientoFac = readerEmp.Item("Cambio")
                 End If
             End If
+            ' A null deposit counts as 0.
+            Dim importeACuenta As Double = IIf(IsDBNull(readerEmp.Item("Importe_A_Cuenta_A")), 0, readerEmp.Item("Importe_A_Cuenta_A"))
             ' With conEnlace, the deposit is taken off both totals, but only facturaTotal is
             ' rounded. For example, 120.125 - 20 with NumeroDecimales = 2 rounds away from zero to
             ' 100.13.
             If conEnlace Then
-                importeTotal = importeTotal - IIf(IsDBNull(readerEmp.Item("Importe_A_Cuenta_A")), 0, readerEmp.Item("Importe_A_Cuenta_A"))
-                facturaTotal = Math.Round(facturaTotal - IIf(IsDBNull(readerEmp.Item("Importe_A_Cuenta_A")), 0, readerEmp.Item("Importe_A_Cuenta_A")), NumeroDecimales, MidpointRounding.AwayFromZero)
+                importeTotal = importeTotal - importeACuenta
+                facturaTotal = Math.Round(facturaTotal - importeACuenta, NumeroDecimales, MidpointRounding.AwayFromZero)
             End If
             For Each DL As DatosListados In listaSalida
                 DL.Texto31 = IIf(conEnlace, "", "Importe pagado")
@@ -190,7 +192,7 @@ Partial Public Class GenerarListado
                 DL.Numerico7 = importeTotal
                 DL.Numerico8 = importeRecargo
                 DL.Numerico9 = facturaTotal
-                DL.Numerico10 = IIf(IsDBNull(readerEmp.Item("Importe_A_Cuenta_A")), 0, readerEmp.Item("Importe_A_Cuenta_A"))
+                DL.Numerico10 = importeACuenta
                 DL.Numerico11 = IIf(IsDBNull(readerEmp.Item("Cambio")), 0, readerEmp.Item("Cambio"))
                 DL.Texto21 = texto24
                 DL.Numerico20 = vencimientoFac
